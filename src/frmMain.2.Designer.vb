@@ -1,0 +1,56 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents c2OutputTabControl As System.Windows.Forms.TabControl
+    Friend WithEvents c2Tab1 As System.Windows.Forms.TabPage
+    Friend WithEvents c2Tab2 As System.Windows.Forms.TabPage
+    Friend WithEvents c21ViewOutputFolderButton As System.Windows.Forms.Button
+    Friend WithEvents c2SelectOutputFolderPathButton As System.Windows.Forms.Button
+    Friend WithEvents c21OutputFolderTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents e1SelectFilesButton As System.Windows.Forms.Button
+    Friend WithEvents e1OutputOptionsGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents e1SkipEmptyWorksheetCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents e1ExcelFileTypeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents label15 As System.Windows.Forms.Label
+    Friend WithEvents e1CustomDelimitCharTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents label20 As System.Windows.Forms.Label
+    Friend WithEvents e2ExcelFileTypeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents e2FoldersGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents e2DeleteFolderItemButton As System.Windows.Forms.Button
+    Friend WithEvents e2SelectFolderButton As System.Windows.Forms.Button
+    Friend WithEvents e2DeleteFileItemButton As System.Windows.Forms.Button
+    Friend WithEvents e2ClearAllButton As System.Windows.Forms.Button
+    Friend WithEvents e2SelectFilesButton As System.Windows.Forms.Button
+    Friend WithEvents e2FilesGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents e2OutputOptionsGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents e2CustomDelimitCharTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents e2HeaderLabel As System.Windows.Forms.Label
+    Friend WithEvents e2DelimitCharComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents label5 As System.Windows.Forms.Label
+    Friend WithEvents label16 As System.Windows.Forms.Label
+    Friend WithEvents e2HeaderComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents e2LinefeedComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents label17 As System.Windows.Forms.Label
+    Friend WithEvents e1ConvertToTxtRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents e1ConvertToCsvRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents e2MergeToTxtRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents e2MergeToCsvRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents label21 As System.Windows.Forms.Label
+    Friend WithEvents c1FoldersGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents c1DeleteFolderItemButton As System.Windows.Forms.Button
+    Friend WithEvents c1SelectFolderButton As System.Windows.Forms.Button
+    Friend WithEvents c1DeleteFileItemButton As System.Windows.Forms.Button
+    Friend WithEvents c1SelectFilesButton As System.Windows.Forms.Button
+    Friend WithEvents c1FilesGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents e1FoldersGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents dataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents e1DeleteFolderItemButton As System.Windows.Forms.Button
+    Friend WithEvents e1SelectFolderButton As System.Windows.Forms.Button
+    Friend WithEvents label22 As System.Windows.Forms.Label
+    Friend WithEvents c1TargetFileTypeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents label13 As System.Windows.Forms.Label
+    Friend WithEvents c2TargetFileTypeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents c2FoldersGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents c2DeleteFolderItemButton As System.Windows.Forms.Button
+    Friend WithEvents c2SelectFolderButton As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,291 @@
+Option Infer Off
+Option Explicit On
+
+Partial Public Class frmMain
+    Inherits Form
+
+#Region "Functions b"
+
+    Private Sub AddFolder(ByVal folderPath As String, ByVal includeSubfolders As Boolean)
+
+        Dim files As New ArrayList
+        Dim found As Boolean
+
+        For Each row As DataGridViewRow In GetDataGridView3().Rows
+            ' Case-insensitive check, so the same folder is listed once however it was typed.
+            If row.Cells(0).Value.ToString.ToLower() = folderPath.ToLower() Then
+                found = True
+                Exit For
+            End If
+        Next
+
+        If found = False Then
+            GetDataGridView3().Rows.Add(New Object() {folderPath})
+        End If
+
+        If GetDataGridView3().Rows.Count > 0 Then
+            GetDataGridView3().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+        Else
+            GetDataGridView3().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+        End If
+
+        ' Files are gathered even when the folder was already listed, and the item grid skips
+        ' duplicates.
+        Call CollectFiles(folderPath, includeSubfolders, files)
+
+        If files.Count > 0 Then
+            Call AddFilesToGrid2(CType(files.ToArray(GetType(String)), String()))
+        End If
+
+        Call UpdateEighthGridHeader()
+
+        AppSettings.LastFolder = folderPath
+
+    End Sub
+
+#End Region
+
+#Region "Events b"
+
+    Private Sub CollectFiles(ByVal folderPath As String, ByVal includeSubfolders As Boolean, ByRef files As ArrayList)
+
+        Dim filePath As String
+        Dim extension As String
+        Dim subFolder As String
+
+        Dim fileList() As String = IO.Directory.GetFiles(folderPath)
+        For i As Integer = 0 To fileList.Length - 1
+            filePath = fileList(i)
+            ' Extension is lowercased, so files match regardless of letter case.
+            extension = IO.Path.GetExtension(filePath).ToLower
+            ' The combo index picks the one extension to gather. Any other index adds nothing.
+            Select Case GetComboBox9().SelectedIndex
+
+                Case 0
+                    If extension = Strings2.GetString(-871726780) Then
+                        files.Add(filePath)
+                    End If
+
+                Case 1
+                    If extension = Strings2.GetString(-871726769) Then
+                        files.Add(filePath)
+                    End If
+
+            End Select
+        Next
+
+        If includeSubfolders Then
+            Dim subFolders() As String = IO.Directory.GetDirectories(folderPath)
+            For i As Integer = 0 To subFolders.Length - 1
+                subFolder = subFolders(i)
+                ' Depth-first walk. Every level adds into the same list passed by reference.
+                Call CollectFiles(subFolder, True, files)
+            Next
+        End If
+
+    End Sub
+
+    Private Sub AddFilesToGrid2(ByVal filePaths() As String)
+
+        Try
+
+            Dim found As Boolean = False
+            For Each filePath As String In filePaths
+                ' Empty entries are skipped. A path already in the grid is not added twice.
+                If filePath <> String.Empty Then
+                    found = False
+                    For Each row As DataGridViewRow In ItemGrid().Rows
+                        If row.Cells(0).Value = filePath Then
+                            found = True
+                            Exit For
+                        End If
+                    Next
+                    If found = False Then
+                        ItemGrid().Rows.Add(New Object() {filePath})
+                    End If
+                End If
+            Next
+
+            ' Reads the first entry, so the array must not be empty. The only caller in this file
+            ' checks this.
+            AppSettings.LastFolder = IO.Path.GetDirectoryName(filePaths(0))
+            ItemGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+
+            Call UpdateSheetCountHeaderWithModeFourth()
+
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+#End Region
+
+#Region "Events c"
+
+    Private Sub RemoveSelectedRows(ByVal sender As Object, ByVal e As EventArgs)
+
+        If ItemGrid().SelectedRows.Count > 0 Then
+            For Each row As DataGridViewRow In ItemGrid().SelectedRows
+                ItemGrid().Rows.Remove(row)
+            Next
+            If ItemGrid().SelectedRows.Count > 0 Then
+                ItemGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            Else
+                ItemGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+            End If
+        End If
+
+        Call UpdateSheetCountHeaderWithModeFourth()
+
+    End Sub
+
+    Private Sub RemoveSelectedFolders2(ByVal sender As Object, ByVal e As EventArgs)
+
+        If GetDataGridView3().SelectedRows.Count > 0 Then
+
+            Dim paths As New ArrayList
+
+            For Each folderRow As DataGridViewRow In GetDataGridView3().SelectedRows
+
+                Dim path As String
+                ' Folder and file paths are both lowercased so the matches below ignore case.
+                Dim folder As String = folderRow.Cells(0).Value.ToString.ToLower
+                Dim parent As String
+
+                If GetCheckBox6().Checked Then
+                    For Each row As DataGridViewRow In ItemGrid().Rows
+                        path = row.Cells(0).Value.ToString.ToLower
+                        parent = IO.Path.GetDirectoryName(path)
+                        ' Prefix match on the parent folder, so files in nested subfolders of the
+                        ' selected folder are removed too.
+                        If parent.StartsWith(folder) Then
+                            paths.Add(path)
+                        End If
+                    Next
+                Else
+                    For Each row As DataGridViewRow In ItemGrid().Rows
+                        path = row.Cells(0).Value.ToString.ToLower
+                        parent = IO.Path.GetDirectoryName(path)
+                        If parent = folder Then
+                            paths.Add(path)
+                        End If
+                    Next
+                End If
+
+                ' Auto-sizing is off while rows are removed so column widths are not recomputed
+                ' after each removal.
+                ItemGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+                ' Paths gathered for earlier selected folders stay in the list; finding no row for
+                ' them leaves the grid unchanged.
+                For Each path In paths
+                    For Each row As DataGridViewRow In ItemGrid().Rows
+                        If row.Cells(0).Value.ToString.ToLower = path Then
+                            ItemGrid().Rows.Remove(row)
+                            Exit For
+                        End If
+                    Next
+                Next
+
+                GetDataGridView3().Rows.Remove(folderRow)
+            Next
+
+            If ItemGrid().SelectedRows.Count > 0 Then
+                ItemGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            Else
+                ItemGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+            End If
+
+            Call UpdateSheetCountHeaderWithModeFourth()
+
+            If GetDataGridView3().SelectedRows.Count > 0 Then
+                GetDataGridView3().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            Else
+                GetDataGridView3().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+            End If
+            Call UpdateEighthGridHeader()
+
+        End If
+
+    End Sub
+
+    Private Sub ClearAll(ByVal sender As Object, ByVal e As EventArgs)
+
+        ItemGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+        ItemGrid().Rows.Clear()
+
+        GetDataGridView3().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+        GetDataGridView3().Rows.Clear()
+
+        Call UpdateSheetCountHeaderWithModeFourth()
+        Call UpdateEighthGridHeader()
+
+    End Sub
+
+    Private Sub BrowseFolder(ByVal sender As Object, ByVal e As EventArgs)
+
+        ' The dialog starts at the typed folder if it exists, otherwise at the last used folder.
+        If IO.Directory.Exists(QuantityTextBox().Text) Then
+            FolderDialog().SelectedPath = QuantityTextBox().Text
+        ElseIf IO.Directory.Exists(AppSettings.LastFolder) Then
+            FolderDialog().SelectedPath = AppSettings.LastFolder
+        End If
+
+        FolderDialog().ShowNewFolderButton = True
+
+        If FolderDialog().ShowDialog() = Windows.Forms.DialogResult.OK Then
+            If FolderDialog().SelectedPath <> String.Empty Then
+                QuantityTextBox().Text = FolderDialog().SelectedPath
+            End If
+        End If
+
+    End Sub
+
+    Private Sub OpenFolder(ByVal sender As Object, ByVal e As EventArgs)
+
+        Try
+
+            ' Text made only of spaces and line breaks counts as empty.
+            If QuantityTextBox().Text.Trim(" "c, ControlChars.Cr, ControlChars.Lf) = String.Empty Then
+                Exit Sub
+            End If
+
+            ' The existence check uses the untrimmed text, while the trimmed text is what gets
+            ' opened.
+            If IO.Directory.Exists(QuantityTextBox().Text) Then
+                Dim startInfo As New ProcessStartInfo
+
+                startInfo.FileName = QuantityTextBox().Text.Trim(" "c, ControlChars.Cr, ControlChars.Lf)
+                startInfo.WindowStyle = ProcessWindowStyle.Normal
+
+                ' Starting a directory path opens it in the shell's folder window. Any failure is
+                ' ignored by the Catch below.
+                Process.Start(startInfo)
+
+            Else
+                MsgBox(Strings2.GetString(-871726225), MsgBoxStyle.Information, AppSettings.AppTitle)
+            End If
+
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+    Private Sub FilterKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+
+        ' A key is blocked only when it is a symbol, punctuation, whitespace, letter or digit and
+        ' is absent from the allowed set. Control keys such as Backspace match none of these tests
+        ' and always pass. Carriage return counts as whitespace, so it is blocked unless the
+        ' allowed set holds it.
+        If (Char.IsSymbol(e.KeyChar) Or Char.IsPunctuation(e.KeyChar) Or Char.IsWhiteSpace(e.KeyChar) _
+            Or Char.IsLetterOrDigit(e.KeyChar)) AndAlso Strings2.GetString(-871722064).IndexOf(e.KeyChar) < 0 _
+            Then
+            e.Handled = True
+        End If
+
+    End Sub
+
+#End Region
+
+End Class

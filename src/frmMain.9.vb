@@ -1,0 +1,636 @@
+Imports System.IO
+
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Private Sub AddSelectedItem(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Me.GetTargetList().SelectedIndex >= 0 Then
+            Dim mys As String = Me.GetTargetList().Items(Me.GetTargetList().SelectedIndex).ToString
+            ' No duplicates are allowed, so each chosen column reaches the exporter only once.
+            If Not Me.GetSourceList().Items.Contains(mys) Then
+                Me.GetSourceList().Items.Add(mys)
+            End If
+        End If
+    End Sub
+
+    Private Sub RemoveSelectedItem(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Me.GetSourceList().SelectedIndex >= 0 Then
+            Me.GetSourceList().Items.RemoveAt(Me.GetSourceList().SelectedIndex)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A save dialog is used, so the report file does not have to exist yet.
+    ''' </summary>
+    Private Sub ChooseInputFile(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        Me.SaveDialog().Filter = StringLookup.GetString2(-871719879)
+        Me.SaveDialog().Title = StringLookup.GetString2(-871719713)
+        Me.SaveDialog().FileName = String.Empty
+
+        If AppUtils._workFolder = String.Empty Then
+            Me.SaveDialog().InitialDirectory = Application.StartupPath
+        Else
+            Me.SaveDialog().InitialDirectory = AppUtils._workFolder
+        End If
+
+        If Me.SaveDialog().ShowDialog = Windows.Forms.DialogResult.OK Then
+            If Me.SaveDialog().FileName <> String.Empty Then
+                'Get the path and save...
+                AppUtils._workFolder = System.IO.Path.GetDirectoryName(Me.SaveDialog().FileName)
+                Me.GetSearchTextBox().Text = Me.SaveDialog().FileName
+            End If
+        End If
+
+    End Sub
+
+    Private Sub OpenOutputFolder(ByVal sender As Object, ByVal e As System.EventArgs)
+        Try
+            ' CChar(vbCrLf) keeps only the carriage return; the separate vbLf entry covers the
+            ' line feed. A blank or whitespace-only path does nothing.
+            If Me.GetSearchTextBox().Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf)) <> String.Empty Then
+                If IO.Directory.Exists(IO.Path.GetDirectoryName(Me.GetSearchTextBox().Text)) Then
+                    Dim sipsi As New ProcessStartInfo
+                    sipsi.FileName = IO.Path.GetDirectoryName(Me.GetSearchTextBox().Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf)))
+                    sipsi.WindowStyle = ProcessWindowStyle.Normal
+
+                    'show the processing folder with windows explorer
+                    Process.Start(sipsi)
+                Else
+                    MsgBox("The directory path is not existing and cannot open." & _
+                           vbNewLine & "You may type a new path to save report." & _
+                           vbNewLine & "Or to preview this report without saving to file, check the preview report first.", MsgBoxStyle.Information, AppUtils._appTitle)
+                End If
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub RunExport()
+        'check error
+        If Me.GetRowsGrid().Rows.Count <= 0 Then
+            MsgBox("No files are processing now.", MsgBoxStyle.Information, AppUtils._appTitle)
+            Exit Sub
+        ElseIf Me.GetPresetComboBox().SelectedIndex <> 0 AndAlso Me.GetSourceList().Items.Count <= 0 Then
+            MsgBox("It is necessary to select at least one chart column for output CSV report.", MsgBoxStyle.OkOnly)
+            Exit Sub
+        ElseIf Me.GetSourceComboBox().SelectedIndex < 2 AndAlso AppUtils.CheckFileAssociation() <> AppUtils.ResultCode.Success Then
+            MsgBox("The quick condenced report format only can be exported into csv/tsv file," & _
+                   vbCrLf & "and it cannot include the header information.", MsgBoxStyle.Information, AppUtils._appTitle)
+            Exit Sub
+        ElseIf Me.GetFifthModeRadio().Checked = False AndAlso Me.GetSearchTextBox().Text.Trim = String.Empty Then
+            MsgBox("It is necessary to specify a report path first.", MsgBoxStyle.Information, AppUtils._appTitle)
+            Exit Sub
+        End If
+
+        Me.GetOptionsPanel().Enabled = False
+        CType(Me.SideListBar(), Control).Enabled = False
+        Me.GetExportButton().Enabled = False
+        Me.GetImportButton().Enabled = False
+
+        If _csvConverter IsNot Nothing Then
+            _csvConverter = Nothing
+        End If
+        _csvConverter = New ReportExporter
+
+
+        For Each dr As DataGridViewRow In Me.GetRowsGrid().Rows
+            ' The same file can sit in more than one grid row; it is only passed to the exporter
+            ' once.
+            If Not _csvConverter._sourceFiles.Contains(dr.Cells(0).Value.ToString) Then
+                _csvConverter._sourceFiles.Add(dr.Cells(0).Value.ToString)
+            End If
+        Next
+
+        Dim mys As String
+        For Each Item In Me.GetSourceList().Items
+            mys = CType(Item, String)
+            ' Every entry in the source list must be a key in PathLookup. A missing key makes the
+            ' dictionary throw KeyNotFoundException.
+            _csvConverter._selectedColumns.Add(PathLookup.Item(mys))
+        Next
+
+        ' Preset 0 scans the columns from the files themselves, which is why the column check
+        ' above skips that preset.
+        _csvConverter._scanFileColumns = IIf(Me.GetPresetComboBox().SelectedIndex = 0, True, False)
+
+        If Me.GetVerboseCheckBox().Checked Then
+            _csvConverter._outputMode = AppUtils.DataSpec.Whole
+        Else
+            _csvConverter._outputMode = AppUtils.DataSpec.Condensed
+        End If
+
+        If Me.GetFifthModeRadio().Checked Then
+            _csvConverter._postAction = ReportExporter.ReportAction.Preview
+            ' Preview writes to a fixed file under the startup folder. ViewReport reads the same
+            ' path, so the two string ids must stay the same.
+            _csvConverter._outputPath = Application.StartupPath & StringLookup.GetString2(-871697716)
+        Else
+            _csvConverter._postAction = ReportExporter.ReportAction.SaveToFile
+            ' Unlike the checks above, tabs are trimmed here as well.
+            _csvConverter._outputPath = Me.GetSearchTextBox().Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf), CChar(vbTab))
+        End If
+
+        _csvConverter._outputFormat = AppUtils.OutputFormat.CSV 'default to CSV
+        _csvConverter.MainForm = Me
+
+        If AppUtils._registrationSlotA.Status = AppUtils.LicenseStatus.Unknown Then
+            AppUtils._registrationSlotA.Status = AppUtils._registrationSlotC.Status
+            AppUtils._registrationSlotA.Info = AppUtils._registrationSlotC.Info
+        End If
+
+        If AppUtils._registrationSlotC.Status = AppUtils._registrationSlotD.Status Then
+            AppUtils._registrationSlotA.Status = AppUtils._registrationSlotC.Status
+        End If
+
+        If AppUtils._registration.Status = AppUtils.LicenseStatus.Unknown Then
+            MsgBox(_csvConverter.GetLineEnding(), MsgBoxStyle.OkOnly, AppUtils._appTitle)
+        End If
+        _csvConverter.StartExport()
+    End Sub
+
+    Private Sub ResetSettings()
+        ' Nothing is reset unless the user answers Yes.
+        If MsgBox(StringLookup.GetString2(-871726242), MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
+            Me.GetDryRunCheckBox().Checked = False
+
+            Me.GetSourceComboBox().SelectedIndex = 0
+            Me.GetSearchTextBox().Clear()
+            Me.GetVerboseCheckBox().Checked = False
+            Me.GetTargetList().Items.Clear()
+            Me.GetSourceList().Items.Clear()
+
+            Me.GetPresetComboBox().SelectedIndex = 0
+            ClearLists(Nothing, Nothing)
+
+            Me.OutputTextBox().Clear()
+            ' This leaves preview mode selected, so an export after a reset needs no report path.
+            Me.GetFifthModeRadio().Checked = True
+            DoStatusText(StringLookup.GetString2(-871710913))
+        End If
+    End Sub
+
+    Private Sub ResetReportSettings()
+        If MsgBox(StringLookup.GetString2(-871726242), MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
+            Me.ActiveCheckBox().Checked = False
+            Me.ArchiveComboBox().Items.Clear()
+            ' The four entries are added in a fixed order, so their index positions are the same
+            ' after every reset.
+            Me.ArchiveComboBox().Items.Add(StringLookup.GetString2(-871711757))
+            Me.ArchiveComboBox().Items.Add(StringLookup.GetString2(-871711860))
+            Me.ArchiveComboBox().Items.Add(StringLookup.GetString2(-871711843))
+            Me.ArchiveComboBox().Items.Add(StringLookup.GetString2(-871711832))
+
+
+            Me.GetLblF1DeleteWarning().Visible = False
+            Me.GetLblF1ConditionNote().Visible = False
+            Me.GetLstF1Conditions().Items.Clear()
+
+            Me.SortOrderComboBox().Visible = False
+            Me.GetLblF1Value1().Visible = False
+            Me.GetTxtF1Value().Clear()
+            Me.GetTxtF1Value().Visible = False
+            Me.GetDtpF1DateValue().Visible = False
+
+            Me.GetLblF1RenameApproach().Visible = False
+            Me.GetCboF1RenameApproach().Visible = False
+            Me.GetChkF1RenIncExt().Visible = False
+
+            Me.GetLblF1Rename1().Visible = False
+            Me.GetTxtF1Rename1().Visible = False
+            Me.GetTxtF1Rename1().Clear()
+            Me.GetChkF1RenCaseSensitive().Visible = False
+
+            Me.GetLblF1Rename2().Visible = False
+            Me.GetTxtF1Rename2().Visible = False
+            Me.GetTxtF1Rename2().Clear()
+            Me.GetChkF1CaseSensitive().Visible = False
+
+            Me.GetLblF1OutputFolder().Visible = False
+            Me.ArchiveTextBox().Visible = False
+            Me.ArchiveTextBox().Clear()
+            Me.GetCmdF1OutputFolderPath().Visible = False
+            Me.GetCmdF1ViewOutputFolder().Visible = False
+
+            ClearBothLists(Nothing, Nothing)
+            Me.OutputTextBox().Clear()
+
+            DoStatusText(StringLookup.GetString2(-871710913))
+
+        End If
+    End Sub
+
+    Public Sub DoShowAnalysisReport(ByVal szReportPath As String, ByVal bSaveToFile As Boolean)
+
+        If Me.GetSearchTextBox().InvokeRequired Then
+            ' This may be called from a thread other than the UI thread, so the call is re-posted
+            ' through Invoke with the same arguments and everything below runs only on the UI
+            ' thread.
+            Me.Invoke(New ReportInvoker(AddressOf DoShowAnalysisReport), New Object() {szReportPath, bSaveToFile})
+        Else
+
+            Dim Status As AppUtils.ResultCode
+            Dim tempFileID As Integer
+            Dim sReportData As String = String.Empty
+            Dim aReportData As New ArrayList
+            Dim readpos As AppUtils.DataSpec = AppUtils.DataSpec.Whole
+            Dim CommaTabChar As String = StringLookup.GetString2(-871701440)
+            Dim fieldsep As String = StringLookup.GetString2(-871701432)
+            Dim rcrdsep As String = StringLookup.GetString2(-871701487)
+            Dim HeadTitle() As String
+            Dim enDataFileType As AppUtils.EditionKind = AppUtils.EditionKind.Undefined
+            Dim SecondRowData As String = String.Empty
+            Dim SaveDlgCommaTabChar As String = String.Empty
+            Dim sFirstRowData As String = String.Empty
+            Dim fTableForm As New frmTable()
+
+            Dim DateTimeString As String = String.Empty
+            If File.Exists(szReportPath) Then
+                If AppUtils.ExportWriter.HandleFile(szReportPath, String.Empty, tempFileID, SaveDlgCommaTabChar, SecondRowData, sFirstRowData, enDataFileType) = AppUtils.ResultCode.Success Then
+                    '1. set the column header information
+                    HeadTitle = Split(SecondRowData, CommaTabChar)
+                    fTableForm.dgvTable.ReadOnly = True
+
+                    For i As Integer = 0 To HeadTitle.Length - 1
+                        DateTimeString = HeadTitle(i).Trim(CChar(" "), CChar(vbTab))
+
+                        fTableForm.dgvTable.Columns.Add("Column" & CStr(i), DateTimeString)
+                        ' Column names follow the pattern Column0, Column1, and so on by position;
+                        ' sorting is turned off so rows stay in the order they were read from the
+                        ' file.
+                        fTableForm.dgvTable.Columns("Column" & CStr(i)).SortMode = DataGridViewColumnSortMode.NotSortable
+                    Next
+
+                    If AppUtils.ExportWriter.HandleFile(szReportPath) = AppUtils.ResultCode.Success Then 'no error for loading the data file
+                        Status = AppUtils.ExportWriter.HandleFile(0, sFirstRowData, readpos, SaveDlgCommaTabChar, rcrdsep)
+
+                        Do
+                            sReportData = String.Empty
+                            aReportData.Clear()
+
+                            'read a row data from the report file
+                            Status = AppUtils.ExportWriter.HandleFile(readpos, CommaTabChar, fieldsep, fieldsep, rcrdsep, True, sReportData)
+                            If Status = AppUtils.ResultCode.Success Or Status = AppUtils.ResultCode.EndOfData Then
+                                ' EndOfData can come back together with a last row. That row is
+                                ' still added, and the loop stops only when EndOfData arrives with
+                                ' no data.
+                                If Status = AppUtils.ResultCode.EndOfData And sReportData = String.Empty Then
+                                    Exit Do
+                                Else
+                                    'parse a row data with speparater
+                                    If AppUtils.ExportWriter.HandleFile(sReportData, CommaTabChar, fieldsep, fieldsep, aReportData) = AppUtils.ResultCode.Success Then
+                                        'update the row data
+                                        fTableForm.dgvTable.Rows.Add(aReportData.ToArray)
+                                    End If
+                                End If
+                            End If
+                        Loop While Status <> AppUtils.ResultCode.EndOfData
+                        AppUtils.ExportWriter.HandleFile()
+                        fTableForm.dgvTable.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+
+                        If bSaveToFile Then
+                            fTableForm.Text = StringLookup.GetString2(-871720910) & szReportPath
+                        Else
+                            fTableForm.Text = StringLookup.GetString2(-871720757)
+                        End If
+
+                        ' ShowDialog blocks until the table is closed, so the form is disposed
+                        ' only after the user is done with it.
+                        fTableForm.ShowDialog()
+
+                        fTableForm.Close()
+                        fTableForm.Dispose()
+
+                        fTableForm = Nothing
+                    End If
+                End If
+            End If
+
+
+        End If
+    End Sub
+
+    Private Sub ViewReport(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' In preview mode the table opens only when files are listed. A path that does not exist
+        ' shows nothing, because DoShowAnalysisReport checks the file first.
+        If Me.GetFifthModeRadio().Checked Then
+            If Me.GetRowsGrid().Rows.Count > 0 Then
+                DoShowAnalysisReport(Application.StartupPath & StringLookup.GetString2(-871697716), False)
+            End If
+        Else
+            DoShowAnalysisReport(Me.GetSearchTextBox().Text, True)
+        End If
+    End Sub
+
+    Private Sub ToggleInputControls(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' The report path controls only matter when saving to a file, so they are disabled while
+        ' preview is chosen.
+        Me.GetSelectReportPathButton().Enabled = Not Me.GetFifthModeRadio().Checked
+        Me.GetSearchTextBox().Enabled = Not Me.GetFifthModeRadio().Checked
+        Me.GetViewOutputPathButton().Enabled = Not Me.GetFifthModeRadio().Checked
+        Me.GetBrowseButton().Enabled = Not Me.GetFifthModeRadio().Checked
+        Me.GetSaveButton().Enabled = Not Me.GetFifthModeRadio().Checked
+    End Sub
+
+    Private Sub RunCurrentAction(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' The status line is cleared before any action; the reset path in RunCurrentUndo leaves it
+        ' as it is.
+        DoStatusText(String.Empty)
+        Select Case AppUtils._modeFlag
+            Case AppUtils.ModeFlag.Convert
+                RunConvert()
+
+            Case AppUtils.ModeFlag.Extract
+                RunExtract()
+
+            Case AppUtils.ModeFlag.License
+                SaveLicenseEntry()
+
+            Case AppUtils.ModeFlag.Scan
+                StartScan()
+
+            Case AppUtils.ModeFlag.Analysis
+                RunAnalysis()
+
+            Case AppUtils.ModeFlag.Import
+                RunImport()
+
+            Case AppUtils.ModeFlag.Archive
+                RunArchive()
+
+            Case AppUtils.ModeFlag.Export
+                RunExport()
+
+            Case AppUtils.ModeFlag.FileOperation
+                RunFileOperation()
+
+        End Select
+
+    End Sub
+
+    Private Sub RunCurrentUndo(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' Each mode's reset is paired with its action in RunCurrentAction. A mode not listed here
+        ' does nothing.
+        Select Case AppUtils._modeFlag
+
+            Case AppUtils.ModeFlag.Convert
+                ResetConvert()
+
+            Case AppUtils.ModeFlag.Extract
+                ResetExtract()
+
+            Case AppUtils.ModeFlag.License
+                ResetForm()
+
+            Case AppUtils.ModeFlag.Scan
+                ResetForm2()
+
+            Case AppUtils.ModeFlag.Analysis
+                ResetForm3()
+
+            Case AppUtils.ModeFlag.Import
+                ResetImport()
+
+            Case AppUtils.ModeFlag.Archive
+                ResetArchive()
+
+            Case AppUtils.ModeFlag.Export
+                ResetSettings()
+
+            Case AppUtils.ModeFlag.FileOperation
+                ResetReportSettings()
+
+        End Select
+    End Sub
+
+    Private Sub ChooseFolder(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' If the remembered folder no longer exists, the dialog falls back to the startup folder.
+        If Directory.Exists(AppUtils._workFolder) Then
+            Me.FolderDialog().SelectedPath = AppUtils._workFolder
+        Else
+            Me.FolderDialog().SelectedPath = Application.StartupPath
+        End If
+
+        ' This uses the same index as the extension filter in CollectMatchingFiles: 0 for .cif,
+        ' otherwise .rt.
+        If Me.SortComboBox2().SelectedIndex = 0 Then
+            Me.FolderDialog().Description = StringLookup.GetString2(-871723800)
+        Else
+            Me.FolderDialog().Description = StringLookup.GetString2(-871723874)
+        End If
+
+        Me.FolderDialog().ShowNewFolderButton = False
+        If Me.FolderDialog().ShowDialog() = Windows.Forms.DialogResult.OK Then
+            If Directory.Exists(Me.FolderDialog().SelectedPath) Then
+                AddFolderRows(Me.FolderDialog().SelectedPath, Me.GetIncludeSubfoldersCheckBox().Checked)
+            End If
+        End If
+    End Sub
+
+    Private Sub AddFolderRows(ByVal FileDirectory As String, ByVal bIsSearchSubFolder As Boolean)
+
+        Dim bFolderNameCheck As Boolean
+
+        Dim alFilePaths As New ArrayList
+
+        '1. checkt the folder path is duplicated?
+        For Each dr As DataGridViewRow In Me.ItemsGrid().Rows
+            ' Folders are compared case-insensitively. A folder that is already listed is still
+            ' rescanned, and the new files are deduplicated in AddFilePaths2.
+            If dr.Cells(0).Value.ToString.ToLower = FileDirectory.ToLower Then
+                bFolderNameCheck = True
+                Exit For
+            End If
+        Next
+        If Not bFolderNameCheck Then
+            Me.ItemsGrid().Rows.Add(New Object() {FileDirectory})
+        End If
+
+        If Me.ItemsGrid().Rows.Count > 0 Then
+            Me.ItemsGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+        Else
+            Me.ItemsGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+        End If
+
+        '2. scan the directory
+        CollectMatchingFiles(FileDirectory, bIsSearchSubFolder, alFilePaths)
+
+        '3. update the job file to the table
+        If alFilePaths.Count > 0 Then
+            ' Only called with at least one path, because AddFilePaths2 reads sFilePaths(0).
+            AddFilePaths2(CType(alFilePaths.ToArray(GetType(String)), String()))
+        End If
+
+        UpdateNinthGridHeader()
+
+        AppUtils._workFolder = FileDirectory
+
+    End Sub
+
+    Private Sub CollectMatchingFiles(ByVal FileDirectory As String, ByVal bIsSearchSubFolders As Boolean, ByRef alFilePaths As ArrayList)
+
+        Dim FileItem As String
+        Dim FilePaths() As String
+
+        FilePaths = IO.Directory.GetFiles(FileDirectory)
+        For idx As Integer = 0 To FilePaths.Length - 1
+            FileItem = FilePaths(idx)
+
+            ' The extension is lowercased, so ".CIF" and ".Cif" also match.
+            Dim extension As String = Path.GetExtension(FileItem).ToLower
+
+            Select Case Me.SortComboBox2().SelectedIndex
+                Case 0
+
+                    If extension = ".cif" Then
+                        alFilePaths.Add(FileItem)
+                    End If
+
+                Case 1
+
+                    If extension = ".rt" Then
+                        alFilePaths.Add(FileItem)
+                    End If
+
+                ' Any other index collects no files.
+                Case Else
+
+            End Select
+        Next
+
+
+        If bIsSearchSubFolders Then
+            Dim FolderPaths() As String = Directory.GetDirectories(FileDirectory)
+            For index As Integer = 0 To FolderPaths.Length - 1
+                FileItem = FolderPaths(index)
+                ' Once recursion starts, every level below is also searched.
+                CollectMatchingFiles(FileItem, True, alFilePaths)
+            Next
+        End If
+    End Sub
+
+    Private Sub AddFilePaths2(ByVal sFilePaths() As String)
+        Dim bFolderNameCheck As Boolean
+
+        Try
+
+
+            For Each sFilePath In sFilePaths
+                ' Empty entries and paths already in the grid are skipped.
+                If sFilePath <> String.Empty Then
+                    bFolderNameCheck = False
+
+                    For Each dr As DataGridViewRow In Me.HistoryGrid().Rows
+                        If dr.Cells(0).Value = sFilePath Then
+                            bFolderNameCheck = True
+                            Exit For
+                        End If
+                    Next
+
+                    If Not bFolderNameCheck Then
+                        Me.HistoryGrid().Rows.Add(New Object() {sFilePath})
+                    End If
+                End If
+
+            Next
+
+
+            ' An empty array would fail here, and the Catch below would absorb it.
+            AppUtils._workFolder = System.IO.Path.GetDirectoryName(sFilePaths(0))
+
+            Me.HistoryGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+
+            UpdateHeaderCount()
+        Catch ex As Exception
+
+        End Try
+
+
+    End Sub
+    Private Sub UpdateHeaderCount()
+        Dim mstime As String = "CIF"
+
+        If Me.SortComboBox2().SelectedIndex = 0 Then
+            mstime = "CIF"
+        Else
+            mstime = "RT"
+        End If
+
+        ' The count goes into the header text, e.g. 0 rows gives "0 CIF to be processed" and 3
+        ' rows gives "3 CIFs to be processed". Any index other than 0 shows RT.
+        If Me.HistoryGrid().Rows.Count <= 1 Then
+            Me.HistoryGrid().Columns(0).HeaderText = CStr(Me.HistoryGrid().Rows.Count) & " " & mstime & " to be processed" 'Ex 1 CIF to be processed
+        Else
+            Me.HistoryGrid().Columns(0).HeaderText = CStr(Me.HistoryGrid().Rows.Count) & " " & mstime & "s to be processed" 'Ex CIFs to be processed
+        End If
+    End Sub
+
+    Private Sub RemoveSelectedRows3(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Me.ItemsGrid().SelectedRows.Count > 0 Then
+            Dim alCompareRemoveFiles As New ArrayList
+
+
+            For Each drSelect As DataGridViewRow In Me.ItemsGrid().SelectedRows
+                Dim selectFile As String = drSelect.Cells(0).Value.ToString.ToLower
+                Dim FoundFile As String
+
+                'scan the folder first
+                If Me.GetIncludeSubfoldersCheckBox().Checked Then
+                    'it is neccessary to delete the folder and its subfolders
+                    '1. scanning
+                    For Each itemRow As DataGridViewRow In Me.HistoryGrid().Rows
+                        FoundFile = itemRow.Cells(0).Value.ToString.ToLower
+                        Dim foundFolder As String = System.IO.Path.GetDirectoryName(FoundFile)
+                        ' Appending a backslash means a folder only matches its own subfolders,
+                        ' e.g. "c:\data" matches "c:\data\a" but not "c:\data2". Both sides are
+                        ' lowercased first.
+                        If foundFolder = selectFile OrElse foundFolder.StartsWith(selectFile.TrimEnd("\"c) & "\") Then
+                            alCompareRemoveFiles.Add(FoundFile)
+                        End If
+                    Next
+                Else
+                    '2. scan the exact matching file
+                    For Each itemRow As DataGridViewRow In Me.HistoryGrid().Rows
+                        FoundFile = itemRow.Cells(0).Value.ToString.ToLower
+                        If System.IO.Path.GetDirectoryName(FoundFile) = selectFile Then
+                            alCompareRemoveFiles.Add(FoundFile)
+                        End If
+                    Next
+
+                End If
+
+                Me.HistoryGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+                '3. delete the file info from the processing file table
+                For Each removefile As String In alCompareRemoveFiles
+                    For Each itemProcessModeRow As DataGridViewRow In Me.HistoryGrid().Rows
+                        ' Exit For right after Remove is needed: the grid's row collection cannot
+                        ' keep being enumerated once a row has been removed from it.
+                        If itemProcessModeRow.Cells(0).Value.ToString.ToLower = removefile Then
+                            Me.HistoryGrid().Rows.Remove(itemProcessModeRow)
+                            Exit For
+                        End If
+                    Next
+                Next
+
+                Me.ItemsGrid().Rows.Remove(drSelect)
+            Next
+
+            If Me.HistoryGrid().SelectedRows.Count > 0 Then
+                Me.HistoryGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            Else
+                Me.HistoryGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+            End If
+            UpdateHeaderCount()
+
+            If Me.ItemsGrid().SelectedRows.Count > 0 Then
+                Me.ItemsGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            Else
+                Me.ItemsGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+            End If
+
+            UpdateNinthGridHeader()
+        End If
+    End Sub
+
+End Class
