@@ -127,7 +127,7 @@ Public NotInheritable Class SpreadsheetToCsvExporter
 
         For Each sourceFile As String In Files
             ' Unlicensed copies stop after 5 files. DescribeLimits reports the same number.
-            If AppUtils.RunState.Status = AppUtils.LicenseStatus.Unlicensed AndAlso fileCount >= 5 Then
+            If AppUtils._registration.Edition = AppUtils.LicenseStatus.Unlicensed AndAlso fileCount >= 5 Then
                 Exit For
             End If
             fileCount += 1
@@ -143,7 +143,7 @@ Public NotInheritable Class SpreadsheetToCsvExporter
                 Else
                     sheets.Clear()
                 End If
-                result = AppUtils.ExcelReader.ReadSheetNames(sourceFile, sheets)
+                result = AppUtils._appOptions.GetTableNames(sourceFile, sheets)
                 ' A file is skipped when the driver is missing. Other failures fall through with
                 ' whatever sheet names were read.
                 If result = AppUtils.ResultCode.DriverMissing Then
@@ -219,7 +219,7 @@ Public NotInheritable Class SpreadsheetToCsvExporter
             workbookSheets.Clear()
             ' The sheets actually present are read again here. A requested sheet that is not in
             ' this workbook is logged and skipped.
-            status = AppUtils.ExcelReader.ReadSheetNames(sourceFile, workbookSheets)
+            status = AppUtils._appOptions.GetTableNames(sourceFile, workbookSheets)
             If status = AppUtils.ResultCode.DriverMissing Then
                 AppUtils.SendCommand(AppUtils.MessageKind.Log, StringLookup.GetString2(-871698319))
                 Return status
@@ -263,7 +263,7 @@ Public NotInheritable Class SpreadsheetToCsvExporter
                     End If
 
                     If FormatMode = AppUtils.DataSpec.WithHeader Or FormatMode = AppUtils.DataSpec.NamedColumns Then
-                        status = AppUtils.ExcelReader.ReadSheetNames(sourceFile, sheet, columns)
+                        status = AppUtils._appOptions.GetColumnNames(sourceFile, sheet, columns)
                         Select Case status
                             Case AppUtils.ResultCode.Success
                             Case AppUtils.ResultCode.DriverMissing
@@ -276,7 +276,7 @@ Public NotInheritable Class SpreadsheetToCsvExporter
                         ' Positional mode builds the column names from a prefix plus 1 to
                         ' columnCount. For example, a count of 3 gives three names ending in 1, 2
                         ' and 3.
-                        status = AppUtils.ExcelReader.ReadSheetNames(sourceFile, sheet, columnCount)
+                        status = AppUtils._appOptions.GetColumnCount(sourceFile, sheet, columnCount)
                         If status = AppUtils.ResultCode.Success Then
                             For position = 1 To columnCount
                                 columns.Add(StringLookup.GetString2(-871701505) & CStr(position))
@@ -365,7 +365,7 @@ Public NotInheritable Class SpreadsheetToCsvExporter
                                 rowIndex += 1
                                 sheetRows += 1
                                 totalRows += 1
-                                If AppUtils.RunState.Status = AppUtils.LicenseStatus.Unlicensed AndAlso rowIndex >= 100 Then
+                                If AppUtils._registration.Edition = AppUtils.LicenseStatus.Unlicensed AndAlso rowIndex >= 100 Then
                                     Exit While
                                 End If
                             Catch rowEx As Exception

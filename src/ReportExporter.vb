@@ -114,7 +114,7 @@ Public NotInheritable Class ReportExporter
         For Each onetf As String In _sourceFiles
             ' Unregistered use stops after ten files. Index also counts files skipped for a sheet
             ' read error, so skipped files use up the limit.
-            If AppUtils.RunState.Status = AppUtils.LicenseStatus.Unregistered AndAlso Index >= 10 Then Exit For
+            If AppUtils._registration.Edition = AppUtils.LicenseStatus.Unregistered AndAlso Index >= 10 Then Exit For
             Index += 1
             '步驟1
             AppUtils.SendCommand(AppUtils.MessageKind.Section, StringLookup.GetString2(-871701096) & Index & StringLookup.GetString2(-871701065) & onetf & StringLookup.GetString2(-871701264))
@@ -126,7 +126,7 @@ Public NotInheritable Class ReportExporter
                     tfC.Clear()
                 End If
                 '取得下一個集合
-                result = AppUtils.ExcelReader.ReadSheetNames(onetf, tfC)
+                result = AppUtils._appOptions.GetTableNames(onetf, tfC)
                 ' Only GetTitleError skips the file. Other results go on with whatever tfC holds.
                 If result = AppUtils.ResultCode.GetTitleError Then
                     AppUtils.SendCommand(AppUtils.MessageKind.Section, StringLookup.GetString2(-871699529))
@@ -180,7 +180,7 @@ Public NotInheritable Class ReportExporter
         Dim ParameterListStr As String = String.Empty
 
         If _outputMode = AppUtils.DataSpec.CSV Or _outputMode = AppUtils.DataSpec.OLEDB Then
-            out = AppUtils.ExcelReader.ReadSheetNames(dataTable, dataParameter, ExistsParameterList)
+            out = AppUtils._appOptions.GetColumnNames(dataTable, dataParameter, ExistsParameterList)
             If out = AppUtils.ResultCode.Success Then
                 For LineCount = 0 To ExistsParameterList.Count - 1
                     If ParameterListStr = String.Empty Then
@@ -193,7 +193,7 @@ Public NotInheritable Class ReportExporter
                 Return out
             End If
         Else
-            out = AppUtils.ExcelReader.ReadSheetNames(dataTable, dataParameter, SheetCount)
+            out = AppUtils._appOptions.GetColumnCount(dataTable, dataParameter, SheetCount)
             If out = AppUtils.ResultCode.Success Then
                 ' In non-CSV modes the entries are synthetic names numbered from 1 up to
                 ' SheetCount.

@@ -76,13 +76,13 @@ Partial Public Class frmMain
                         MsgBox(strData, MsgBoxStyle.OkOnly, AppUtils._appTitle)
 
                     Case -7
-                        If MsgBox(StringLookup.GetString2(-871711681) & AppUtils._activation.UpdateProgramTitle, MsgBoxStyle.Information + MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
-                            System.Diagnostics.Process.Start(AppUtils._activation.UpdateProgramURL)
+                        If MsgBox(StringLookup.GetString2(-871711681) & AppUtils._activation.Plan, MsgBoxStyle.Information + MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
+                            System.Diagnostics.Process.Start(AppUtils._activation.Features)
                         End If
 
                     Case -8
-                        If MsgBox(StringLookup.GetString2(-871711401) & AppUtils._activation.UpdateProgramTitle, MsgBoxStyle.Information + MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
-                            System.Diagnostics.Process.Start(AppUtils._activation.UpdateProgramURL)
+                        If MsgBox(StringLookup.GetString2(-871711401) & AppUtils._activation.Plan, MsgBoxStyle.Information + MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
+                            System.Diagnostics.Process.Start(AppUtils._activation.Features)
                             ' Waits five seconds before the End below.
                             System.Threading.Thread.Sleep(5000)
                         End If
@@ -136,7 +136,7 @@ Partial Public Class frmMain
         AppUtils._appTitle = Application.ProductName
         AppUtils._dataFolder = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name
         AppUtils._productName = Application.ProductVersion
-        AppUtils._registration.Mode = AppUtils.LicenseMode.None
+        AppUtils._registration.Tier = AppUtils.LicenseMode.None
         ' This must exist before any copied-data message arrives, because DefWndProc sets it.
         AppUtils._responseEvent = New AutoResetEvent(False)
         AppUtils.LoadConfig()
@@ -145,11 +145,11 @@ Partial Public Class frmMain
         End If
 
         'Set form size - Height in case checking on errors toolbar is visible, Width for users using laptops with smaller screens.
-        MainSplitter.Dock = DockStyle.Top
+        spcMain.Dock = DockStyle.Top
         ' The 35 pixels leave room below the splitter. For example, a 600 px form with a 22 px
         ' status strip gives 543.
-        MainSplitter.Height = Me.Height - BottomStatusStrip.Height - 35
-        MainSplitter.Visible = True
+        spcMain.Height = Me.Height - stsMain.Height - 35
+        spcMain.Visible = True
 
         'Setup menus
         InitializeListBar()
@@ -157,10 +157,10 @@ Partial Public Class frmMain
         ResizeToolbarWidth()
 
         'Set text information for the hint label and display it
-        StatusHintLabel.Text = StringLookup.GetString2(-871710873)
-        StatusHintLabel.Visible = True
-        GetButton07.Visible = False
-        SideListBar.Enabled = True
+        lblTopTitle.Text = StringLookup.GetString2(-871710873)
+        lblTopTitle.Visible = True
+        cmdUsage.Visible = False
+        lbrMain.Enabled = True
 
     End Sub
 
@@ -190,7 +190,7 @@ Partial Public Class frmMain
 
     Private Sub ResizeToolbarWidth()
         'Change width of main nav bar to ensure contents fit on screen    
-        ElapsedLabel.Width = Me.Width - GetToolStripStatusLabel01.Width
+        slbMain2.Width = Me.Width - slbEncoding.Width
     End Sub
 
 
@@ -198,29 +198,29 @@ Partial Public Class frmMain
         'Move the panels from their containers into the second panel of the main splitter
         On Error Resume Next
         'Remove the panels from their containers
-        ToolPanel.Controls.Remove(HeaderPanel)
-        ToolPanel.Controls.Remove(GetPanel01)
-        FooterPanel.Controls.Remove(DropPanel)
-        FooterPanel.Controls.Remove(BottomPanel)
-        FooterPanel.Controls.Remove(GetPanel02)
-        FooterPanel.Controls.Remove(GetPanel1)
-        FooterPanel.Controls.Remove(GetFooterPanel)
-        ListPanel.Controls.Remove(ContentPanel)
-        ListPanel.Controls.Remove(DetailPanel)
-        ListPanel.Controls.Remove(GetOptionsPanel)
-        ChartPanel.Controls.Remove(SidePanel)
+        pnlDevGpAdmin.Controls.Remove(pnlLicense)
+        pnlDevGpAdmin.Controls.Remove(pnlSettings)
+        pnlDevGpToolC.Controls.Remove(pnlC1CsvMergeToCsv)
+        pnlDevGpToolC.Controls.Remove(pnlC2CsvConvertToExcel)
+        pnlDevGpToolC.Controls.Remove(pnlC3CsvSubtractTocsv)
+        pnlDevGpToolC.Controls.Remove(pnlC4CsvRemoveRowsCols)
+        pnlDevGpToolC.Controls.Remove(pnlC5CsvAnalysis)
+        pnlDevGpToolE.Controls.Remove(pnlE1ExcelConvertToCsv)
+        pnlDevGpToolE.Controls.Remove(pnlE2ExcelMergeToCsv)
+        pnlDevGpToolE.Controls.Remove(pnlE3ExcelAnalysis)
+        pnlDevGpToolF.Controls.Remove(pnlF1FileOperation)
         'Fill the body panel
-        MainSplitter.Panel2.Controls.Add(HeaderPanel)
-        MainSplitter.Panel2.Controls.Add(GetPanel01)
-        MainSplitter.Panel2.Controls.Add(DropPanel)
-        MainSplitter.Panel2.Controls.Add(BottomPanel)
-        MainSplitter.Panel2.Controls.Add(GetPanel02)
-        MainSplitter.Panel2.Controls.Add(GetPanel1)
-        MainSplitter.Panel2.Controls.Add(GetFooterPanel)
-        MainSplitter.Panel2.Controls.Add(ContentPanel)
-        MainSplitter.Panel2.Controls.Add(DetailPanel)
-        MainSplitter.Panel2.Controls.Add(GetOptionsPanel)
-        MainSplitter.Panel2.Controls.Add(SidePanel)
+        spcMain.Panel2.Controls.Add(pnlLicense)
+        spcMain.Panel2.Controls.Add(pnlSettings)
+        spcMain.Panel2.Controls.Add(pnlC1CsvMergeToCsv)
+        spcMain.Panel2.Controls.Add(pnlC2CsvConvertToExcel)
+        spcMain.Panel2.Controls.Add(pnlC3CsvSubtractTocsv)
+        spcMain.Panel2.Controls.Add(pnlC4CsvRemoveRowsCols)
+        spcMain.Panel2.Controls.Add(pnlC5CsvAnalysis)
+        spcMain.Panel2.Controls.Add(pnlE1ExcelConvertToCsv)
+        spcMain.Panel2.Controls.Add(pnlE2ExcelMergeToCsv)
+        spcMain.Panel2.Controls.Add(pnlE3ExcelAnalysis)
+        spcMain.Panel2.Controls.Add(pnlF1FileOperation)
 
     End Sub
 

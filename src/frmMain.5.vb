@@ -41,15 +41,15 @@ Partial Public Class frmMain
     ''' Text is capped at 255 characters, so a 300-character message shows its first 255.
     ''' </summary>
     Sub DoStatusText(ByVal szText As String)
-        If BottomStatusStrip.InvokeRequired Then
+        If stsMain.InvokeRequired Then
             Dim d As New ReportStatusHandler(AddressOf DoStatusText)
             Me.Invoke(d, New Object() {szText})
         Else
             SyncLock _syncRoot
                 If szText.Length >= 255 Then
-                    Me.ElapsedLabel.Text = szText.Substring(0, 255)
+                    Me.slbMain2.Text = szText.Substring(0, 255)
                 Else
-                    Me.ElapsedLabel.Text = szText
+                    Me.slbMain2.Text = szText
                 End If
             End SyncLock
         End If
@@ -66,7 +66,7 @@ Partial Public Class frmMain
     ''' itself on the UI thread through Invoke before it touches any control.
     ''' </summary>
     Sub DoE1LoadAllWorksheets(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
-        If CB_E1Sheetname.InvokeRequired Then
+        If lstE1AllSheets.InvokeRequired Then
             Dim d As New PopulateListHandler(AddressOf DoE1LoadAllWorksheets)
             Me.Invoke(d, New Object() {szExcelFilePath, alSheetname})
         Else
@@ -76,18 +76,18 @@ Partial Public Class frmMain
             ' 30-character name becomes 3 + 23 + 3 = 29 characters. Shorter names are shown whole,
             ' followed by " (*)".
             If Path.GetFileName(szExcelFilePath).Length >= iLen Then
-                CountLabel2.Text = "..." + Path.GetFileName(szExcelFilePath).Substring(0, iLen - 3) + "..."
+                lblE1AllSheets.Text = "..." + Path.GetFileName(szExcelFilePath).Substring(0, iLen - 3) + "..."
             Else
-                CountLabel2.Text = "..." + Path.GetFileName(szExcelFilePath) + " (*)"
+                lblE1AllSheets.Text = "..." + Path.GetFileName(szExcelFilePath) + " (*)"
             End If
-            CB_E1Sheetname.Items.Clear()
-            SelectedList.Items.Clear()
+            lstE1AllSheets.Items.Clear()
+            lstE1TargetCommonSheets.Items.Clear()
 
             For Each data As String In alSheetname
                 szSheetName = data
                 AppUtils.TrimQuotes(szSheetName)
-                If Not CB_E1Sheetname.Items.Contains(szSheetName) Then
-                    CB_E1Sheetname.Items.Add(szSheetName)
+                If Not lstE1AllSheets.Items.Contains(szSheetName) Then
+                    lstE1AllSheets.Items.Add(szSheetName)
                     ' The key is the name as shown in the list and the value is the entry as the
                     ' reader returned it. The Contains check above keeps duplicates out of the
                     ' list, and the dictionary was cleared before this call, so Add does not meet
@@ -105,24 +105,24 @@ Partial Public Class frmMain
     ''' Same steps as the first list, for the second file list and its own lookup.
     ''' </summary>
     Sub DoE2LoadAllWorksheets(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
-        If CompletedList.InvokeRequired Then
+        If lstE2AllSheets.InvokeRequired Then
             Dim d As New RefreshListHandler(AddressOf DoE2LoadAllWorksheets)
             Me.Invoke(d, New Object() {szExcelFilePath, alSheetname})
         Else
             Dim szSheetName As String = String.Empty
             Dim iLen As Integer = 26
             If Path.GetFileName(szExcelFilePath).Length >= iLen Then
-                txt_E2excelPath.Text = "..." + Path.GetFileName(szExcelFilePath).Substring(0, iLen - 3) + "..."
+                lblE2AllSheets.Text = "..." + Path.GetFileName(szExcelFilePath).Substring(0, iLen - 3) + "..."
             Else
-                txt_E2excelPath.Text = "..." + Path.GetFileName(szExcelFilePath) + " (*)"
+                lblE2AllSheets.Text = "..." + Path.GetFileName(szExcelFilePath) + " (*)"
             End If
-            CompletedList.Items.Clear()
-            PendingList.Items.Clear()
+            lstE2AllSheets.Items.Clear()
+            lstE2TargetCommonSheets.Items.Clear()
             For Each data As String In alSheetname
                 szSheetName = data
                 AppUtils.TrimQuotes(szSheetName)
-                If Not CompletedList.Items.Contains(szSheetName) Then
-                    CompletedList.Items.Add(szSheetName)
+                If Not lstE2AllSheets.Items.Contains(szSheetName) Then
+                    lstE2AllSheets.Items.Add(szSheetName)
                     _encodingNames.Add(szSheetName, data)
                 End If
             Next
@@ -139,25 +139,25 @@ Partial Public Class frmMain
     ''' Same steps as the first list, for the third file list and its PathLookup.
     ''' </summary>
     Sub DoE3LoadAllWorksheets(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
-        If GetTargetList.InvokeRequired Then
+        If lstE3AllSheets.InvokeRequired Then
             Dim d As New ReloadItemsHandler(AddressOf DoE3LoadAllWorksheets)
             Me.Invoke(d, New Object() {szExcelFilePath, alSheetname})
         Else
             Dim szSheetName As String = String.Empty
             Dim iLen As Integer = 26
             If Path.GetFileName(szExcelFilePath).Length >= iLen Then
-                GetPreviewLabel.Text = "..." + Path.GetFileName(szExcelFilePath).Substring(0, iLen - 3) + "..."
+                lblE3AllSheets.Text = "..." + Path.GetFileName(szExcelFilePath).Substring(0, iLen - 3) + "..."
             Else
-                GetPreviewLabel.Text = "..." + Path.GetFileName(szExcelFilePath) + " (*)"
+                lblE3AllSheets.Text = "..." + Path.GetFileName(szExcelFilePath) + " (*)"
             End If
-            GetTargetList.Items.Clear()
-            GetSourceList.Items.Clear()
+            lstE3AllSheets.Items.Clear()
+            lstE3TargetCommonSheets.Items.Clear()
 
             For Each data As String In alSheetname
                 szSheetName = data
                 AppUtils.TrimQuotes(szSheetName)
-                If Not GetTargetList.Items.Contains(szSheetName) Then
-                    GetTargetList.Items.Add(szSheetName)
+                If Not lstE3AllSheets.Items.Contains(szSheetName) Then
+                    lstE3AllSheets.Items.Add(szSheetName)
                     PathLookup.Add(szSheetName, data)
                 End If
             Next
@@ -175,19 +175,19 @@ Partial Public Class frmMain
     ''' the same lock as DoStatusText.
     ''' </summary>
     Sub DoStatusEncodingText(ByVal szEncoding As String)
-        If BottomStatusStrip.InvokeRequired Then
+        If stsMain.InvokeRequired Then
             Dim d As New ShowMessageHandler(AddressOf DoStatusEncodingText)
             Me.Invoke(d, New Object() {szEncoding})
         Else
             SyncLock _syncRoot
-                GetToolStripStatusLabel01.Text = szEncoding
+                slbEncoding.Text = szEncoding
             End SyncLock
         End If
     End Sub
 
     Delegate Sub AddColoredLineHandler(ByVal iThreadid As Integer, ByVal szData As String, ByVal TextColor As Color, ByVal bDisplayDateTime As Boolean, ByVal bDisplayCrLf As Boolean)
     Sub DoMainDisplay(ByVal iThreadid As Integer, ByVal szData As String, ByVal TextColor As Color, ByVal bDisplayDateTime As Boolean, ByVal bDisplayCrLf As Boolean)
-        If OutputTextBox.InvokeRequired Then
+        If txtConsoleDisplay.InvokeRequired Then
             Try
                 Dim d As New AddColoredLineHandler(AddressOf DoMainDisplay)
                 ' Invoke errors, such as when the form's handle no longer exists, are swallowed so
@@ -206,12 +206,12 @@ Partial Public Class frmMain
                 ' Once the log reaches 24000 characters, only its newer half is kept, so the box
                 ' never grows without bound. For example, 24001 characters gives a half of 12000,
                 ' the cut starts at 12001, and the last 12000 characters remain.
-                If OutputTextBox.TextLength >= 24000 Then
-                    iHalfPos = OutputTextBox.TextLength \ 2
-                    OutputTextBox.Text = OutputTextBox.Text.Substring(OutputTextBox.TextLength - iHalfPos, iHalfPos)
+                If txtConsoleDisplay.TextLength >= 24000 Then
+                    iHalfPos = txtConsoleDisplay.TextLength \ 2
+                    txtConsoleDisplay.Text = txtConsoleDisplay.Text.Substring(txtConsoleDisplay.TextLength - iHalfPos, iHalfPos)
                     ' Putting the caret back at the end after replacing Text lets ScrollToCaret
                     ' below show the newest line instead of the top.
-                    OutputTextBox.SelectionStart = OutputTextBox.TextLength
+                    txtConsoleDisplay.SelectionStart = txtConsoleDisplay.TextLength
                 End If
 
 
@@ -219,21 +219,21 @@ Partial Public Class frmMain
                     ' Timestamps use 24-hour time with milliseconds. One more space follows the
                     ' stamp's own trailing space, so two spaces separate it from the text.
                     szMsg = Now.ToString("[HH:mm:ss.fff] ")
-                    OutputTextBox.AppendText(szMsg)
+                    txtConsoleDisplay.AppendText(szMsg)
                     szMsg = szMsg & " "
-                    OutputTextBox.AppendText(" ")
+                    txtConsoleDisplay.AppendText(" ")
                 End If
 
                 szMsg = szMsg & szData
-                OutputTextBox.AppendText(szData)
+                txtConsoleDisplay.AppendText(szData)
 
                 If bDisplayCrLf Then
                     szMsg = szMsg & vbNewLine
-                    OutputTextBox.AppendText(vbNewLine)
+                    txtConsoleDisplay.AppendText(vbNewLine)
                 End If
 
 
-                OutputTextBox.ScrollToCaret()
+                txtConsoleDisplay.ScrollToCaret()
 
             Catch ex As Exception
             End Try
@@ -244,14 +244,14 @@ Partial Public Class frmMain
 
 #Region "Config"
     Private Sub AddSelectedSheet(ByVal sender As System.Object, ByVal e As EventArgs)
-        If CB_E1Sheetname.SelectedIndex >= 0 Then
+        If lstE1AllSheets.SelectedIndex >= 0 Then
             Dim szTextSelected As String = String.Empty
             ' The entry is added only if the checked list does not already contain it, so picking
             ' the same sheet twice has no effect.
-            szTextSelected = CB_E1Sheetname.Items(CB_E1Sheetname.SelectedIndex).ToString
-            If Not SelectedList.Items.Contains(szTextSelected) Then
+            szTextSelected = lstE1AllSheets.Items(lstE1AllSheets.SelectedIndex).ToString
+            If Not lstE1TargetCommonSheets.Items.Contains(szTextSelected) Then
 
-                SelectedList.Items.Add(szTextSelected)
+                lstE1TargetCommonSheets.Items.Add(szTextSelected)
 
             End If
         End If
@@ -259,68 +259,68 @@ Partial Public Class frmMain
 
     Private Sub RemoveSelectedSheet(ByVal sender As System.Object, ByVal e As EventArgs)
         ' Only the highlighted entry is removed. Check marks do not decide what gets removed.
-        If SelectedList.SelectedIndex >= 0 Then
-            SelectedList.Items.RemoveAt(SelectedList.SelectedIndex)
+        If lstE1TargetCommonSheets.SelectedIndex >= 0 Then
+            lstE1TargetCommonSheets.Items.RemoveAt(lstE1TargetCommonSheets.SelectedIndex)
         End If
     End Sub
     Private Sub ClearFileGrid(ByVal sender As System.Object, ByVal e As EventArgs)
         ' Auto-sizing is turned off before the rows are cleared, and the headers are rebuilt
         ' afterwards so they show a count of zero.
-        FileGrid.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        FileGrid.Rows.Clear()
-        GetFifthGridView.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        GetFifthGridView.Rows.Clear()
+        dgvE1Files.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        dgvE1Files.Rows.Clear()
+        dgvE1Folders.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        dgvE1Folders.Rows.Clear()
         UpdateFileCountHeader()
         UpdateFileGridHeader()
         ' Resetting to index 0 needs the combo to hold at least one item. Otherwise the assignment
         ' throws.
-        GetComboBox7.SelectedIndex = 0
-        CB_E1Sheetname.Items.Clear()
-        SelectedList.Items.Clear()
+        cboE1ConvertSheets.SelectedIndex = 0
+        lstE1AllSheets.Items.Clear()
+        lstE1TargetCommonSheets.Items.Clear()
     End Sub
 
     Private Sub ClearSecondFileGrid(ByVal sender As System.Object, ByVal e As EventArgs)
         ' Same clearing order as ClearFileGrid, for the second file list.
-        GetSecondGridView.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        GetSecondGridView.Rows.Clear()
-        GetFirstGridView.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        GetFirstGridView.Rows.Clear()
+        dgvE2Files.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        dgvE2Files.Rows.Clear()
+        dgvE2Folders.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        dgvE2Folders.Rows.Clear()
         UpdateFileCountHeaderSecond()
         UpdateSecondGridHeader()
-        GetComboBox8.SelectedIndex = 0
-        CompletedList.Items.Clear()
-        PendingList.Items.Clear()
+        cboE2MergeSheets.SelectedIndex = 0
+        lstE2AllSheets.Items.Clear()
+        lstE2TargetCommonSheets.Items.Clear()
     End Sub
 
     Private Sub RemoveSelectedFiles(ByVal sender As System.Object, ByVal e As EventArgs)
         Dim row As DataGridViewRow
         Dim t As Thread
-        If FileGrid.SelectedRows.Count > 0 Then
-            For Each row In FileGrid.SelectedRows
-                FileGrid.Rows.Remove(row)
+        If dgvE1Files.SelectedRows.Count > 0 Then
+            For Each row In dgvE1Files.SelectedRows
+                dgvE1Files.Rows.Remove(row)
             Next
             ' This checks what remains selected after removal. Column 0 auto-sizes only while some
             ' selection is left.
-            If FileGrid.SelectedRows.Count > 0 Then
-                FileGrid.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
+            If dgvE1Files.SelectedRows.Count > 0 Then
+                dgvE1Files.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
             Else
-                FileGrid.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
+                dgvE1Files.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
             End If
         End If
         UpdateFileCountHeader()
-        If FileGrid.Rows.Count > 0 Then
+        If dgvE1Files.Rows.Count > 0 Then
             ' Sheet names for the first remaining file are re-read on a background thread so the
             ' form stays responsive. IsBackground keeps this thread from holding the process open
             ' on exit.
             t = New Thread(AddressOf LoadSheetsForFile1)
             t.IsBackground = True
-            t.Start(FileGrid.Rows(0).Cells(0).Value)
+            t.Start(dgvE1Files.Rows(0).Cells(0).Value)
         Else
             ' With no files left, the label is reset and both sheet lists are emptied, because no
             ' file remains to describe.
-            CountLabel2.Text = StringLookup.GetString2(-871706103)
-            CB_E1Sheetname.Items.Clear()
-            SelectedList.Items.Clear()
+            lblE1AllSheets.Text = StringLookup.GetString2(-871706103)
+            lstE1AllSheets.Items.Clear()
+            lstE1TargetCommonSheets.Items.Clear()
         End If
     End Sub
 
@@ -335,7 +335,7 @@ Partial Public Class frmMain
     Private Sub LoadSheetsForFile1(ByVal oExcelFilePath As Object)
         Dim alSheetname As New ArrayList
         DoMainDisplay(0, StringLookup.GetString2(-871726729) & Path.GetFileName(CStr(oExcelFilePath)) & StringLookup.GetString2(-871726795), Color.Black, True, True)
-        Dim result As AppUtils.ResultCode = AppUtils.ExcelReader.ReadSheetNames(CStr(oExcelFilePath), alSheetname)
+        Dim result As AppUtils.ResultCode = AppUtils._appOptions.GetTableNames(CStr(oExcelFilePath), alSheetname)
         ' The lookup is reset before the UI fill, which adds entries to it, so names from the
         ' previously loaded file never remain. The reset happens even when the read fails or is
         ' cancelled.
@@ -360,7 +360,7 @@ Partial Public Class frmMain
     Private Sub LoadSheetsForFile2(ByVal oExcelFilePath As Object)
         Dim alSheetname As New ArrayList
         DoMainDisplay(0, StringLookup.GetString2(-871726729) & Path.GetFileName(CStr(oExcelFilePath)) & StringLookup.GetString2(-871726795), Color.Black, True, True)
-        Dim result As AppUtils.ResultCode = AppUtils.ExcelReader.ReadSheetNames(CStr(oExcelFilePath), alSheetname)
+        Dim result As AppUtils.ResultCode = AppUtils._appOptions.GetTableNames(CStr(oExcelFilePath), alSheetname)
         ' Same reset rule as the first loader, applied to the second list's lookup.
         If _encodingNames Is Nothing Then
             _encodingNames = New Dictionary(Of String, String)
@@ -381,7 +381,7 @@ Partial Public Class frmMain
     Private Sub LoadSheetsForFile3(ByVal oExcelFilePath As Object)
         Dim alSheetname As New ArrayList
         DoMainDisplay(0, StringLookup.GetString2(-871726729) & Path.GetFileName(CStr(oExcelFilePath)) & StringLookup.GetString2(-871726795), Color.Black, True, True)
-        Dim result As AppUtils.ResultCode = AppUtils.ExcelReader.ReadSheetNames(CStr(oExcelFilePath), alSheetname)
+        Dim result As AppUtils.ResultCode = AppUtils._appOptions.GetTableNames(CStr(oExcelFilePath), alSheetname)
         ' Same reset rule as the first loader, applied to PathLookup.
         If PathLookup Is Nothing Then
             PathLookup = New Dictionary(Of String, String)
@@ -413,21 +413,21 @@ Partial Public Class frmMain
             For Each szFile In szFiles
                 If szFile <> String.Empty Then
                     bFound = False
-                    For Each row In GetDataGridView2.Rows
+                    For Each row In dgvC3Files.Rows
                         If row.Cells(0).Value = szFile Then
                             bFound = True
                             Exit For
                         End If
                     Next
                     If Not bFound Then
-                        GetDataGridView2.Rows.Add(szFile)
+                        dgvC3Files.Rows.Add(szFile)
                     End If
                 End If
             Next
             ' The folder comes from szFiles(0) even when that path was a duplicate and therefore
             ' not added.
             AppUtils._workFolder = Path.GetDirectoryName(szFiles(0))
-            GetDataGridView2.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            dgvC3Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             UpdateSheetCountHeaderWithModeThird()
         Catch ex As Exception
         End Try
@@ -442,74 +442,74 @@ Partial Public Class frmMain
     ''' count followed by the matching text.
     ''' </summary>
     Private Sub UpdateFileGridHeader()
-        If GetFifthGridView.Rows.Count <= 1 Then
-            GetFifthGridView.Columns(0).HeaderText = GetFifthGridView.Rows.Count & StringLookup.GetString2(-871726766)
+        If dgvE1Folders.Rows.Count <= 1 Then
+            dgvE1Folders.Columns(0).HeaderText = dgvE1Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
-            GetFifthGridView.Columns(0).HeaderText = GetFifthGridView.Rows.Count & StringLookup.GetString2(-871726752)
+            dgvE1Folders.Columns(0).HeaderText = dgvE1Folders.Rows.Count & StringLookup.GetString2(-871726752)
         End If
     End Sub
 
     Private Sub UpdateSecondGridHeader()
-        If GetFirstGridView.Rows.Count <= 1 Then
-            GetFirstGridView.Columns(0).HeaderText = GetFirstGridView.Rows.Count & StringLookup.GetString2(-871726766)
+        If dgvE2Folders.Rows.Count <= 1 Then
+            dgvE2Folders.Columns(0).HeaderText = dgvE2Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
-            GetFirstGridView.Columns(0).HeaderText = GetFirstGridView.Rows.Count & StringLookup.GetString2(-871726752)
+            dgvE2Folders.Columns(0).HeaderText = dgvE2Folders.Rows.Count & StringLookup.GetString2(-871726752)
         End If
     End Sub
 
     Private Sub UpdateThirdGridHeader()
-        If SheetGridView.Rows.Count <= 1 Then
-            SheetGridView.Columns(0).HeaderText = SheetGridView.Rows.Count & StringLookup.GetString2(-871726766)
+        If dgvE3Folders.Rows.Count <= 1 Then
+            dgvE3Folders.Columns(0).HeaderText = dgvE3Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
-            SheetGridView.Columns(0).HeaderText = SheetGridView.Rows.Count & StringLookup.GetString2(-871726752)
+            dgvE3Folders.Columns(0).HeaderText = dgvE3Folders.Rows.Count & StringLookup.GetString2(-871726752)
         End If
     End Sub
 
     Private Sub UpdateFourthGridHeader()
-        If GetThirdGridView.Rows.Count <= 1 Then
-            GetThirdGridView.Columns(0).HeaderText = GetThirdGridView.Rows.Count & StringLookup.GetString2(-871726766)
+        If dgvC1Folders.Rows.Count <= 1 Then
+            dgvC1Folders.Columns(0).HeaderText = dgvC1Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
-            GetThirdGridView.Columns(0).HeaderText = GetThirdGridView.Rows.Count & StringLookup.GetString2(-871726752)
+            dgvC1Folders.Columns(0).HeaderText = dgvC1Folders.Rows.Count & StringLookup.GetString2(-871726752)
         End If
     End Sub
 
     Private Sub UpdateFifthGridHeader()
-        If ResultsGrid.Rows.Count <= 1 Then
-            ResultsGrid.Columns(0).HeaderText = ResultsGrid.Rows.Count & StringLookup.GetString2(-871726766)
+        If dgvF1Folders.Rows.Count <= 1 Then
+            dgvF1Folders.Columns(0).HeaderText = dgvF1Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
-            ResultsGrid.Columns(0).HeaderText = ResultsGrid.Rows.Count & StringLookup.GetString2(-871726752)
+            dgvF1Folders.Columns(0).HeaderText = dgvF1Folders.Rows.Count & StringLookup.GetString2(-871726752)
         End If
     End Sub
 
     Private Sub UpdateSixthGridHeader()
-        If GetSixthGridView.Rows.Count <= 1 Then
-            GetSixthGridView.Columns(0).HeaderText = GetSixthGridView.Rows.Count & StringLookup.GetString2(-871726766)
+        If dgvC2Folders.Rows.Count <= 1 Then
+            dgvC2Folders.Columns(0).HeaderText = dgvC2Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
-            GetSixthGridView.Columns(0).HeaderText = GetSixthGridView.Rows.Count & StringLookup.GetString2(-871726752)
+            dgvC2Folders.Columns(0).HeaderText = dgvC2Folders.Rows.Count & StringLookup.GetString2(-871726752)
         End If
     End Sub
 
     Private Sub UpdateSeventhGridHeader()
-        If GetDataGridView1.Rows.Count <= 1 Then
-            GetDataGridView1.Columns(0).HeaderText = GetDataGridView1.Rows.Count & StringLookup.GetString2(-871726766)
+        If dgvC3Folders.Rows.Count <= 1 Then
+            dgvC3Folders.Columns(0).HeaderText = dgvC3Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
-            GetDataGridView1.Columns(0).HeaderText = GetDataGridView1.Rows.Count & StringLookup.GetString2(-871726752)
+            dgvC3Folders.Columns(0).HeaderText = dgvC3Folders.Rows.Count & StringLookup.GetString2(-871726752)
         End If
     End Sub
 
     Private Sub UpdateEighthGridHeader()
-        If GetDataGridView3.Rows.Count <= 1 Then
-            GetDataGridView3.Columns(0).HeaderText = GetDataGridView3.Rows.Count & StringLookup.GetString2(-871726766)
+        If dgvC4Folders.Rows.Count <= 1 Then
+            dgvC4Folders.Columns(0).HeaderText = dgvC4Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
-            GetDataGridView3.Columns(0).HeaderText = GetDataGridView3.Rows.Count & StringLookup.GetString2(-871726752)
+            dgvC4Folders.Columns(0).HeaderText = dgvC4Folders.Rows.Count & StringLookup.GetString2(-871726752)
         End If
     End Sub
 
     Private Sub UpdateNinthGridHeader()
-        If ItemsGrid.Rows.Count <= 1 Then
-            ItemsGrid.Columns(0).HeaderText = ItemsGrid.Rows.Count & StringLookup.GetString2(-871726766)
+        If dgvC5Folders.Rows.Count <= 1 Then
+            dgvC5Folders.Columns(0).HeaderText = dgvC5Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
-            ItemsGrid.Columns(0).HeaderText = ItemsGrid.Rows.Count & StringLookup.GetString2(-871726752)
+            dgvC5Folders.Columns(0).HeaderText = dgvC5Folders.Rows.Count & StringLookup.GetString2(-871726752)
         End If
     End Sub
 
@@ -517,26 +517,26 @@ Partial Public Class frmMain
     ''' Same singular and plural rule, using the file-count suffixes.
     ''' </summary>
     Private Sub UpdateFileCountHeader()
-        If FileGrid.Rows.Count <= 1 Then
-            FileGrid.Columns(0).HeaderText = FileGrid.Rows.Count & StringLookup.GetString2(-871726704)
+        If dgvE1Files.Rows.Count <= 1 Then
+            dgvE1Files.Columns(0).HeaderText = dgvE1Files.Rows.Count & StringLookup.GetString2(-871726704)
         Else
-            FileGrid.Columns(0).HeaderText = FileGrid.Rows.Count & StringLookup.GetString2(-871726686)
+            dgvE1Files.Columns(0).HeaderText = dgvE1Files.Rows.Count & StringLookup.GetString2(-871726686)
         End If
     End Sub
 
     Private Sub UpdateFileCountHeaderSecond()
-        If GetSecondGridView.Rows.Count <= 1 Then
-            GetSecondGridView.Columns(0).HeaderText = GetSecondGridView.Rows.Count & StringLookup.GetString2(-871726704)
+        If dgvE2Files.Rows.Count <= 1 Then
+            dgvE2Files.Columns(0).HeaderText = dgvE2Files.Rows.Count & StringLookup.GetString2(-871726704)
         Else
-            GetSecondGridView.Columns(0).HeaderText = GetSecondGridView.Rows.Count & StringLookup.GetString2(-871726686)
+            dgvE2Files.Columns(0).HeaderText = dgvE2Files.Rows.Count & StringLookup.GetString2(-871726686)
         End If
     End Sub
 
     Private Sub UpdateFileCountHeaderThird()
-        If GetRowsGrid.Rows.Count <= 1 Then
-            GetRowsGrid.Columns(0).HeaderText = GetRowsGrid.Rows.Count & StringLookup.GetString2(-871726704)
+        If dgvE3Files.Rows.Count <= 1 Then
+            dgvE3Files.Columns(0).HeaderText = dgvE3Files.Rows.Count & StringLookup.GetString2(-871726704)
         Else
-            GetRowsGrid.Columns(0).HeaderText = GetRowsGrid.Rows.Count & StringLookup.GetString2(-871726686)
+            dgvE3Files.Columns(0).HeaderText = dgvE3Files.Rows.Count & StringLookup.GetString2(-871726686)
         End If
     End Sub
 
@@ -544,10 +544,10 @@ Partial Public Class frmMain
     ''' Same rule, using the sheet-count suffixes.
     ''' </summary>
     Private Sub UpdateSheetCountHeader()
-        If ArchiveGrid.Rows.Count <= 1 Then
-            ArchiveGrid.Columns(0).HeaderText = ArchiveGrid.Rows.Count & StringLookup.GetString2(-871726659)
+        If dgvF1Files.Rows.Count <= 1 Then
+            dgvF1Files.Columns(0).HeaderText = dgvF1Files.Rows.Count & StringLookup.GetString2(-871726659)
         Else
-            ArchiveGrid.Columns(0).HeaderText = ArchiveGrid.Rows.Count & StringLookup.GetString2(-871726527)
+            dgvF1Files.Columns(0).HeaderText = dgvF1Files.Rows.Count & StringLookup.GetString2(-871726527)
         End If
     End Sub
 
@@ -558,69 +558,69 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub UpdateSheetCountHeaderWithMode()
         Dim szMode As String = StringLookup.GetString2(-871726506)
-        If GetSixthComboBox.SelectedIndex = 0 Then
+        If cboC1TargetFileType.SelectedIndex = 0 Then
             szMode = StringLookup.GetString2(-871726506)
         Else
             szMode = StringLookup.GetString2(-871726504)
         End If
         ' The header is made from the count, a separator, the mode text and then the singular or
         ' plural sheet suffix.
-        If GetFourthGridView.Rows.Count <= 1 Then
-            GetFourthGridView.Columns(0).HeaderText = GetFourthGridView.Rows.Count & StringLookup.GetString2(-871699583) & szMode & StringLookup.GetString2(-871726659)
+        If dgvC1Files.Rows.Count <= 1 Then
+            dgvC1Files.Columns(0).HeaderText = dgvC1Files.Rows.Count & StringLookup.GetString2(-871699583) & szMode & StringLookup.GetString2(-871726659)
         Else
-            GetFourthGridView.Columns(0).HeaderText = GetFourthGridView.Rows.Count & StringLookup.GetString2(-871699583) & szMode & StringLookup.GetString2(-871726527)
+            dgvC1Files.Columns(0).HeaderText = dgvC1Files.Rows.Count & StringLookup.GetString2(-871699583) & szMode & StringLookup.GetString2(-871726527)
         End If
     End Sub
 
     ''' <summary>
-    ''' Same as UpdateSheetCountHeaderWithMode, driven by ModeComboBox for GetDataGrid01.
+    ''' Same as UpdateSheetCountHeaderWithMode, driven by cboC1Header for dgvC2Files.
     ''' </summary>
     Private Sub UpdateSheetCountHeaderWithModeSecond()
         Dim szMode As String = StringLookup.GetString2(-871726506)
-        If ModeComboBox.SelectedIndex = 0 Then
+        If cboC1Header.SelectedIndex = 0 Then
             szMode = StringLookup.GetString2(-871726506)
         Else
             szMode = StringLookup.GetString2(-871726504)
         End If
-        If GetDataGrid01.Rows.Count <= 1 Then
-            GetDataGrid01.Columns(0).HeaderText = GetDataGrid01.Rows.Count & StringLookup.GetString2(-871699583) & szMode & StringLookup.GetString2(-871726659)
+        If dgvC2Files.Rows.Count <= 1 Then
+            dgvC2Files.Columns(0).HeaderText = dgvC2Files.Rows.Count & StringLookup.GetString2(-871699583) & szMode & StringLookup.GetString2(-871726659)
         Else
-            GetDataGrid01.Columns(0).HeaderText = GetDataGrid01.Rows.Count & StringLookup.GetString2(-871699583) & szMode & StringLookup.GetString2(-871726527)
+            dgvC2Files.Columns(0).HeaderText = dgvC2Files.Rows.Count & StringLookup.GetString2(-871699583) & szMode & StringLookup.GetString2(-871726527)
         End If
     End Sub
 
     ''' <summary>
-    ''' Same as UpdateSheetCountHeaderWithMode, driven by GetComboBox1 for GetDataGridView2, and
+    ''' Same as UpdateSheetCountHeaderWithMode, driven by cboC3TargetFileType for dgvC3Files, and
     ''' refreshed after paths are added.
     ''' </summary>
     Private Sub UpdateSheetCountHeaderWithModeThird()
         Dim szMode As String = StringLookup.GetString2(-871726506)
-        If GetComboBox1.SelectedIndex = 0 Then
+        If cboC3TargetFileType.SelectedIndex = 0 Then
             szMode = StringLookup.GetString2(-871726506)
         Else
             szMode = StringLookup.GetString2(-871726504)
         End If
-        If GetDataGridView2.Rows.Count <= 1 Then
-            GetDataGridView2.Columns(0).HeaderText = GetDataGridView2.Rows.Count & StringLookup.GetString2(-871699583) & szMode & StringLookup.GetString2(-871726659)
+        If dgvC3Files.Rows.Count <= 1 Then
+            dgvC3Files.Columns(0).HeaderText = dgvC3Files.Rows.Count & StringLookup.GetString2(-871699583) & szMode & StringLookup.GetString2(-871726659)
         Else
-            GetDataGridView2.Columns(0).HeaderText = GetDataGridView2.Rows.Count & StringLookup.GetString2(-871699583) & szMode & StringLookup.GetString2(-871726527)
+            dgvC3Files.Columns(0).HeaderText = dgvC3Files.Rows.Count & StringLookup.GetString2(-871699583) & szMode & StringLookup.GetString2(-871726527)
         End If
     End Sub
 
     ''' <summary>
-    ''' Same as UpdateSheetCountHeaderWithMode, driven by GetComboBox9 for ItemGrid.
+    ''' Same as UpdateSheetCountHeaderWithMode, driven by cboC4TargetFileType for dgvC4Files.
     ''' </summary>
     Private Sub UpdateSheetCountHeaderWithModeFourth()
         Dim szMode As String = StringLookup.GetString2(-871726506)
-        If GetComboBox9.SelectedIndex = 0 Then
+        If cboC4TargetFileType.SelectedIndex = 0 Then
             szMode = StringLookup.GetString2(-871726506)
         Else
             szMode = StringLookup.GetString2(-871726504)
         End If
-        If ItemGrid.Rows.Count <= 1 Then
-            ItemGrid.Columns(0).HeaderText = ItemGrid.Rows.Count & StringLookup.GetString2(-871699583) & szMode & StringLookup.GetString2(-871726659)
+        If dgvC4Files.Rows.Count <= 1 Then
+            dgvC4Files.Columns(0).HeaderText = dgvC4Files.Rows.Count & StringLookup.GetString2(-871699583) & szMode & StringLookup.GetString2(-871726659)
         Else
-            ItemGrid.Columns(0).HeaderText = ItemGrid.Rows.Count & StringLookup.GetString2(-871699583) & szMode & StringLookup.GetString2(-871726527)
+            dgvC4Files.Columns(0).HeaderText = dgvC4Files.Rows.Count & StringLookup.GetString2(-871699583) & szMode & StringLookup.GetString2(-871726527)
         End If
     End Sub
 

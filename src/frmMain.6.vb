@@ -8,28 +8,28 @@ Partial Public Class frmMain
     Private Sub OnBrowseSourceFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         'Browse for folder to import files from
         If IO.Directory.Exists(AppUtils._workFolder) Then
-            FolderDialog.SelectedPath = AppUtils._workFolder
+            fbdMain.SelectedPath = AppUtils._workFolder
         Else
-            FolderDialog.SelectedPath = Application.StartupPath
+            fbdMain.SelectedPath = Application.StartupPath
         End If
-        FolderDialog.Description = StringLookup.GetString2(-871723976)
+        fbdMain.Description = StringLookup.GetString2(-871723976)
         ' Only existing folders can be picked, because an import from a new, empty folder would
         ' find no files.
-        FolderDialog.ShowNewFolderButton = False
+        fbdMain.ShowNewFolderButton = False
         ' ShowDialog blocks until the user closes the dialog. The result and the path are checked
         ' again before importing, because the folder may have been removed meanwhile.
-        Dim ReturnBrowseDlg As DialogResult = FolderDialog.ShowDialog()
+        Dim ReturnBrowseDlg As DialogResult = fbdMain.ShowDialog()
 
         'Check if OK to proceed with importing files
-        If ReturnBrowseDlg = Windows.Forms.DialogResult.OK AndAlso IO.Directory.Exists(FolderDialog.SelectedPath) Then
+        If ReturnBrowseDlg = Windows.Forms.DialogResult.OK AndAlso IO.Directory.Exists(fbdMain.SelectedPath) Then
 
             'Import files
-            AddSourceFolder(FolderDialog.SelectedPath, GetCheckBox1.Checked)
+            AddSourceFolder(fbdMain.SelectedPath, chkE1SubFolders.Checked)
         End If
     End Sub
     Private Sub AddSourceFolder(ByVal folderPath As String, ByVal incSub As Boolean)
         Dim FileIsDup As Boolean
-        Dim dgv As DataGridView = GetFifthGridView
+        Dim dgv As DataGridView = dgvE1Folders
         Dim file As DataGridViewRow
 
         'Check if path is duplicated
@@ -79,7 +79,7 @@ Partial Public Class frmMain
             ' case-insensitive. For example, "notes.v2.TXT" gives ".txt".
             ext = Path.GetExtension(strFile).ToLower
             'only add selected files
-            Select Case GetFirstComboBox.SelectedIndex
+            Select Case cboE1ExcelFileType.SelectedIndex
                 Case 0
                     If ext = StringLookup.GetString2(-871696875) _
                       Or ext = StringLookup.GetString2(-871696947) Then
@@ -125,26 +125,26 @@ Partial Public Class frmMain
     Private Sub OnBrowseTargetFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         'Browse for folder to import files from
         If IO.Directory.Exists(AppUtils._workFolder) Then
-            FolderDialog.SelectedPath = AppUtils._workFolder
+            fbdMain.SelectedPath = AppUtils._workFolder
         Else
-            FolderDialog.SelectedPath = Application.StartupPath
+            fbdMain.SelectedPath = Application.StartupPath
         End If
-        FolderDialog.Description = StringLookup.GetString2(-871723976)
-        FolderDialog.ShowNewFolderButton = False
-        Dim ReturnBrowseDlg As DialogResult = FolderDialog.ShowDialog()
+        fbdMain.Description = StringLookup.GetString2(-871723976)
+        fbdMain.ShowNewFolderButton = False
+        Dim ReturnBrowseDlg As DialogResult = fbdMain.ShowDialog()
 
         'Check if OK to proceed with importing files
-        If ReturnBrowseDlg = Windows.Forms.DialogResult.OK AndAlso IO.Directory.Exists(FolderDialog.SelectedPath) Then
+        If ReturnBrowseDlg = Windows.Forms.DialogResult.OK AndAlso IO.Directory.Exists(fbdMain.SelectedPath) Then
 
             'Import files
-            AddTargetFolder(FolderDialog.SelectedPath, GetCheckBox2.Checked)
+            AddTargetFolder(fbdMain.SelectedPath, chkE2SubFolders.Checked)
         End If
     End Sub
     Private Sub AddTargetFolder(ByVal folderPath As String, ByVal incSub As Boolean)
         Dim FileIsDup As Boolean
-        ' Target folders are listed in GetFirstGridView, and their files go through
-        ' CollectFilteredCatalogFiles, which GetSecondComboBox controls.
-        Dim dgv As DataGridView = GetFirstGridView
+        ' Target folders are listed in dgvE2Folders, and their files go through
+        ' CollectFilteredCatalogFiles, which cboE2ExcelFileType controls.
+        Dim dgv As DataGridView = dgvE2Folders
         Dim file As DataGridViewRow
 
         'Check if path is duplicated
@@ -180,12 +180,12 @@ Partial Public Class frmMain
         AppUtils._workFolder = folderPath
     End Sub
     ''' <summary>
-    ''' Same steps as AddSourceFolder, applied to CatalogGrid, with the files handed to
+    ''' Same steps as AddSourceFolder, applied to dgvE3Folders, with the files handed to
     ''' AddFilesAndStartChecker.
     ''' </summary>
     Private Sub AddCatalogFolder(ByVal folderPath As String, ByVal incSub As Boolean)
         Dim FileIsDup As Boolean
-        Dim dgv As DataGridView = CatalogGrid
+        Dim dgv As DataGridView = dgvE3Folders
         Dim file As DataGridViewRow
 
         'Check if path is duplicated
@@ -208,7 +208,7 @@ Partial Public Class frmMain
 
         'Loop through sub-folders and import files
         Dim FoundFiles As New ArrayList
-        ' The filter for this grid is read from GetSourceComboBox, not from a combobox of its own.
+        ' The filter for this grid is read from cboE3ExcelFileType, not from a combobox of its own.
         CollectFilteredAlternateFiles(folderPath, incSub, FoundFiles)
         If FoundFiles.Count > 0 Then
             AddFilesAndStartChecker(FoundFiles.ToArray(GetType(String)))
@@ -221,12 +221,12 @@ Partial Public Class frmMain
         AppUtils._workFolder = folderPath
     End Sub
     ''' <summary>
-    ''' Same steps as AddSourceFolder, applied to ResultsGrid, with the files handed to
+    ''' Same steps as AddSourceFolder, applied to dgvF1Folders, with the files handed to
     ''' AddFilesAndRefresh.
     ''' </summary>
     Private Sub AddAlternateFolder(ByVal folderPath As String, ByVal incSub As Boolean)
         Dim FileIsDup As Boolean
-        Dim dgv As DataGridView = ResultsGrid
+        Dim dgv As DataGridView = dgvF1Folders
         Dim file As DataGridViewRow
 
         'Check if path is duplicated
@@ -266,7 +266,7 @@ Partial Public Class frmMain
         For Each strFile As String In Directory.GetFiles(folderPath)
             ext = Path.GetExtension(strFile).ToLower
             'only add selected files
-            Select Case GetSecondComboBox.SelectedIndex
+            Select Case cboE2ExcelFileType.SelectedIndex
                 Case 0
                     If ext = StringLookup.GetString2(-871696875) _
                       Or ext = StringLookup.GetString2(-871696947) Then
@@ -294,7 +294,7 @@ Partial Public Class frmMain
         For Each strFile As String In Directory.GetFiles(folderPath)
             ext = Path.GetExtension(strFile).ToLower
             'only add selected files
-            Select Case GetSourceComboBox.SelectedIndex
+            Select Case cboE3ExcelFileType.SelectedIndex
                 Case 0
                     If ext = StringLookup.GetString2(-871696875) _
                       Or ext = StringLookup.GetString2(-871696947) Then
@@ -321,32 +321,32 @@ Partial Public Class frmMain
     Private Sub OnBrowseFilterFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         'Browse for folder to import files from
         If IO.Directory.Exists(AppUtils._workFolder) Then
-            FolderDialog.SelectedPath = AppUtils._workFolder
+            fbdMain.SelectedPath = AppUtils._workFolder
         Else
-            FolderDialog.SelectedPath = Application.StartupPath
+            fbdMain.SelectedPath = Application.StartupPath
         End If
-        ' GetSixthComboBox also chooses the extension in CollectExtensionFiles, so the dialog text
+        ' cboC1TargetFileType also chooses the extension in CollectExtensionFiles, so the dialog text
         ' and the file filter follow the same selection.
-        If GetSixthComboBox.SelectedIndex = 0 Then : FolderDialog.Description = StringLookup.GetString2(-871723800)
-        Else : FolderDialog.Description = StringLookup.GetString2(-871723874)
+        If cboC1TargetFileType.SelectedIndex = 0 Then : fbdMain.Description = StringLookup.GetString2(-871723800)
+        Else : fbdMain.Description = StringLookup.GetString2(-871723874)
         End If
-        FolderDialog.ShowNewFolderButton = False
-        Dim ReturnBrowseDlg As DialogResult = FolderDialog.ShowDialog()
+        fbdMain.ShowNewFolderButton = False
+        Dim ReturnBrowseDlg As DialogResult = fbdMain.ShowDialog()
 
         'Check if OK to proceed with importing files
-        If ReturnBrowseDlg = Windows.Forms.DialogResult.OK AndAlso IO.Directory.Exists(FolderDialog.SelectedPath) Then
+        If ReturnBrowseDlg = Windows.Forms.DialogResult.OK AndAlso IO.Directory.Exists(fbdMain.SelectedPath) Then
 
             'IMPORT files
-            AddFilteredFolder(FolderDialog.SelectedPath, GetCheckBox3.Checked)
+            AddFilteredFolder(fbdMain.SelectedPath, chkC1SubFolders.Checked)
         End If
     End Sub
     ''' <summary>
-    ''' Lists the folder in GetThirdGridView and collects files whose extension matches the
-    ''' GetSixthComboBox choice.
+    ''' Lists the folder in dgvC1Folders and collects files whose extension matches the
+    ''' cboC1TargetFileType choice.
     ''' </summary>
     Private Sub AddFilteredFolder(ByVal folderPath As String, ByVal incSub As Boolean)
         Dim FileIsDup As Boolean
-        Dim dgv As DataGridView = GetThirdGridView
+        Dim dgv As DataGridView = dgvC1Folders
         Dim file As DataGridViewRow
 
         'Check if path is duplicated
@@ -385,7 +385,7 @@ Partial Public Class frmMain
         For Each strFile As String In Directory.GetFiles(folderPath)
             ext = Path.GetExtension(strFile).ToLower
             'only add selected files
-            Select Case GetSixthComboBox.SelectedIndex
+            Select Case cboC1TargetFileType.SelectedIndex
                 ' Only two choices exist here. Any other index adds no files.
                 Case 0
                     If ext = StringLookup.GetString2(-871726780) Then
@@ -408,31 +408,31 @@ Partial Public Class frmMain
     Private Sub OnBrowseTypedFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         'Browse for folder to import files from
         If IO.Directory.Exists(AppUtils._workFolder) Then
-            FolderDialog.SelectedPath = AppUtils._workFolder
+            fbdMain.SelectedPath = AppUtils._workFolder
         Else
-            FolderDialog.SelectedPath = Application.StartupPath
+            fbdMain.SelectedPath = Application.StartupPath
         End If
-        ' TypeComboBox both sets this text and picks the extension in CollectTypedFiles.
-        If TypeComboBox.SelectedIndex = 0 Then : FolderDialog.Description = StringLookup.GetString2(-871723800)
-        Else : FolderDialog.Description = StringLookup.GetString2(-871723874)
+        ' cboC2TargetFileType both sets this text and picks the extension in CollectTypedFiles.
+        If cboC2TargetFileType.SelectedIndex = 0 Then : fbdMain.Description = StringLookup.GetString2(-871723800)
+        Else : fbdMain.Description = StringLookup.GetString2(-871723874)
         End If
-        FolderDialog.ShowNewFolderButton = False
-        Dim ReturnBrowseDlg As DialogResult = FolderDialog.ShowDialog()
+        fbdMain.ShowNewFolderButton = False
+        Dim ReturnBrowseDlg As DialogResult = fbdMain.ShowDialog()
 
         'Check if OK to proceed with importing files
-        If ReturnBrowseDlg = Windows.Forms.DialogResult.OK AndAlso IO.Directory.Exists(FolderDialog.SelectedPath) Then
+        If ReturnBrowseDlg = Windows.Forms.DialogResult.OK AndAlso IO.Directory.Exists(fbdMain.SelectedPath) Then
 
             'IMPORT files
-            AddTypedFolder(FolderDialog.SelectedPath, GetCheckBox4.Checked)
+            AddTypedFolder(fbdMain.SelectedPath, chkC2SubFolders.Checked)
         End If
     End Sub
     ''' <summary>
-    ''' Lists the folder in GetSixthGridView and collects files whose extension matches the
-    ''' TypeComboBox choice.
+    ''' Lists the folder in dgvC2Folders and collects files whose extension matches the
+    ''' cboC2TargetFileType choice.
     ''' </summary>
     Private Sub AddTypedFolder(ByVal folderPath As String, ByVal incSub As Boolean)
         Dim FileIsDup As Boolean
-        Dim dgv As DataGridView = GetSixthGridView
+        Dim dgv As DataGridView = dgvC2Folders
         Dim file As DataGridViewRow
 
         'Check if path is duplicated
@@ -471,7 +471,7 @@ Partial Public Class frmMain
         For Each strFile As String In Directory.GetFiles(folderPath)
             ext = Path.GetExtension(strFile).ToLower
             'only add selected files
-            Select Case TypeComboBox.SelectedIndex
+            Select Case cboC2TargetFileType.SelectedIndex
                 Case 0
                     If ext = StringLookup.GetString2(-871726780) Then
                         FoundFiles.Add(strFile)
@@ -491,19 +491,19 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Removes the selected folder rows and the FileGrid file rows that came from them. All paths
+    ''' Removes the selected folder rows and the dgvE1Files file rows that came from them. All paths
     ''' are compared in lower case, so a difference in letter case alone still matches.
     ''' </summary>
     Private Sub RemoveSelectedFolders(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If GetFifthGridView.SelectedRows.Count > 0 Then
+        If dgvE1Folders.SelectedRows.Count > 0 Then
             Dim ChkFile, SubFile As String
             Dim ChkFiles As New ArrayList
-            For Each row As DataGridViewRow In GetFifthGridView.SelectedRows
+            For Each row As DataGridViewRow In dgvE1Folders.SelectedRows
                 ChkFile = row.Cells(0).Value.ToString.ToLower
                 'Check if rows with folder are being removed
-                If GetCheckBox1.Checked = True Then
+                If chkE1SubFolders.Checked = True Then
                     'mark any sub-files for removal
-                    For Each SubRow As DataGridViewRow In FileGrid.Rows
+                    For Each SubRow As DataGridViewRow In dgvE1Files.Rows
                         SubFile = SubRow.Cells(0).Value.ToString.ToLower
                         If Path.GetDirectoryName(SubFile).StartsWith(ChkFile) Then
                             ChkFiles.Add(SubFile)
@@ -511,7 +511,7 @@ Partial Public Class frmMain
                     Next
                 Else
                     'mark any sub-files for removal
-                    For Each SubRow As DataGridViewRow In FileGrid.Rows
+                    For Each SubRow As DataGridViewRow In dgvE1Files.Rows
                         SubFile = SubRow.Cells(0).Value.ToString.ToLower
                         ' With the checkbox unchecked, only files sitting directly in the folder
                         ' are removed, matching what a non-recursive import added.
@@ -522,30 +522,30 @@ Partial Public Class frmMain
                 End If
 
                 'remove marked files
-                FileGrid.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+                dgvE1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
                 For Each CollRow As String In ChkFiles
-                    ' Only the first FileGrid row matching each collected path is removed before
+                    ' Only the first dgvE1Files row matching each collected path is removed before
                     ' moving to the next path.
-                    For Each SubRow As DataGridViewRow In FileGrid.Rows
+                    For Each SubRow As DataGridViewRow In dgvE1Files.Rows
                         If SubRow.Cells(0).Value.ToString.ToLower = CollRow Then
-                            FileGrid.Rows.Remove(SubRow) : Exit For
+                            dgvE1Files.Rows.Remove(SubRow) : Exit For
                         End If
                     Next
                 Next
                 ' The folder row goes after its files, so ChkFile stays available for the file
                 ' matching above.
-                GetFifthGridView.Rows.Remove(row)
+                dgvE1Folders.Rows.Remove(row)
             Next
 
             'determine autosize mode for datagridviews
-            If FileGrid.SelectedRows.Count > 0 Then : FileGrid.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-            Else : FileGrid.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+            If dgvE1Files.SelectedRows.Count > 0 Then : dgvE1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            Else : dgvE1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
             ' Refreshes the file count after the removals, before the folder grid header is
             ' updated.
             UpdateFileCountHeader()
-            If GetFifthGridView.SelectedRows.Count > 0 Then : GetFifthGridView.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-            Else : GetFifthGridView.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+            If dgvE1Folders.SelectedRows.Count > 0 Then : dgvE1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            Else : dgvE1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
 
             'update header
@@ -556,11 +556,11 @@ Partial Public Class frmMain
     Private Sub ToggleOptionPanel(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Only index 5 shows the panel. Focus moves to it so the user can use its controls right
         ' away.
-        If SortComboBox.SelectedIndex = 5 Then
-            OptionPanel.Visible = True
-            OptionPanel.Focus()
+        If cboE1DelimitChar.SelectedIndex = 5 Then
+            txtE1CustomDelimitChar.Visible = True
+            txtE1CustomDelimitChar.Focus()
         Else
-            OptionPanel.Visible = False
+            txtE1CustomDelimitChar.Visible = False
         End If
     End Sub
 
@@ -569,47 +569,47 @@ Partial Public Class frmMain
     ''' the list.
     ''' </summary>
     Private Sub RemoveSelectedAndStartScan(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If GetSecondGridView.SelectedRows.Count > 0 Then
-            For Each row As DataGridViewRow In GetSecondGridView.SelectedRows
-                GetSecondGridView.Rows.Remove(row)
+        If dgvE2Files.SelectedRows.Count > 0 Then
+            For Each row As DataGridViewRow In dgvE2Files.SelectedRows
+                dgvE2Files.Rows.Remove(row)
             Next
-            If GetSecondGridView.SelectedRows.Count > 0 Then
-                GetSecondGridView.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            If dgvE2Files.SelectedRows.Count > 0 Then
+                dgvE2Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else
-                GetSecondGridView.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+                dgvE2Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
         End If
         ' Runs even when nothing was removed, so the count always reflects the current rows.
         UpdateFileCountHeaderSecond()
-        If GetSecondGridView.Rows.Count > 0 Then
+        If dgvE2Files.Rows.Count > 0 Then
             ' Each call starts a new background thread for the first remaining row, even when
             ' nothing was selected for removal. IsBackground lets the process exit without waiting
             ' for it.
             Dim loader As Thread = New Thread(New ParameterizedThreadStart(AddressOf LoadSheetsForFile2))
             loader.IsBackground = True
-            loader.Start(GetSecondGridView.Rows(0).Cells(0).Value)
+            loader.Start(dgvE2Files.Rows(0).Cells(0).Value)
         Else
             ' With no rows left there is nothing to load, so the status text is reset and both
             ' lists are emptied.
-            StatusLabel.Text = StringLookup.GetString2(-871706103)
-            CompletedList.Items.Clear()
-            PendingList.Items.Clear()
+            lblE2AllSheets.Text = StringLookup.GetString2(-871706103)
+            lstE2AllSheets.Items.Clear()
+            lstE2TargetCommonSheets.Items.Clear()
         End If
     End Sub
 
     ''' <summary>
-    ''' Removes the selected rows from GetFourthGridView and refreshes its count. An empty selection
+    ''' Removes the selected rows from dgvC1Files and refreshes its count. An empty selection
     ''' only refreshes the count.
     ''' </summary>
     Private Sub RemoveSelectedEntries(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        If GetFourthGridView.SelectedRows.Count > 0 Then
-            For Each row As DataGridViewRow In GetFourthGridView.SelectedRows
-                GetFourthGridView.Rows.Remove(row)
+        If dgvC1Files.SelectedRows.Count > 0 Then
+            For Each row As DataGridViewRow In dgvC1Files.SelectedRows
+                dgvC1Files.Rows.Remove(row)
             Next
-            If GetFourthGridView.SelectedRows.Count > 0 Then
-                GetFourthGridView.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            If dgvC1Files.SelectedRows.Count > 0 Then
+                dgvC1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else
-                GetFourthGridView.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+                dgvC1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
         End If
         UpdateSheetCountHeaderWithMode()

@@ -9,8 +9,8 @@ Partial Public Class frmMain
 
         ' Run basic input checks here
 
-        If GetDataGridView2().Rows.Count <= 0 Then
-            If GetComboBox1().SelectedIndex = 0 Then
+        If dgvC3Files.Rows.Count <= 0 Then
+            If cboC3TargetFileType.SelectedIndex = 0 Then
                 MsgBox(StringLookup.GetString2(-871726280), MsgBoxStyle.Information, AppUtils._appTitle)
             Else
                 MsgBox(StringLookup.GetString2(-871726117), MsgBoxStyle.Information, AppUtils._appTitle)
@@ -20,49 +20,49 @@ Partial Public Class frmMain
 
         ' Existence is checked on the untrimmed text, but SourcePath below stores the trimmed
         ' text.
-        If System.IO.File.Exists(GetTextBox2().Text) = False Then
-            If GetComboBox1().SelectedIndex = 0 Then
+        If System.IO.File.Exists(txtC3SubtractCsvFilePath.Text) = False Then
+            If cboC3TargetFileType.SelectedIndex = 0 Then
                 MsgBox(StringLookup.GetString2(-871721652), MsgBoxStyle.Information, AppUtils._appTitle)
             Else
                 MsgBox(StringLookup.GetString2(-871721608), MsgBoxStyle.Information, AppUtils._appTitle)
             End If
-            GetTextBox2().Focus()
+            txtC3SubtractCsvFilePath.Focus()
             Exit Sub
         End If
 
         ' CriteriaText is copied below only for the Specified criteria, so an empty box is
         ' rejected up front.
-        If GetComboBox07().SelectedIndex = 4 Then
-            If GetTextBox03().Text = String.Empty Then
+        If cboC3Linefeed.SelectedIndex = 4 Then
+            If txtC3CustomLinefeed.Text = String.Empty Then
                 MsgBox(StringLookup.GetString2(-871723032), MsgBoxStyle.Information, AppUtils._appTitle)
-                GetTextBox03().Focus()
+                txtC3CustomLinefeed.Focus()
                 Exit Sub
             End If
         End If
 
         ' Index 5 is the entry that shows TextBox1 in ToggleCustomFilterBox, so that entry needs
         ' text.
-        If GetComboBox2().SelectedIndex = 5 Then
-            If GetTextBox1().Text = String.Empty Then
+        If cboC3DelimitChar.SelectedIndex = 5 Then
+            If txtC3CustomDelimitChar.Text = String.Empty Then
                 MsgBox(StringLookup.GetString2(-871726386), MsgBoxStyle.Information, AppUtils._appTitle)
-                GetTextBox1().Focus()
+                txtC3CustomDelimitChar.Focus()
                 Exit Sub
             End If
         End If
 
         ' Index 0 of ComboBox082 turns matching off. Otherwise index 4 of ComboBox092 needs text
         ' in TextBox04.
-        If GetComboBox082().SelectedIndex > 0 Then
-            If GetComboBox092().SelectedIndex = 4 Then
-                If GetTextBox04().Text = String.Empty Then
+        If cboC3RemoveCommentLines.SelectedIndex > 0 Then
+            If cboC3CommentChars.SelectedIndex = 4 Then
+                If txtC3CommentChars.Text = String.Empty Then
                     MsgBox(StringLookup.GetString2(-871723126), MsgBoxStyle.Information, AppUtils._appTitle)
-                    GetTextBox04().Focus()
+                    txtC3CommentChars.Focus()
                     Exit Sub
                 End If
             End If
         End If
 
-        Dim dirJigsFolder As String = GetTextBox05().Text
+        Dim dirJigsFolder As String = txtC3OutputFolder.Text
         ' Only spaces, CR and LF are trimmed here, not tabs. OutputFolder is set later from the
         ' raw text, trimmed of tabs as well, without this trailing-character removal.
         dirJigsFolder = dirJigsFolder.Trim(" "c, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf)
@@ -81,21 +81,21 @@ Partial Public Class frmMain
         ' The output folder may not be the folder of any listed input file that still exists. The
         ' comparison is an exact, case-sensitive string match. Rows whose file no longer exists
         ' are not checked.
-        For Each dgvRow As DataGridViewRow In GetDataGridView2().Rows
+        For Each dgvRow As DataGridViewRow In dgvC3Files.Rows
             If File.Exists(dgvRow.Cells(0).Value.ToString) = True Then
                 If dirJigsFolder = Path.GetDirectoryName(dgvRow.Cells(0).Value.ToString) Then
                     MsgBox(StringLookup.GetString2(-871721676), MsgBoxStyle.Information, AppUtils._appTitle)
-                    GetTextBox05().Focus()
-                    GetTextBox05().SelectionStart = 0
-                    GetTextBox05().SelectionLength = GetTextBox05().Text.Length
+                    txtC3OutputFolder.Focus()
+                    txtC3OutputFolder.SelectionStart = 0
+                    txtC3OutputFolder.SelectionLength = txtC3OutputFolder.Text.Length
                     Exit Sub
                 End If
             End If
         Next
 
         ' Index 1 means only listed items are used, so an empty list is rejected.
-        If GetComboBox6().SelectedIndex = 1 Then
-            If GetListBox1().Items.Count <= 0 Then
+        If cboC3RemoveRecords.SelectedIndex = 1 Then
+            If lstC3SelectedFields.Items.Count <= 0 Then
                 MsgBox(StringLookup.GetString2(-871721567), MsgBoxStyle.Information, AppUtils._appTitle)
                 Exit Sub
             End If
@@ -103,10 +103,10 @@ Partial Public Class frmMain
 
         ' These controls are disabled before the run is set up and started. Nothing in this method
         ' enables them again.
-        GetPanel02().Enabled = False
-        CType(SideListBar(), Control).Enabled = False
-        GetExportButton().Enabled = False
-        GetImportButton().Enabled = False
+        pnlC3CsvSubtractTocsv.Enabled = False
+        CType(lbrMain, Control).Enabled = False
+        cmdConsoleRun.Enabled = False
+        cmdConsoleResetAll.Enabled = False
 
         ' A new CsvSubtractor is made for each run, so no input list, filter items or results
         ' carry over from an earlier run.
@@ -118,22 +118,22 @@ Partial Public Class frmMain
 
         _csvSubtractor.InputFiles.Clear()
 
-        For Each dgvRow As DataGridViewRow In GetDataGridView2().Rows
+        For Each dgvRow As DataGridViewRow In dgvC3Files.Rows
             ' A path listed more than once in the grid is added only once.
             If Not _csvSubtractor.InputFiles.Contains(dgvRow.Cells(0).Value.ToString) = True Then
                 _csvSubtractor.InputFiles.Add(dgvRow.Cells(0).Value.ToString)
             End If
         Next
 
-        _csvSubtractor.SourcePath = GetTextBox2().Text.Trim(" "c, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf, Microsoft.VisualBasic.vbTab)
-        _csvSubtractor.Criteria = CType(GetComboBox07().SelectedIndex, AppUtils.EditionKind)
+        _csvSubtractor.SourcePath = txtC3SubtractCsvFilePath.Text.Trim(" "c, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf, Microsoft.VisualBasic.vbTab)
+        _csvSubtractor.Criteria = CType(cboC3Linefeed.SelectedIndex, AppUtils.EditionKind)
 
         If _csvSubtractor.Criteria = AppUtils.EditionKind.Specified Then
-            _csvSubtractor.CriteriaText = GetTextBox03().Text
+            _csvSubtractor.CriteriaText = txtC3CustomLinefeed.Text
         End If
 
-        If GetOptionCheckBox().Checked = True Then
-            If GetComboBox3().SelectedIndex = 0 Then
+        If chkC3Header.Checked = True Then
+            If cboC3Header.SelectedIndex = 0 Then
                 _csvSubtractor.DataOption = AppUtils.DataSpec.Primary
             Else
                 _csvSubtractor.DataOption = AppUtils.DataSpec.Secondary
@@ -142,18 +142,18 @@ Partial Public Class frmMain
             _csvSubtractor.DataOption = AppUtils.DataSpec.None
         End If
 
-        _csvSubtractor.ExtensionOption = CType(GetComboBox2().SelectedIndex, AppUtils.FilterKind2)
+        _csvSubtractor.ExtensionOption = CType(cboC3DelimitChar.SelectedIndex, AppUtils.FilterKind2)
 
         If _csvSubtractor.ExtensionOption = AppUtils.FilterKind2.CustomText Then
-            _csvSubtractor.ExtensionText = GetTextBox1().Text
+            _csvSubtractor.ExtensionText = txtC3CustomDelimitChar.Text
         End If
 
-        _csvSubtractor.Scope = CType(GetComboBox11().SelectedIndex, AppUtils.ScopeKind)
-        _csvSubtractor.Grouping = CType(GetComboBox102().SelectedIndex, AppUtils.GroupKind)
+        _csvSubtractor.Scope = CType(cboC3FieldEnclosureChar.SelectedIndex, AppUtils.ScopeKind)
+        _csvSubtractor.Grouping = CType(cboC3EscapeEnclosureChar.SelectedIndex, AppUtils.GroupKind)
 
         ' The separator depends on grouping and scope only when grouping is at index 0. Any other
         ' grouping uses the other lookup string.
-        If GetComboBox102().SelectedIndex = 0 Then
+        If cboC3EscapeEnclosureChar.SelectedIndex = 0 Then
             If _csvSubtractor.Scope = AppUtils.ScopeKind.First Then
                 _csvSubtractor.Separator = StringLookup.GetString2(-871701432)
             Else
@@ -165,13 +165,13 @@ Partial Public Class frmMain
 
         ' Matching off clears MatchText. For kinds other than Custom, MatchText keeps whatever the
         ' new instance holds.
-        If GetComboBox082().SelectedIndex = 0 Then
+        If cboC3RemoveCommentLines.SelectedIndex = 0 Then
             _csvSubtractor.MatchKind = AppUtils.FilterKind.None
             _csvSubtractor.MatchText = String.Empty
         Else
-            _csvSubtractor.MatchKind = CType(GetComboBox092().SelectedIndex, AppUtils.FilterKind)
+            _csvSubtractor.MatchKind = CType(cboC3CommentChars.SelectedIndex, AppUtils.FilterKind)
             If _csvSubtractor.MatchKind = AppUtils.FilterKind.Custom Then
-                _csvSubtractor.MatchText = GetTextBox04().Text
+                _csvSubtractor.MatchText = txtC3CommentChars.Text
             End If
         End If
 
@@ -179,29 +179,29 @@ Partial Public Class frmMain
         ' item has the replacement below applied first. Both paths clear FilterItems before
         ' filling it.
         If _csvSubtractor.DataOption = AppUtils.DataSpec.Secondary Or _csvSubtractor.DataOption = AppUtils.DataSpec.Primary Then
-            If GetComboBox6().SelectedIndex = 0 Then
+            If cboC3RemoveRecords.SelectedIndex = 0 Then
                 _csvSubtractor.FilterMode = CsvSubtractor.ListMode.All
                 _csvSubtractor.FilterItems.Clear()
             Else
                 _csvSubtractor.FilterMode = CsvSubtractor.ListMode.Selected
                 _csvSubtractor.FilterItems.Clear()
-                For Each sItem As String In GetListBox1().Items
+                For Each sItem As String In lstC3SelectedFields.Items
                     _csvSubtractor.FilterItems.Add(sItem)
                 Next
             End If
-        ElseIf GetComboBox6().SelectedIndex = 0 Then
+        ElseIf cboC3RemoveRecords.SelectedIndex = 0 Then
             _csvSubtractor.FilterMode = CsvSubtractor.ListMode.All
             _csvSubtractor.FilterItems.Clear()
         Else
             _csvSubtractor.FilterMode = CsvSubtractor.ListMode.Selected
             _csvSubtractor.FilterItems.Clear()
-            For Each sItem As String In GetListBox1().Items
+            For Each sItem As String In lstC3SelectedFields.Items
                 sItem = sItem.Replace(StringLookup.GetString2(-871721395), StringLookup.GetString2(-871701505))
                 _csvSubtractor.FilterItems.Add(sItem)
             Next
         End If
 
-        _csvSubtractor.OutputFolder = GetTextBox05().Text.Trim(" "c, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf, Microsoft.VisualBasic.vbTab)
+        _csvSubtractor.OutputFolder = txtC3OutputFolder.Text.Trim(" "c, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf, Microsoft.VisualBasic.vbTab)
 
         ' When slot A has no edition, it takes slot C's edition and text, and slot B takes slot
         ' C's edition.
@@ -239,17 +239,17 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub RebuildPeriodItems(ByVal e As System.Object, ByVal m As System.EventArgs)
 
-        Dim CurSel As Integer = GetComboBox4().SelectedIndex
-        GetComboBox4().Items.Clear()
+        Dim CurSel As Integer = cboE1EscapeEnclosureChar.SelectedIndex
+        cboE1EscapeEnclosureChar.Items.Clear()
 
-        If GetComboBox032().SelectedIndex = 0 Then
-            GetComboBox4().Items.Add(StringLookup.GetString2(-871712477))
+        If cboE1FieldEnclosureChar.SelectedIndex = 0 Then
+            cboE1EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
         Else
-            GetComboBox4().Items.Add(StringLookup.GetString2(-871712454))
+            cboE1EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712454))
         End If
 
-        GetComboBox4().Items.Add(StringLookup.GetString2(-871712303))
-        GetComboBox4().SelectedIndex = CurSel
+        cboE1EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712303))
+        cboE1EscapeEnclosureChar.SelectedIndex = CurSel
 
     End Sub
 
@@ -258,17 +258,17 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub RebuildUnitItems(ByVal e As System.Object, ByVal m As System.EventArgs)
 
-        Dim CurSel As Integer = GetUnitComboBox().SelectedIndex
-        GetUnitComboBox().Items.Clear()
+        Dim CurSel As Integer = cboE2EscapeEnclosureChar.SelectedIndex
+        cboE2EscapeEnclosureChar.Items.Clear()
 
-        If GetComboBox04().SelectedIndex = 0 Then
-            GetUnitComboBox().Items.Add(StringLookup.GetString2(-871712477))
+        If cboE2FieldEnclosureChar.SelectedIndex = 0 Then
+            cboE2EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
         Else
-            GetUnitComboBox().Items.Add(StringLookup.GetString2(-871712454))
+            cboE2EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712454))
         End If
 
-        GetUnitComboBox().Items.Add(StringLookup.GetString2(-871712303))
-        GetUnitComboBox().SelectedIndex = CurSel
+        cboE2EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712303))
+        cboE2EscapeEnclosureChar.SelectedIndex = CurSel
 
     End Sub
 
@@ -276,22 +276,22 @@ Partial Public Class frmMain
 
         ' Nothing changes unless the user answers Yes.
         If MsgBox(StringLookup.GetString2(-871726242), MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
-            GetCheckBox5().Checked = False
-            GetComboBox1().SelectedIndex = 0
-            GetTextBox05().Clear()
-            GetTextBox2().Clear()
-            GetOptionCheckBox().Checked = False
-            GetComboBox3().SelectedIndex = 0
-            GetComboBox11().SelectedIndex = 0
-            GetComboBox102().SelectedIndex = 0
-            GetComboBox2().SelectedIndex = 0
-            GetTextBox1().Clear()
-            GetComboBox07().SelectedIndex = 0
-            GetComboBox082().SelectedIndex = 0
-            GetComboBox092().SelectedIndex = 0
-            GetTextBox04().Clear()
+            chkC3SubFolders.Checked = False
+            cboC3TargetFileType.SelectedIndex = 0
+            txtC3OutputFolder.Clear()
+            txtC3SubtractCsvFilePath.Clear()
+            chkC3Header.Checked = False
+            cboC3Header.SelectedIndex = 0
+            cboC3FieldEnclosureChar.SelectedIndex = 0
+            cboC3EscapeEnclosureChar.SelectedIndex = 0
+            cboC3DelimitChar.SelectedIndex = 0
+            txtC3CustomDelimitChar.Clear()
+            cboC3Linefeed.SelectedIndex = 0
+            cboC3RemoveCommentLines.SelectedIndex = 0
+            cboC3CommentChars.SelectedIndex = 0
+            txtC3CommentChars.Clear()
             Call SelectAllItems(Nothing, Nothing)
-            OutputTextBox().Clear()
+            txtConsoleDisplay.Clear()
 
             ' Results exist only if a run has already created the subtractor.
             If Not _csvSubtractor Is Nothing Then
@@ -305,11 +305,11 @@ Partial Public Class frmMain
 
     Private Sub ToggleCustomFilterBox(ByVal e As Object, ByVal m As System.EventArgs)
 
-        If GetComboBox2().SelectedIndex = 5 Then
-            GetTextBox1().Visible = True
-            GetTextBox1().Focus()
+        If cboC3DelimitChar.SelectedIndex = 5 Then
+            txtC3CustomDelimitChar.Visible = True
+            txtC3CustomDelimitChar.Focus()
         Else
-            GetTextBox1().Visible = False
+            txtC3CustomDelimitChar.Visible = False
         End If
 
         Call RefreshExtensionOptions(Nothing, Nothing)
@@ -374,7 +374,7 @@ Partial Public Class frmMain
 
     Private Sub CopyTextToClipboard(ByVal e As Object, ByVal m As System.EventArgs)
 
-        Dim sTextToCopy As String = GetTextBox042().Text.Trim(" "c, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf)
+        Dim sTextToCopy As String = txtLicPcIdEnc.Text.Trim(" "c, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf)
 
         ' Clipboard calls can throw when another process holds the clipboard. The copy is then
         ' silently skipped.
@@ -469,9 +469,9 @@ Partial Public Class frmMain
             Me.txtLicKey.ReadOnly = False
             Me.txtLicKey.Clear()
 
-            GetButton11().Visible = True
+            cmdLicInstallKey.Visible = True
             Me.cmdLicDelete.Visible = False
-            GetLabel142().Visible = False
+            lblLicenseStatus.Visible = False
 
             ShowTitleWithLicenseDetail()
             MsgBox(StringLookup.GetString2(-871721180), MsgBoxStyle.Information, AppUtils._appTitle)
@@ -503,9 +503,9 @@ Partial Public Class frmMain
             Case AppUtils.LicenseStatus.None
                 Me.txtLicDesc.Text = StringLookup.GetString2(-871721208)
                 Me.cmdLicDelete.Visible = False
-                GetButton11().Visible = True
-                GetLabel142().Text = StringLookup.GetString2(-871721014)
-                GetLabel142().Visible = True
+                cmdLicInstallKey.Visible = True
+                lblLicenseStatus.Text = StringLookup.GetString2(-871721014)
+                lblLicenseStatus.Visible = True
                 Me.txtLicKey.Clear()
 
             Case AppUtils.LicenseStatus.Timed
@@ -515,9 +515,9 @@ Partial Public Class frmMain
                 Me.txtLicKey.Text = AppUtils._registration.LicenseContent + Hex(AppUtils._registration.KeyIndex)
                 Me.txtLicKey.ReadOnly = True
                 Me.cmdLicDelete.Visible = True
-                GetButton11().Visible = False
-                GetLabel142().Text = StringLookup.GetString2(-871713491)
-                GetLabel142().Visible = True
+                cmdLicInstallKey.Visible = False
+                lblLicenseStatus.Text = StringLookup.GetString2(-871713491)
+                lblLicenseStatus.Visible = True
                 ShowTitleWithLicenseDetail()
 
             Case AppUtils.LicenseStatus.Permanent
@@ -525,19 +525,19 @@ Partial Public Class frmMain
                 Me.txtLicKey.Text = AppUtils._registration.LicenseContent + Hex(AppUtils._registration.KeyIndex)
                 Me.txtLicKey.ReadOnly = True
                 Me.cmdLicDelete.Visible = True
-                GetButton11().Visible = False
-                GetLabel142().Text = StringLookup.GetString2(-871721014)
-                GetLabel142().Visible = True
+                cmdLicInstallKey.Visible = False
+                lblLicenseStatus.Text = StringLookup.GetString2(-871721014)
+                lblLicenseStatus.Visible = True
                 ShowTitleWithLicenseDetail()
 
         End Select
 
         ' The hash is computed only while the box is empty, so it runs once. The placeholder is
         ' set first, and DoEvents lets it paint before ComputeHash blocks the UI thread.
-        If GetTextBox042().Text = String.Empty Then
-            GetTextBox042().Text = StringLookup.GetString2(-871722943)
+        If txtLicPcIdEnc.Text = String.Empty Then
+            txtLicPcIdEnc.Text = StringLookup.GetString2(-871722943)
             Application.DoEvents()
-            GetTextBox042().Text = AppUtils._registration.ComputeHash()
+            txtLicPcIdEnc.Text = AppUtils._registration.ComputeHash()
         End If
 
     End Sub
@@ -578,17 +578,17 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub RebuildSecondaryItems(ByVal e As Object, ByVal m As System.EventArgs)
 
-        Dim CurSel As Integer = GetComboBox102().SelectedIndex
-        GetComboBox102().Items.Clear()
+        Dim CurSel As Integer = cboC3EscapeEnclosureChar.SelectedIndex
+        cboC3EscapeEnclosureChar.Items.Clear()
 
-        If GetComboBox11().SelectedIndex = 0 Then
-            GetComboBox102().Items.Add(StringLookup.GetString2(-871712477))
+        If cboC3FieldEnclosureChar.SelectedIndex = 0 Then
+            cboC3EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
         Else
-            GetComboBox102().Items.Add(StringLookup.GetString2(-871712454))
+            cboC3EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712454))
         End If
 
-        GetComboBox102().Items.Add(StringLookup.GetString2(-871712303))
-        GetComboBox102().SelectedIndex = CurSel
+        cboC3EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712303))
+        cboC3EscapeEnclosureChar.SelectedIndex = CurSel
 
     End Sub
 
@@ -596,12 +596,12 @@ Partial Public Class frmMain
 
         ' The custom field box is cleared every time index 5 is chosen, so earlier text is not
         ' kept.
-        If GetComboBox08().SelectedIndex = 5 Then
-            GetTextBox052().Clear()
-            GetTextBox052().Visible = True
-            GetTextBox052().Focus()
+        If cboC1DelimitChar.SelectedIndex = 5 Then
+            txtC1CustomDelimitChar.Clear()
+            txtC1CustomDelimitChar.Visible = True
+            txtC1CustomDelimitChar.Focus()
         Else
-            GetTextBox052().Visible = False
+            txtC1CustomDelimitChar.Visible = False
         End If
 
     End Sub
@@ -614,19 +614,19 @@ Partial Public Class frmMain
 
         ' Index 0 disables both captions and hides the box. Index 4 shows a cleared box and moves
         ' focus to it.
-        If GetComboBox09().SelectedIndex = 0 Then
-            GetOptionCaption().Enabled = False
-            GetLabel172().Enabled = False
-            GetTextBox06().Visible = False
+        If cboC1CommentChars.SelectedIndex = 0 Then
+            cboC1RemoveCommentLines.Enabled = False
+            lblC1RemoveCommentLines.Enabled = False
+            txtC1CommentChars.Visible = False
         Else
-            GetOptionCaption().Enabled = True
-            GetLabel172().Enabled = True
-            If GetComboBox09().SelectedIndex = 4 Then
-                GetTextBox06().Clear()
-                GetTextBox06().Visible = True
-                GetTextBox06().Focus()
+            cboC1RemoveCommentLines.Enabled = True
+            lblC1RemoveCommentLines.Enabled = True
+            If cboC1CommentChars.SelectedIndex = 4 Then
+                txtC1CommentChars.Clear()
+                txtC1CommentChars.Visible = True
+                txtC1CommentChars.Focus()
             Else
-                GetTextBox06().Visible = False
+                txtC1CommentChars.Visible = False
             End If
         End If
 
@@ -635,19 +635,19 @@ Partial Public Class frmMain
     Private Sub ToggleSecondaryOptions(ByVal e As Object, ByVal m As System.EventArgs)
 
         ' Same pattern as ToggleOptionControls, driven by ComboBox05.
-        If GetComboBox05().SelectedIndex = 0 Then
-            GetSecondaryCaption().Enabled = False
-            GetLabel09().Enabled = False
-            GetTextBox02().Visible = False
+        If cboC2CommentChars.SelectedIndex = 0 Then
+            cboC2RemoveCommentLines.Enabled = False
+            lblC2RemoveCommentLines.Enabled = False
+            txtC2CommentChars.Visible = False
         Else
-            GetSecondaryCaption().Enabled = True
-            GetLabel09().Enabled = True
-            If GetComboBox05().SelectedIndex = 4 Then
-                GetTextBox02().Clear()
-                GetTextBox02().Visible = True
-                GetTextBox02().Focus()
+            cboC2RemoveCommentLines.Enabled = True
+            lblC2RemoveCommentLines.Enabled = True
+            If cboC2CommentChars.SelectedIndex = 4 Then
+                txtC2CommentChars.Clear()
+                txtC2CommentChars.Visible = True
+                txtC2CommentChars.Focus()
             Else
-                GetTextBox02().Visible = False
+                txtC2CommentChars.Visible = False
             End If
         End If
 

@@ -11,7 +11,7 @@ Partial Public Class frmMain
         Dim files As New ArrayList
         Dim found As Boolean
 
-        For Each row As DataGridViewRow In GetDataGridView3().Rows
+        For Each row As DataGridViewRow In dgvC4Folders.Rows
             ' Case-insensitive check, so the same folder is listed once however it was typed.
             If row.Cells(0).Value.ToString.ToLower() = folderPath.ToLower() Then
                 found = True
@@ -20,13 +20,13 @@ Partial Public Class frmMain
         Next
 
         If found = False Then
-            GetDataGridView3().Rows.Add(New Object() {folderPath})
+            dgvC4Folders.Rows.Add(New Object() {folderPath})
         End If
 
-        If GetDataGridView3().Rows.Count > 0 Then
-            GetDataGridView3().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+        If dgvC4Folders.Rows.Count > 0 Then
+            dgvC4Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
         Else
-            GetDataGridView3().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+            dgvC4Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
         End If
 
         ' Files are gathered even when the folder was already listed, and the item grid skips
@@ -39,7 +39,7 @@ Partial Public Class frmMain
 
         Call UpdateEighthGridHeader()
 
-        AppSettings.LastFolder = folderPath
+        AppUtils._workFolder = folderPath
 
     End Sub
 
@@ -59,15 +59,15 @@ Partial Public Class frmMain
             ' Extension is lowercased, so files match regardless of letter case.
             extension = IO.Path.GetExtension(filePath).ToLower
             ' The combo index picks the one extension to gather. Any other index adds nothing.
-            Select Case GetComboBox9().SelectedIndex
+            Select Case cboC4TargetFileType.SelectedIndex
 
                 Case 0
-                    If extension = Strings2.GetString(-871726780) Then
+                    If extension = StringLookup.GetString2(-871726780) Then
                         files.Add(filePath)
                     End If
 
                 Case 1
-                    If extension = Strings2.GetString(-871726769) Then
+                    If extension = StringLookup.GetString2(-871726769) Then
                         files.Add(filePath)
                     End If
 
@@ -94,22 +94,22 @@ Partial Public Class frmMain
                 ' Empty entries are skipped. A path already in the grid is not added twice.
                 If filePath <> String.Empty Then
                     found = False
-                    For Each row As DataGridViewRow In ItemGrid().Rows
+                    For Each row As DataGridViewRow In dgvC4Files.Rows
                         If row.Cells(0).Value = filePath Then
                             found = True
                             Exit For
                         End If
                     Next
                     If found = False Then
-                        ItemGrid().Rows.Add(New Object() {filePath})
+                        dgvC4Files.Rows.Add(New Object() {filePath})
                     End If
                 End If
             Next
 
             ' Reads the first entry, so the array must not be empty. The only caller in this file
             ' checks this.
-            AppSettings.LastFolder = IO.Path.GetDirectoryName(filePaths(0))
-            ItemGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            AppUtils._workFolder = IO.Path.GetDirectoryName(filePaths(0))
+            dgvC4Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
 
             Call UpdateSheetCountHeaderWithModeFourth()
 
@@ -125,14 +125,14 @@ Partial Public Class frmMain
 
     Private Sub RemoveSelectedRows(ByVal sender As Object, ByVal e As EventArgs)
 
-        If ItemGrid().SelectedRows.Count > 0 Then
-            For Each row As DataGridViewRow In ItemGrid().SelectedRows
-                ItemGrid().Rows.Remove(row)
+        If dgvC4Files.SelectedRows.Count > 0 Then
+            For Each row As DataGridViewRow In dgvC4Files.SelectedRows
+                dgvC4Files.Rows.Remove(row)
             Next
-            If ItemGrid().SelectedRows.Count > 0 Then
-                ItemGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            If dgvC4Files.SelectedRows.Count > 0 Then
+                dgvC4Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else
-                ItemGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+                dgvC4Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
         End If
 
@@ -142,19 +142,19 @@ Partial Public Class frmMain
 
     Private Sub RemoveSelectedFolders2(ByVal sender As Object, ByVal e As EventArgs)
 
-        If GetDataGridView3().SelectedRows.Count > 0 Then
+        If dgvC4Folders.SelectedRows.Count > 0 Then
 
             Dim paths As New ArrayList
 
-            For Each folderRow As DataGridViewRow In GetDataGridView3().SelectedRows
+            For Each folderRow As DataGridViewRow In dgvC4Folders.SelectedRows
 
                 Dim path As String
                 ' Folder and file paths are both lowercased so the matches below ignore case.
                 Dim folder As String = folderRow.Cells(0).Value.ToString.ToLower
                 Dim parent As String
 
-                If GetCheckBox6().Checked Then
-                    For Each row As DataGridViewRow In ItemGrid().Rows
+                If chkC4SubFolders.Checked Then
+                    For Each row As DataGridViewRow In dgvC4Files.Rows
                         path = row.Cells(0).Value.ToString.ToLower
                         parent = IO.Path.GetDirectoryName(path)
                         ' Prefix match on the parent folder, so files in nested subfolders of the
@@ -164,7 +164,7 @@ Partial Public Class frmMain
                         End If
                     Next
                 Else
-                    For Each row As DataGridViewRow In ItemGrid().Rows
+                    For Each row As DataGridViewRow In dgvC4Files.Rows
                         path = row.Cells(0).Value.ToString.ToLower
                         parent = IO.Path.GetDirectoryName(path)
                         If parent = folder Then
@@ -175,33 +175,33 @@ Partial Public Class frmMain
 
                 ' Auto-sizing is off while rows are removed so column widths are not recomputed
                 ' after each removal.
-                ItemGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+                dgvC4Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
                 ' Paths gathered for earlier selected folders stay in the list; finding no row for
                 ' them leaves the grid unchanged.
                 For Each path In paths
-                    For Each row As DataGridViewRow In ItemGrid().Rows
+                    For Each row As DataGridViewRow In dgvC4Files.Rows
                         If row.Cells(0).Value.ToString.ToLower = path Then
-                            ItemGrid().Rows.Remove(row)
+                            dgvC4Files.Rows.Remove(row)
                             Exit For
                         End If
                     Next
                 Next
 
-                GetDataGridView3().Rows.Remove(folderRow)
+                dgvC4Folders.Rows.Remove(folderRow)
             Next
 
-            If ItemGrid().SelectedRows.Count > 0 Then
-                ItemGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            If dgvC4Files.SelectedRows.Count > 0 Then
+                dgvC4Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else
-                ItemGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+                dgvC4Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
 
             Call UpdateSheetCountHeaderWithModeFourth()
 
-            If GetDataGridView3().SelectedRows.Count > 0 Then
-                GetDataGridView3().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            If dgvC4Folders.SelectedRows.Count > 0 Then
+                dgvC4Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else
-                GetDataGridView3().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+                dgvC4Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
             Call UpdateEighthGridHeader()
 
@@ -211,11 +211,11 @@ Partial Public Class frmMain
 
     Private Sub ClearAll(ByVal sender As Object, ByVal e As EventArgs)
 
-        ItemGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
-        ItemGrid().Rows.Clear()
+        dgvC4Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+        dgvC4Files.Rows.Clear()
 
-        GetDataGridView3().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
-        GetDataGridView3().Rows.Clear()
+        dgvC4Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+        dgvC4Folders.Rows.Clear()
 
         Call UpdateSheetCountHeaderWithModeFourth()
         Call UpdateEighthGridHeader()
@@ -225,17 +225,17 @@ Partial Public Class frmMain
     Private Sub BrowseFolder(ByVal sender As Object, ByVal e As EventArgs)
 
         ' The dialog starts at the typed folder if it exists, otherwise at the last used folder.
-        If IO.Directory.Exists(QuantityTextBox().Text) Then
-            FolderDialog().SelectedPath = QuantityTextBox().Text
-        ElseIf IO.Directory.Exists(AppSettings.LastFolder) Then
-            FolderDialog().SelectedPath = AppSettings.LastFolder
+        If IO.Directory.Exists(txtC4OutputFolderPath.Text) Then
+            fbdMain.SelectedPath = txtC4OutputFolderPath.Text
+        ElseIf IO.Directory.Exists(AppUtils._workFolder) Then
+            fbdMain.SelectedPath = AppUtils._workFolder
         End If
 
-        FolderDialog().ShowNewFolderButton = True
+        fbdMain.ShowNewFolderButton = True
 
-        If FolderDialog().ShowDialog() = Windows.Forms.DialogResult.OK Then
-            If FolderDialog().SelectedPath <> String.Empty Then
-                QuantityTextBox().Text = FolderDialog().SelectedPath
+        If fbdMain.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            If fbdMain.SelectedPath <> String.Empty Then
+                txtC4OutputFolderPath.Text = fbdMain.SelectedPath
             End If
         End If
 
@@ -246,16 +246,16 @@ Partial Public Class frmMain
         Try
 
             ' Text made only of spaces and line breaks counts as empty.
-            If QuantityTextBox().Text.Trim(" "c, ControlChars.Cr, ControlChars.Lf) = String.Empty Then
+            If txtC4OutputFolderPath.Text.Trim(" "c, ControlChars.Cr, ControlChars.Lf) = String.Empty Then
                 Exit Sub
             End If
 
             ' The existence check uses the untrimmed text, while the trimmed text is what gets
             ' opened.
-            If IO.Directory.Exists(QuantityTextBox().Text) Then
+            If IO.Directory.Exists(txtC4OutputFolderPath.Text) Then
                 Dim startInfo As New ProcessStartInfo
 
-                startInfo.FileName = QuantityTextBox().Text.Trim(" "c, ControlChars.Cr, ControlChars.Lf)
+                startInfo.FileName = txtC4OutputFolderPath.Text.Trim(" "c, ControlChars.Cr, ControlChars.Lf)
                 startInfo.WindowStyle = ProcessWindowStyle.Normal
 
                 ' Starting a directory path opens it in the shell's folder window. Any failure is
@@ -263,7 +263,7 @@ Partial Public Class frmMain
                 Process.Start(startInfo)
 
             Else
-                MsgBox(Strings2.GetString(-871726225), MsgBoxStyle.Information, AppSettings.AppTitle)
+                MsgBox(StringLookup.GetString2(-871726225), MsgBoxStyle.Information, AppUtils._appTitle)
             End If
 
         Catch ex As Exception
@@ -279,7 +279,7 @@ Partial Public Class frmMain
         ' and always pass. Carriage return counts as whitespace, so it is blocked unless the
         ' allowed set holds it.
         If (Char.IsSymbol(e.KeyChar) Or Char.IsPunctuation(e.KeyChar) Or Char.IsWhiteSpace(e.KeyChar) _
-            Or Char.IsLetterOrDigit(e.KeyChar)) AndAlso Strings2.GetString(-871722064).IndexOf(e.KeyChar) < 0 _
+            Or Char.IsLetterOrDigit(e.KeyChar)) AndAlso StringLookup.GetString2(-871722064).IndexOf(e.KeyChar) < 0 _
             Then
             e.Handled = True
         End If

@@ -4,18 +4,18 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     Private Sub AddSelectedItem(ByVal sender As Object, ByVal e As System.EventArgs)
-        If Me.GetTargetList().SelectedIndex >= 0 Then
-            Dim mys As String = Me.GetTargetList().Items(Me.GetTargetList().SelectedIndex).ToString
+        If Me.lstE3AllSheets.SelectedIndex >= 0 Then
+            Dim mys As String = lstE3AllSheets.Items(lstE3AllSheets.SelectedIndex).ToString
             ' No duplicates are allowed, so each chosen column reaches the exporter only once.
-            If Not Me.GetSourceList().Items.Contains(mys) Then
-                Me.GetSourceList().Items.Add(mys)
+            If Not Me.lstE3TargetCommonSheets.Items.Contains(mys) Then
+                Me.lstE3TargetCommonSheets.Items.Add(mys)
             End If
         End If
     End Sub
 
     Private Sub RemoveSelectedItem(ByVal sender As Object, ByVal e As System.EventArgs)
-        If Me.GetSourceList().SelectedIndex >= 0 Then
-            Me.GetSourceList().Items.RemoveAt(Me.GetSourceList().SelectedIndex)
+        If Me.lstE3TargetCommonSheets.SelectedIndex >= 0 Then
+            Me.lstE3TargetCommonSheets.Items.RemoveAt(Me.lstE3TargetCommonSheets.SelectedIndex)
         End If
     End Sub
 
@@ -24,21 +24,21 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub ChooseInputFile(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Me.SaveDialog().Filter = StringLookup.GetString2(-871719879)
-        Me.SaveDialog().Title = StringLookup.GetString2(-871719713)
-        Me.SaveDialog().FileName = String.Empty
+        Me.sfdMain.Filter = StringLookup.GetString2(-871719879)
+        Me.sfdMain.Title = StringLookup.GetString2(-871719713)
+        Me.sfdMain.FileName = String.Empty
 
         If AppUtils._workFolder = String.Empty Then
-            Me.SaveDialog().InitialDirectory = Application.StartupPath
+            Me.sfdMain.InitialDirectory = Application.StartupPath
         Else
-            Me.SaveDialog().InitialDirectory = AppUtils._workFolder
+            Me.sfdMain.InitialDirectory = AppUtils._workFolder
         End If
 
-        If Me.SaveDialog().ShowDialog = Windows.Forms.DialogResult.OK Then
-            If Me.SaveDialog().FileName <> String.Empty Then
+        If Me.sfdMain.ShowDialog = Windows.Forms.DialogResult.OK Then
+            If Me.sfdMain.FileName <> String.Empty Then
                 'Get the path and save...
-                AppUtils._workFolder = System.IO.Path.GetDirectoryName(Me.SaveDialog().FileName)
-                Me.GetSearchTextBox().Text = Me.SaveDialog().FileName
+                AppUtils._workFolder = System.IO.Path.GetDirectoryName(Me.sfdMain.FileName)
+                Me.txtE3ReportFilePath.Text = Me.sfdMain.FileName
             End If
         End If
 
@@ -48,10 +48,10 @@ Partial Public Class frmMain
         Try
             ' CChar(vbCrLf) keeps only the carriage return; the separate vbLf entry covers the
             ' line feed. A blank or whitespace-only path does nothing.
-            If Me.GetSearchTextBox().Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf)) <> String.Empty Then
-                If IO.Directory.Exists(IO.Path.GetDirectoryName(Me.GetSearchTextBox().Text)) Then
+            If Me.txtE3ReportFilePath.Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf)) <> String.Empty Then
+                If IO.Directory.Exists(IO.Path.GetDirectoryName(Me.txtE3ReportFilePath.Text)) Then
                     Dim sipsi As New ProcessStartInfo
-                    sipsi.FileName = IO.Path.GetDirectoryName(Me.GetSearchTextBox().Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf)))
+                    sipsi.FileName = IO.Path.GetDirectoryName(Me.txtE3ReportFilePath.Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf)))
                     sipsi.WindowStyle = ProcessWindowStyle.Normal
 
                     'show the processing folder with windows explorer
@@ -69,25 +69,25 @@ Partial Public Class frmMain
 
     Private Sub RunExport()
         'check error
-        If Me.GetRowsGrid().Rows.Count <= 0 Then
+        If Me.dgvE3Files.Rows.Count <= 0 Then
             MsgBox("No files are processing now.", MsgBoxStyle.Information, AppUtils._appTitle)
             Exit Sub
-        ElseIf Me.GetPresetComboBox().SelectedIndex <> 0 AndAlso Me.GetSourceList().Items.Count <= 0 Then
+        ElseIf Me.cboE3AnalyseSheets.SelectedIndex <> 0 AndAlso Me.lstE3TargetCommonSheets.Items.Count <= 0 Then
             MsgBox("It is necessary to select at least one chart column for output CSV report.", MsgBoxStyle.OkOnly)
             Exit Sub
-        ElseIf Me.GetSourceComboBox().SelectedIndex < 2 AndAlso AppUtils.CheckFileAssociation() <> AppUtils.ResultCode.Success Then
+        ElseIf Me.cboE3ExcelFileType.SelectedIndex < 2 AndAlso AppUtils.CheckFileAssociation() <> AppUtils.ResultCode.Success Then
             MsgBox("The quick condenced report format only can be exported into csv/tsv file," & _
                    vbCrLf & "and it cannot include the header information.", MsgBoxStyle.Information, AppUtils._appTitle)
             Exit Sub
-        ElseIf Me.GetFifthModeRadio().Checked = False AndAlso Me.GetSearchTextBox().Text.Trim = String.Empty Then
+        ElseIf Me.optE3ShowReportDirectly.Checked = False AndAlso Me.txtE3ReportFilePath.Text.Trim = String.Empty Then
             MsgBox("It is necessary to specify a report path first.", MsgBoxStyle.Information, AppUtils._appTitle)
             Exit Sub
         End If
 
-        Me.GetOptionsPanel().Enabled = False
-        CType(Me.SideListBar(), Control).Enabled = False
-        Me.GetExportButton().Enabled = False
-        Me.GetImportButton().Enabled = False
+        Me.pnlE3ExcelAnalysis.Enabled = False
+        CType(Me.lbrMain, Control).Enabled = False
+        Me.cmdConsoleRun.Enabled = False
+        Me.cmdConsoleResetAll.Enabled = False
 
         If _csvConverter IsNot Nothing Then
             _csvConverter = Nothing
@@ -95,7 +95,7 @@ Partial Public Class frmMain
         _csvConverter = New ReportExporter
 
 
-        For Each dr As DataGridViewRow In Me.GetRowsGrid().Rows
+        For Each dr As DataGridViewRow In Me.dgvE3Files.Rows
             ' The same file can sit in more than one grid row; it is only passed to the exporter
             ' once.
             If Not _csvConverter._sourceFiles.Contains(dr.Cells(0).Value.ToString) Then
@@ -104,7 +104,7 @@ Partial Public Class frmMain
         Next
 
         Dim mys As String
-        For Each Item In Me.GetSourceList().Items
+        For Each Item In Me.lstE3TargetCommonSheets.Items
             mys = CType(Item, String)
             ' Every entry in the source list must be a key in PathLookup. A missing key makes the
             ' dictionary throw KeyNotFoundException.
@@ -113,38 +113,38 @@ Partial Public Class frmMain
 
         ' Preset 0 scans the columns from the files themselves, which is why the column check
         ' above skips that preset.
-        _csvConverter._scanFileColumns = IIf(Me.GetPresetComboBox().SelectedIndex = 0, True, False)
+        _csvConverter._scanFileColumns = IIf(Me.cboE3AnalyseSheets.SelectedIndex = 0, True, False)
 
-        If Me.GetVerboseCheckBox().Checked Then
+        If Me.chkE3Header.Checked Then
             _csvConverter._outputMode = AppUtils.DataSpec.Whole
         Else
             _csvConverter._outputMode = AppUtils.DataSpec.Condensed
         End If
 
-        If Me.GetFifthModeRadio().Checked Then
-            _csvConverter._postAction = ReportExporter.ReportAction.Preview
+        If Me.optE3ShowReportDirectly.Checked Then
+            _csvConverter._postAction = ReportExporter.ReportAction.ByFolder
             ' Preview writes to a fixed file under the startup folder. ViewReport reads the same
             ' path, so the two string ids must stay the same.
             _csvConverter._outputPath = Application.StartupPath & StringLookup.GetString2(-871697716)
         Else
-            _csvConverter._postAction = ReportExporter.ReportAction.SaveToFile
+            _csvConverter._postAction = ReportExporter.ReportAction.ByFileName
             ' Unlike the checks above, tabs are trimmed here as well.
-            _csvConverter._outputPath = Me.GetSearchTextBox().Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf), CChar(vbTab))
+            _csvConverter._outputPath = Me.txtE3ReportFilePath.Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf), CChar(vbTab))
         End If
 
         _csvConverter._outputFormat = AppUtils.OutputFormat.CSV 'default to CSV
         _csvConverter.MainForm = Me
 
-        If AppUtils._registrationSlotA.Status = AppUtils.LicenseStatus.Unknown Then
-            AppUtils._registrationSlotA.Status = AppUtils._registrationSlotC.Status
-            AppUtils._registrationSlotA.Info = AppUtils._registrationSlotC.Info
+        If AppUtils._registrationSlotA.Edition = AppUtils.LicenseStatus.Unknown Then
+            AppUtils._registrationSlotA.Edition = AppUtils._registrationSlotC.Edition
+            AppUtils._registrationSlotA.LicenseText = AppUtils._registrationSlotC.LicenseText
         End If
 
-        If AppUtils._registrationSlotC.Status = AppUtils._registrationSlotD.Status Then
-            AppUtils._registrationSlotA.Status = AppUtils._registrationSlotC.Status
+        If AppUtils._registrationSlotC.Edition = AppUtils._registrationSlotD.Edition Then
+            AppUtils._registrationSlotA.Edition = AppUtils._registrationSlotC.Edition
         End If
 
-        If AppUtils._registration.Status = AppUtils.LicenseStatus.Unknown Then
+        If AppUtils._registration.Edition = AppUtils.LicenseStatus.Unknown Then
             MsgBox(_csvConverter.GetLineEnding(), MsgBoxStyle.OkOnly, AppUtils._appTitle)
         End If
         _csvConverter.StartExport()
@@ -153,68 +153,68 @@ Partial Public Class frmMain
     Private Sub ResetSettings()
         ' Nothing is reset unless the user answers Yes.
         If MsgBox(StringLookup.GetString2(-871726242), MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
-            Me.GetDryRunCheckBox().Checked = False
+            Me.chkE3Subfolders.Checked = False
 
-            Me.GetSourceComboBox().SelectedIndex = 0
-            Me.GetSearchTextBox().Clear()
-            Me.GetVerboseCheckBox().Checked = False
-            Me.GetTargetList().Items.Clear()
-            Me.GetSourceList().Items.Clear()
+            Me.cboE3ExcelFileType.SelectedIndex = 0
+            Me.txtE3ReportFilePath.Clear()
+            Me.chkE3Header.Checked = False
+            Me.lstE3AllSheets.Items.Clear()
+            Me.lstE3TargetCommonSheets.Items.Clear()
 
-            Me.GetPresetComboBox().SelectedIndex = 0
+            Me.cboE3AnalyseSheets.SelectedIndex = 0
             ClearLists(Nothing, Nothing)
 
-            Me.OutputTextBox().Clear()
+            Me.txtConsoleDisplay.Clear()
             ' This leaves preview mode selected, so an export after a reset needs no report path.
-            Me.GetFifthModeRadio().Checked = True
+            Me.optE3ShowReportDirectly.Checked = True
             DoStatusText(StringLookup.GetString2(-871710913))
         End If
     End Sub
 
     Private Sub ResetReportSettings()
         If MsgBox(StringLookup.GetString2(-871726242), MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
-            Me.ActiveCheckBox().Checked = False
-            Me.ArchiveComboBox().Items.Clear()
+            Me.chkF1Subfolders.Checked = False
+            Me.cboF1Operation.Items.Clear()
             ' The four entries are added in a fixed order, so their index positions are the same
             ' after every reset.
-            Me.ArchiveComboBox().Items.Add(StringLookup.GetString2(-871711757))
-            Me.ArchiveComboBox().Items.Add(StringLookup.GetString2(-871711860))
-            Me.ArchiveComboBox().Items.Add(StringLookup.GetString2(-871711843))
-            Me.ArchiveComboBox().Items.Add(StringLookup.GetString2(-871711832))
+            Me.cboF1Operation.Items.Add(StringLookup.GetString2(-871711757))
+            Me.cboF1Operation.Items.Add(StringLookup.GetString2(-871711860))
+            Me.cboF1Operation.Items.Add(StringLookup.GetString2(-871711843))
+            Me.cboF1Operation.Items.Add(StringLookup.GetString2(-871711832))
 
 
-            Me.GetLblF1DeleteWarning().Visible = False
-            Me.GetLblF1ConditionNote().Visible = False
-            Me.GetLstF1Conditions().Items.Clear()
+            Me.lblF1DeleteWarning.Visible = False
+            Me.lblF1ConditionNote.Visible = False
+            Me.cboF1Condition.Items.Clear()
 
-            Me.SortOrderComboBox().Visible = False
-            Me.GetLblF1Value1().Visible = False
-            Me.GetTxtF1Value().Clear()
-            Me.GetTxtF1Value().Visible = False
-            Me.GetDtpF1DateValue().Visible = False
+            Me.cboF1Condition2.Visible = False
+            Me.lblF1Value1.Visible = False
+            Me.txtF1Value.Clear()
+            Me.txtF1Value.Visible = False
+            Me.dtpF1DateValue.Visible = False
 
-            Me.GetLblF1RenameApproach().Visible = False
-            Me.GetCboF1RenameApproach().Visible = False
-            Me.GetChkF1RenIncExt().Visible = False
+            Me.lblF1RenameApproach.Visible = False
+            Me.cboF1RenameApproach.Visible = False
+            Me.chkF1RenIncExt.Visible = False
 
-            Me.GetLblF1Rename1().Visible = False
-            Me.GetTxtF1Rename1().Visible = False
-            Me.GetTxtF1Rename1().Clear()
-            Me.GetChkF1RenCaseSensitive().Visible = False
+            Me.lblF1Rename1.Visible = False
+            Me.txtF1Rename1.Visible = False
+            Me.txtF1Rename1.Clear()
+            Me.chkF1RenCaseSensitive.Visible = False
 
-            Me.GetLblF1Rename2().Visible = False
-            Me.GetTxtF1Rename2().Visible = False
-            Me.GetTxtF1Rename2().Clear()
-            Me.GetChkF1CaseSensitive().Visible = False
+            Me.lblF1Rename2.Visible = False
+            Me.txtF1Rename2.Visible = False
+            Me.txtF1Rename2.Clear()
+            Me.chkF1CaseSensitive.Visible = False
 
-            Me.GetLblF1OutputFolder().Visible = False
-            Me.ArchiveTextBox().Visible = False
-            Me.ArchiveTextBox().Clear()
-            Me.GetCmdF1OutputFolderPath().Visible = False
-            Me.GetCmdF1ViewOutputFolder().Visible = False
+            Me.lblF1OutputFolder.Visible = False
+            Me.txtF1OutputFolder.Visible = False
+            Me.txtF1OutputFolder.Clear()
+            Me.cmdF1OutputFolderPath.Visible = False
+            Me.cmdF1ViewOutputFolder.Visible = False
 
             ClearBothLists(Nothing, Nothing)
-            Me.OutputTextBox().Clear()
+            Me.txtConsoleDisplay.Clear()
 
             DoStatusText(StringLookup.GetString2(-871710913))
 
@@ -223,7 +223,7 @@ Partial Public Class frmMain
 
     Public Sub DoShowAnalysisReport(ByVal szReportPath As String, ByVal bSaveToFile As Boolean)
 
-        If Me.GetSearchTextBox().InvokeRequired Then
+        If Me.txtE3ReportFilePath.InvokeRequired Then
             ' This may be called from a thread other than the UI thread, so the call is re-posted
             ' through Invoke with the same arguments and everything below runs only on the UI
             ' thread.
@@ -314,23 +314,23 @@ Partial Public Class frmMain
     Private Sub ViewReport(ByVal sender As Object, ByVal e As System.EventArgs)
         ' In preview mode the table opens only when files are listed. A path that does not exist
         ' shows nothing, because DoShowAnalysisReport checks the file first.
-        If Me.GetFifthModeRadio().Checked Then
-            If Me.GetRowsGrid().Rows.Count > 0 Then
+        If Me.optE3ShowReportDirectly.Checked Then
+            If Me.dgvE3Files.Rows.Count > 0 Then
                 DoShowAnalysisReport(Application.StartupPath & StringLookup.GetString2(-871697716), False)
             End If
         Else
-            DoShowAnalysisReport(Me.GetSearchTextBox().Text, True)
+            DoShowAnalysisReport(Me.txtE3ReportFilePath.Text, True)
         End If
     End Sub
 
     Private Sub ToggleInputControls(ByVal sender As Object, ByVal e As System.EventArgs)
         ' The report path controls only matter when saving to a file, so they are disabled while
         ' preview is chosen.
-        Me.GetSelectReportPathButton().Enabled = Not Me.GetFifthModeRadio().Checked
-        Me.GetSearchTextBox().Enabled = Not Me.GetFifthModeRadio().Checked
-        Me.GetViewOutputPathButton().Enabled = Not Me.GetFifthModeRadio().Checked
-        Me.GetBrowseButton().Enabled = Not Me.GetFifthModeRadio().Checked
-        Me.GetSaveButton().Enabled = Not Me.GetFifthModeRadio().Checked
+        Me.lblE3ReportFilePath.Enabled = Not Me.optE3ShowReportDirectly.Checked
+        Me.txtE3ReportFilePath.Enabled = Not Me.optE3ShowReportDirectly.Checked
+        Me.cmdE3BrowseReportFilePath.Enabled = Not Me.optE3ShowReportDirectly.Checked
+        Me.cmdE3ReportFilePath.Enabled = Not Me.optE3ShowReportDirectly.Checked
+        Me.cmdE3ShowAnalysisReport.Enabled = Not Me.optE3ShowReportDirectly.Checked
     End Sub
 
     Private Sub RunCurrentAction(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -407,23 +407,23 @@ Partial Public Class frmMain
     Private Sub ChooseFolder(ByVal sender As Object, ByVal e As System.EventArgs)
         ' If the remembered folder no longer exists, the dialog falls back to the startup folder.
         If Directory.Exists(AppUtils._workFolder) Then
-            Me.FolderDialog().SelectedPath = AppUtils._workFolder
+            Me.fbdMain.SelectedPath = AppUtils._workFolder
         Else
-            Me.FolderDialog().SelectedPath = Application.StartupPath
+            Me.fbdMain.SelectedPath = Application.StartupPath
         End If
 
         ' This uses the same index as the extension filter in CollectMatchingFiles: 0 for .cif,
         ' otherwise .rt.
-        If Me.SortComboBox2().SelectedIndex = 0 Then
-            Me.FolderDialog().Description = StringLookup.GetString2(-871723800)
+        If Me.cboC5TargetFileType.SelectedIndex = 0 Then
+            Me.fbdMain.Description = StringLookup.GetString2(-871723800)
         Else
-            Me.FolderDialog().Description = StringLookup.GetString2(-871723874)
+            Me.fbdMain.Description = StringLookup.GetString2(-871723874)
         End If
 
-        Me.FolderDialog().ShowNewFolderButton = False
-        If Me.FolderDialog().ShowDialog() = Windows.Forms.DialogResult.OK Then
-            If Directory.Exists(Me.FolderDialog().SelectedPath) Then
-                AddFolderRows(Me.FolderDialog().SelectedPath, Me.GetIncludeSubfoldersCheckBox().Checked)
+        Me.fbdMain.ShowNewFolderButton = False
+        If Me.fbdMain.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            If Directory.Exists(Me.fbdMain.SelectedPath) Then
+                AddFolderRows(Me.fbdMain.SelectedPath, Me.chkC5SubFolders.Checked)
             End If
         End If
     End Sub
@@ -435,7 +435,7 @@ Partial Public Class frmMain
         Dim alFilePaths As New ArrayList
 
         '1. checkt the folder path is duplicated?
-        For Each dr As DataGridViewRow In Me.ItemsGrid().Rows
+        For Each dr As DataGridViewRow In Me.dgvC5Folders.Rows
             ' Folders are compared case-insensitively. A folder that is already listed is still
             ' rescanned, and the new files are deduplicated in AddFilePaths2.
             If dr.Cells(0).Value.ToString.ToLower = FileDirectory.ToLower Then
@@ -444,13 +444,13 @@ Partial Public Class frmMain
             End If
         Next
         If Not bFolderNameCheck Then
-            Me.ItemsGrid().Rows.Add(New Object() {FileDirectory})
+            Me.dgvC5Folders.Rows.Add(New Object() {FileDirectory})
         End If
 
-        If Me.ItemsGrid().Rows.Count > 0 Then
-            Me.ItemsGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+        If Me.dgvC5Folders.Rows.Count > 0 Then
+            Me.dgvC5Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
         Else
-            Me.ItemsGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+            Me.dgvC5Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
         End If
 
         '2. scan the directory
@@ -480,7 +480,7 @@ Partial Public Class frmMain
             ' The extension is lowercased, so ".CIF" and ".Cif" also match.
             Dim extension As String = Path.GetExtension(FileItem).ToLower
 
-            Select Case Me.SortComboBox2().SelectedIndex
+            Select Case Me.cboC5TargetFileType.SelectedIndex
                 Case 0
 
                     If extension = ".cif" Then
@@ -521,7 +521,7 @@ Partial Public Class frmMain
                 If sFilePath <> String.Empty Then
                     bFolderNameCheck = False
 
-                    For Each dr As DataGridViewRow In Me.HistoryGrid().Rows
+                    For Each dr As DataGridViewRow In Me.dgvC5Files.Rows
                         If dr.Cells(0).Value = sFilePath Then
                             bFolderNameCheck = True
                             Exit For
@@ -529,7 +529,7 @@ Partial Public Class frmMain
                     Next
 
                     If Not bFolderNameCheck Then
-                        Me.HistoryGrid().Rows.Add(New Object() {sFilePath})
+                        Me.dgvC5Files.Rows.Add(New Object() {sFilePath})
                     End If
                 End If
 
@@ -539,7 +539,7 @@ Partial Public Class frmMain
             ' An empty array would fail here, and the Catch below would absorb it.
             AppUtils._workFolder = System.IO.Path.GetDirectoryName(sFilePaths(0))
 
-            Me.HistoryGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            Me.dgvC5Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
 
             UpdateHeaderCount()
         Catch ex As Exception
@@ -551,7 +551,7 @@ Partial Public Class frmMain
     Private Sub UpdateHeaderCount()
         Dim mstime As String = "CIF"
 
-        If Me.SortComboBox2().SelectedIndex = 0 Then
+        If Me.cboC5TargetFileType.SelectedIndex = 0 Then
             mstime = "CIF"
         Else
             mstime = "RT"
@@ -559,27 +559,27 @@ Partial Public Class frmMain
 
         ' The count goes into the header text, e.g. 0 rows gives "0 CIF to be processed" and 3
         ' rows gives "3 CIFs to be processed". Any index other than 0 shows RT.
-        If Me.HistoryGrid().Rows.Count <= 1 Then
-            Me.HistoryGrid().Columns(0).HeaderText = CStr(Me.HistoryGrid().Rows.Count) & " " & mstime & " to be processed" 'Ex 1 CIF to be processed
+        If Me.dgvC5Files.Rows.Count <= 1 Then
+            Me.dgvC5Files.Columns(0).HeaderText = CStr(Me.dgvC5Files.Rows.Count) & " " & mstime & " to be processed" 'Ex 1 CIF to be processed
         Else
-            Me.HistoryGrid().Columns(0).HeaderText = CStr(Me.HistoryGrid().Rows.Count) & " " & mstime & "s to be processed" 'Ex CIFs to be processed
+            Me.dgvC5Files.Columns(0).HeaderText = CStr(Me.dgvC5Files.Rows.Count) & " " & mstime & "s to be processed" 'Ex CIFs to be processed
         End If
     End Sub
 
     Private Sub RemoveSelectedRows3(ByVal sender As Object, ByVal e As System.EventArgs)
-        If Me.ItemsGrid().SelectedRows.Count > 0 Then
+        If Me.dgvC5Folders.SelectedRows.Count > 0 Then
             Dim alCompareRemoveFiles As New ArrayList
 
 
-            For Each drSelect As DataGridViewRow In Me.ItemsGrid().SelectedRows
+            For Each drSelect As DataGridViewRow In Me.dgvC5Folders.SelectedRows
                 Dim selectFile As String = drSelect.Cells(0).Value.ToString.ToLower
                 Dim FoundFile As String
 
                 'scan the folder first
-                If Me.GetIncludeSubfoldersCheckBox().Checked Then
+                If Me.chkC5SubFolders.Checked Then
                     'it is neccessary to delete the folder and its subfolders
                     '1. scanning
-                    For Each itemRow As DataGridViewRow In Me.HistoryGrid().Rows
+                    For Each itemRow As DataGridViewRow In Me.dgvC5Files.Rows
                         FoundFile = itemRow.Cells(0).Value.ToString.ToLower
                         Dim foundFolder As String = System.IO.Path.GetDirectoryName(FoundFile)
                         ' Appending a backslash means a folder only matches its own subfolders,
@@ -591,7 +591,7 @@ Partial Public Class frmMain
                     Next
                 Else
                     '2. scan the exact matching file
-                    For Each itemRow As DataGridViewRow In Me.HistoryGrid().Rows
+                    For Each itemRow As DataGridViewRow In Me.dgvC5Files.Rows
                         FoundFile = itemRow.Cells(0).Value.ToString.ToLower
                         If System.IO.Path.GetDirectoryName(FoundFile) = selectFile Then
                             alCompareRemoveFiles.Add(FoundFile)
@@ -600,33 +600,33 @@ Partial Public Class frmMain
 
                 End If
 
-                Me.HistoryGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+                Me.dgvC5Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
                 '3. delete the file info from the processing file table
                 For Each removefile As String In alCompareRemoveFiles
-                    For Each itemProcessModeRow As DataGridViewRow In Me.HistoryGrid().Rows
+                    For Each itemProcessModeRow As DataGridViewRow In Me.dgvC5Files.Rows
                         ' Exit For right after Remove is needed: the grid's row collection cannot
                         ' keep being enumerated once a row has been removed from it.
                         If itemProcessModeRow.Cells(0).Value.ToString.ToLower = removefile Then
-                            Me.HistoryGrid().Rows.Remove(itemProcessModeRow)
+                            Me.dgvC5Files.Rows.Remove(itemProcessModeRow)
                             Exit For
                         End If
                     Next
                 Next
 
-                Me.ItemsGrid().Rows.Remove(drSelect)
+                Me.dgvC5Folders.Rows.Remove(drSelect)
             Next
 
-            If Me.HistoryGrid().SelectedRows.Count > 0 Then
-                Me.HistoryGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            If Me.dgvC5Files.SelectedRows.Count > 0 Then
+                Me.dgvC5Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else
-                Me.HistoryGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+                Me.dgvC5Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
             UpdateHeaderCount()
 
-            If Me.ItemsGrid().SelectedRows.Count > 0 Then
-                Me.ItemsGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            If Me.dgvC5Folders.SelectedRows.Count > 0 Then
+                Me.dgvC5Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else
-                Me.ItemsGrid().Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+                Me.dgvC5Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
 
             UpdateNinthGridHeader()

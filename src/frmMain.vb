@@ -481,7 +481,6 @@ Partial Public Class frmMain
     ''' it must be set before any lock on it is taken.
     ''' </summary>
     Private _syncRoot As Object
-    Private _appSettings As AppSettings
     ''' <summary>
     ''' These fields hold Nothing until assigned. They are declared without WithEvents, so any
     ''' events they raise reach this form only through AddHandler, never through a Handles clause.

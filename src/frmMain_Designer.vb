@@ -2,679 +2,679 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Lays out ResultPanel and the task panels inside MainSplitter.Panel2, fills their option
+    ''' Lays out pnlConsole and the task panels inside spcMain.Panel2, fills their option
     ''' lists from StringLookup with index 0 selected, and hides every task panel. The order of the
-    ''' size steps matters: ResultPanel.Height and ContentPanel.Height are read by later blocks.
+    ''' size steps matters: pnlConsole.Height and pnlE1ExcelConvertToCsv.Height are read by later blocks.
     ''' </summary>
     Private Sub InitializeLayout()
-        ' Runs before any size is read from MainSplitter.Panel2 or the controls below. The
+        ' Runs before any size is read from spcMain.Panel2 or the controls below. The
         ' measurements that follow are taken after it returns.
         MoveControlsToPanel2()
-        ResultPanel.Height = 100
+        pnlConsole.Height = 100
         ' The height is set before docking. Bottom docking keeps the panel's height and stretches
-        ' its width to the parent, and OutputTextBox.Width below is computed from that width.
-        ResultPanel.Dock = DockStyle.Bottom
-        OutputTextBox.Left = ResultPanel.Left + 1
-        OutputTextBox.Top = 1
-        ' The text box is 98 high when ResultPanel is 100, with a 1 pixel margin above and below.
-        OutputTextBox.Height = ResultPanel.Height - 2
-        ' Leaves 110 pixels at the right for the two buttons. Example: ResultPanel 800 wide gives
+        ' its width to the parent, and txtConsoleDisplay.Width below is computed from that width.
+        pnlConsole.Dock = DockStyle.Bottom
+        txtConsoleDisplay.Left = pnlConsole.Left + 1
+        txtConsoleDisplay.Top = 1
+        ' The text box is 98 high when pnlConsole is 100, with a 1 pixel margin above and below.
+        txtConsoleDisplay.Height = pnlConsole.Height - 2
+        ' Leaves 110 pixels at the right for the two buttons. Example: pnlConsole 800 wide gives
         ' a text box 690 wide, and the buttons start 5 pixels past its right edge.
-        OutputTextBox.Width = ResultPanel.Width - 110
-        GetExportButton.Left = OutputTextBox.Right + 5
-        GetExportButton.Width = 115
+        txtConsoleDisplay.Width = pnlConsole.Width - 110
+        cmdConsoleRun.Left = txtConsoleDisplay.Right + 5
+        cmdConsoleRun.Width = 115
         ' Only the import button's Top is set. The export button keeps its designer Top, and the
         ' import button sits 5 pixels below it.
-        GetImportButton.Top = GetExportButton.Bottom + 5
-        GetImportButton.Left = OutputTextBox.Right + 5
-        GetImportButton.Width = 115
-        ' ResultPanel is hidden, but its Height still counts. Most task panels below subtract
-        ' ResultPanel.Height, so the 100 pixels at the bottom stay free for it when it is shown.
+        cmdConsoleResetAll.Top = cmdConsoleRun.Bottom + 5
+        cmdConsoleResetAll.Left = txtConsoleDisplay.Right + 5
+        cmdConsoleResetAll.Width = 115
+        ' pnlConsole is hidden, but its Height still counts. Most task panels below subtract
+        ' pnlConsole.Height, so the 100 pixels at the bottom stay free for it when it is shown.
         ' Visible does not change Height, so the hidden panel still reserves the space.
-        ResultPanel.Visible = False
+        pnlConsole.Visible = False
 
-        ContentPanel.Left = 0
-        ' Every task panel uses columnprovider_grid1.Height as its Top, so the panels start
+        pnlE1ExcelConvertToCsv.Left = 0
+        ' Every task panel uses pnlTop.Height as its Top, so the panels start
         ' directly below that grid. The panels are stacked in the same area, and only one should
         ' be shown at a time.
-        ContentPanel.Top = columnprovider_grid1.Height
-        ContentPanel.Width = MainSplitter.Panel2.Width
-        ' This is the height of the area between columnprovider_grid1 and ResultPanel, less a 5
-        ' pixel gap. Example: Panel2 600, grid 150 and ResultPanel 100 give 600 - 150 - 100 - 5 =
-        ' 345. ResultPanel.Height must already be set when this runs, so keep it after the
-        ' ResultPanel block.
-        ContentPanel.Height = MainSplitter.Panel2.Height - columnprovider_grid1.Height - ResultPanel.Height - 5
-        ContentPanel.Visible = False
+        pnlE1ExcelConvertToCsv.Top = pnlTop.Height
+        pnlE1ExcelConvertToCsv.Width = spcMain.Panel2.Width
+        ' This is the height of the area between pnlTop and pnlConsole, less a 5
+        ' pixel gap. Example: Panel2 600, grid 150 and pnlConsole 100 give 600 - 150 - 100 - 5 =
+        ' 345. pnlConsole.Height must already be set when this runs, so keep it after the
+        ' pnlConsole block.
+        pnlE1ExcelConvertToCsv.Height = spcMain.Panel2.Height - pnlTop.Height - pnlConsole.Height - 5
+        pnlE1ExcelConvertToCsv.Visible = False
 
         ' Fixed black text and AliceBlue alternating rows, applied the same way to every grid
         ' here.
-        FileGrid.DefaultCellStyle.ForeColor = Color.Black
-        FileGrid.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvE1Files.DefaultCellStyle.ForeColor = Color.Black
+        dgvE1Files.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
 
-        GetFifthGridView.DefaultCellStyle.ForeColor = Color.Black
-        GetFifthGridView.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvE1Folders.DefaultCellStyle.ForeColor = Color.Black
+        dgvE1Folders.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
 
         ' Clearing first means a second run of this method rebuilds the list instead of adding
         ' duplicates. Setting SelectedIndex to 0 needs at least one item, or it throws
         ' ArgumentOutOfRangeException. It also raises SelectedIndexChanged, so any handler
         ' attached by then runs during layout.
-        GetFirstComboBox.Items.Clear()
-        GetFirstComboBox.Items.Add(StringLookup.GetString2(-871710781))
-        GetFirstComboBox.Items.Add(StringLookup.GetString2(-871710758))
-        GetFirstComboBox.Items.Add(StringLookup.GetString2(-871710737))
-        GetFirstComboBox.SelectedIndex = 0
+        cboE1ExcelFileType.Items.Clear()
+        cboE1ExcelFileType.Items.Add(StringLookup.GetString2(-871710781))
+        cboE1ExcelFileType.Items.Add(StringLookup.GetString2(-871710758))
+        cboE1ExcelFileType.Items.Add(StringLookup.GetString2(-871710737))
+        cboE1ExcelFileType.SelectedIndex = 0
 
-        GetComboBox7.Items.Clear()
-        GetComboBox7.Items.Add(StringLookup.GetString2(-871710733))
-        GetComboBox7.Items.Add(StringLookup.GetString2(-871710813))
-        GetComboBox7.SelectedIndex = 0
+        cboE1ConvertSheets.Items.Clear()
+        cboE1ConvertSheets.Items.Add(StringLookup.GetString2(-871710733))
+        cboE1ConvertSheets.Items.Add(StringLookup.GetString2(-871710813))
+        cboE1ConvertSheets.SelectedIndex = 0
 
-        ' The same six keys, in the same order, fill GetThirdComboBox, GetComboBox08, SourceCombo
-        ' and CategoryComboBox. Reordering one list alone changes what its indexes mean compared
+        ' The same six keys, in the same order, fill cboE2DelimitChar, cboC1DelimitChar, cboC4DelimitChar
+        ' and cboC5DelimitChar. Reordering one list alone changes what its indexes mean compared
         ' with the rest.
-        SortComboBox.Items.Clear()
-        SortComboBox.Items.Add(StringLookup.GetString2(-871712674))
-        SortComboBox.Items.Add(StringLookup.GetString2(-871712658))
-        SortComboBox.Items.Add(StringLookup.GetString2(-871712646))
-        SortComboBox.Items.Add(StringLookup.GetString2(-871712756))
-        SortComboBox.Items.Add(StringLookup.GetString2(-871712750))
-        SortComboBox.Items.Add(StringLookup.GetString2(-871712798))
-        SortComboBox.SelectedIndex = 0
+        cboE1DelimitChar.Items.Clear()
+        cboE1DelimitChar.Items.Add(StringLookup.GetString2(-871712674))
+        cboE1DelimitChar.Items.Add(StringLookup.GetString2(-871712658))
+        cboE1DelimitChar.Items.Add(StringLookup.GetString2(-871712646))
+        cboE1DelimitChar.Items.Add(StringLookup.GetString2(-871712756))
+        cboE1DelimitChar.Items.Add(StringLookup.GetString2(-871712750))
+        cboE1DelimitChar.Items.Add(StringLookup.GetString2(-871712798))
+        cboE1DelimitChar.SelectedIndex = 0
 
-        ProjDb.Items.Clear()
-        ProjDb.Items.Add(StringLookup.GetString2(-871712733))
-        ProjDb.Items.Add(StringLookup.GetString2(-871712572))
-        ProjDb.Items.Add(StringLookup.GetString2(-871712551))
-        ProjDb.SelectedIndex = 0
+        cboE1Linefeed.Items.Clear()
+        cboE1Linefeed.Items.Add(StringLookup.GetString2(-871712733))
+        cboE1Linefeed.Items.Add(StringLookup.GetString2(-871712572))
+        cboE1Linefeed.Items.Add(StringLookup.GetString2(-871712551))
+        cboE1Linefeed.SelectedIndex = 0
 
-        FilterComboBox.Items.Clear()
-        FilterComboBox.Items.Add(StringLookup.GetString2(-871712533))
-        FilterComboBox.Items.Add(StringLookup.GetString2(-871712620))
-        FilterComboBox.SelectedIndex = 0
+        cboE1Header.Items.Clear()
+        cboE1Header.Items.Add(StringLookup.GetString2(-871712533))
+        cboE1Header.Items.Add(StringLookup.GetString2(-871712620))
+        cboE1Header.SelectedIndex = 0
         ' Checked is set to False, but a check box raises CheckedChanged only when the value
         ' actually changes. The explicit Enabled = False lines below therefore set the disabled
         ' state of the dependent combo and label. They cannot be left to a handler.
-        accessGroupCheck.Checked = False
+        chkE1Header.Checked = False
 
-        FilterComboBox.Enabled = False
+        cboE1Header.Enabled = False
 
-        NameLabel.Enabled = False
+        lblE1Header.Enabled = False
 
-        GetComboBox02.Items.Clear()
-        GetComboBox02.Items.Add(StringLookup.GetString2(-871712580))
-        GetComboBox02.Items.Add(StringLookup.GetString2(-871712407))
-        GetComboBox02.SelectedIndex = 0
+        cboE1FieldEnclosure.Items.Clear()
+        cboE1FieldEnclosure.Items.Add(StringLookup.GetString2(-871712580))
+        cboE1FieldEnclosure.Items.Add(StringLookup.GetString2(-871712407))
+        cboE1FieldEnclosure.SelectedIndex = 0
 
-        GetComboBox032.Items.Clear()
-        GetComboBox032.Items.Add(StringLookup.GetString2(-871712477))
-        GetComboBox032.Items.Add(StringLookup.GetString2(-871712454))
-        GetComboBox032.SelectedIndex = 0
+        cboE1FieldEnclosureChar.Items.Clear()
+        cboE1FieldEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
+        cboE1FieldEnclosureChar.Items.Add(StringLookup.GetString2(-871712454))
+        cboE1FieldEnclosureChar.SelectedIndex = 0
         ' Visible is forced to True whatever the designer set.
-        GetComboBox032.Visible = True
+        cboE1FieldEnclosureChar.Visible = True
 
-        GetComboBox4.Items.Clear()
-        GetComboBox4.Items.Add(StringLookup.GetString2(-871712477))
-        GetComboBox4.Items.Add(StringLookup.GetString2(-871712303))
-        GetComboBox4.SelectedIndex = 0
-        GetComboBox4.Visible = True
+        cboE1EscapeEnclosureChar.Items.Clear()
+        cboE1EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
+        cboE1EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712303))
+        cboE1EscapeEnclosureChar.SelectedIndex = 0
+        cboE1EscapeEnclosureChar.Visible = True
 
-        GRP_LoginCreds.Left = 0
-        GRP_LoginCreds.Top = columnprovider_grid1.Height
-        GRP_LoginCreds.Width = MainSplitter.Panel2.Width
-        ' This copies ContentPanel.Height instead of recomputing it, so it must stay after the
-        ' ContentPanel block. The result equals the same Panel2 formula.
-        GRP_LoginCreds.Height = ContentPanel.Height
-        GRP_LoginCreds.Visible = False
+        pnlE2ExcelMergeToCsv.Left = 0
+        pnlE2ExcelMergeToCsv.Top = pnlTop.Height
+        pnlE2ExcelMergeToCsv.Width = spcMain.Panel2.Width
+        ' This copies pnlE1ExcelConvertToCsv.Height instead of recomputing it, so it must stay after the
+        ' pnlE1ExcelConvertToCsv block. The result equals the same Panel2 formula.
+        pnlE2ExcelMergeToCsv.Height = pnlE1ExcelConvertToCsv.Height
+        pnlE2ExcelMergeToCsv.Visible = False
 
-        GetSecondGridView.DefaultCellStyle.ForeColor = Color.Black
-        GetSecondGridView.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvE2Files.DefaultCellStyle.ForeColor = Color.Black
+        dgvE2Files.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
 
-        GetFirstGridView.DefaultCellStyle.ForeColor = Color.Black
-        GetFirstGridView.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvE2Folders.DefaultCellStyle.ForeColor = Color.Black
+        dgvE2Folders.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
 
-        ' Same lookup keys in the same order as GetFirstComboBox and GetSourceComboBox. A given
+        ' Same lookup keys in the same order as cboE1ExcelFileType and cboE3ExcelFileType. A given
         ' index means the same entry in all three only while the three lists stay identical.
-        GetSecondComboBox.Items.Clear()
-        GetSecondComboBox.Items.Add(StringLookup.GetString2(-871710781))
-        GetSecondComboBox.Items.Add(StringLookup.GetString2(-871710758))
-        GetSecondComboBox.Items.Add(StringLookup.GetString2(-871710737))
-        GetSecondComboBox.SelectedIndex = 0
+        cboE2ExcelFileType.Items.Clear()
+        cboE2ExcelFileType.Items.Add(StringLookup.GetString2(-871710781))
+        cboE2ExcelFileType.Items.Add(StringLookup.GetString2(-871710758))
+        cboE2ExcelFileType.Items.Add(StringLookup.GetString2(-871710737))
+        cboE2ExcelFileType.SelectedIndex = 0
 
-        GetComboBox8.Items.Clear()
-        GetComboBox8.Items.Add(StringLookup.GetString2(-871712275))
-        GetComboBox8.Items.Add(StringLookup.GetString2(-871712365))
-        GetComboBox8.SelectedIndex = 0
+        cboE2MergeSheets.Items.Clear()
+        cboE2MergeSheets.Items.Add(StringLookup.GetString2(-871712275))
+        cboE2MergeSheets.Items.Add(StringLookup.GetString2(-871712365))
+        cboE2MergeSheets.SelectedIndex = 0
 
-        GetThirdComboBox.Items.Clear()
-        GetThirdComboBox.Items.Add(StringLookup.GetString2(-871712674))
-        GetThirdComboBox.Items.Add(StringLookup.GetString2(-871712658))
-        GetThirdComboBox.Items.Add(StringLookup.GetString2(-871712646))
-        GetThirdComboBox.Items.Add(StringLookup.GetString2(-871712756))
-        GetThirdComboBox.Items.Add(StringLookup.GetString2(-871712750))
-        GetThirdComboBox.Items.Add(StringLookup.GetString2(-871712798))
-        GetThirdComboBox.SelectedIndex = 0
+        cboE2DelimitChar.Items.Clear()
+        cboE2DelimitChar.Items.Add(StringLookup.GetString2(-871712674))
+        cboE2DelimitChar.Items.Add(StringLookup.GetString2(-871712658))
+        cboE2DelimitChar.Items.Add(StringLookup.GetString2(-871712646))
+        cboE2DelimitChar.Items.Add(StringLookup.GetString2(-871712756))
+        cboE2DelimitChar.Items.Add(StringLookup.GetString2(-871712750))
+        cboE2DelimitChar.Items.Add(StringLookup.GetString2(-871712798))
+        cboE2DelimitChar.SelectedIndex = 0
 
-        GetFifthComboBox.Items.Clear()
-        GetFifthComboBox.Items.Add(StringLookup.GetString2(-871712733))
-        GetFifthComboBox.Items.Add(StringLookup.GetString2(-871712572))
-        GetFifthComboBox.Items.Add(StringLookup.GetString2(-871712551))
-        GetFifthComboBox.SelectedIndex = 0
+        cboE2Linefeed.Items.Clear()
+        cboE2Linefeed.Items.Add(StringLookup.GetString2(-871712733))
+        cboE2Linefeed.Items.Add(StringLookup.GetString2(-871712572))
+        cboE2Linefeed.Items.Add(StringLookup.GetString2(-871712551))
+        cboE2Linefeed.SelectedIndex = 0
 
-        ModeComboBox2.Items.Clear()
-        ModeComboBox2.Items.Add(StringLookup.GetString2(-871712533))
-        ModeComboBox2.Items.Add(StringLookup.GetString2(-871712620))
-        ModeComboBox2.SelectedIndex = 0
-        GetEnableCheckBox.Checked = False
+        cboE2Header.Items.Clear()
+        cboE2Header.Items.Add(StringLookup.GetString2(-871712533))
+        cboE2Header.Items.Add(StringLookup.GetString2(-871712620))
+        cboE2Header.SelectedIndex = 0
+        chkE2Header.Checked = False
 
-        ModeComboBox2.Enabled = False
-        GetThirdLabel.Enabled = False
+        cboE2Header.Enabled = False
+        lblE2Header.Enabled = False
 
-        GetComboBox052.Items.Clear()
-        GetComboBox052.Items.Add(StringLookup.GetString2(-871712580))
-        GetComboBox052.Items.Add(StringLookup.GetString2(-871712407))
-        GetComboBox052.SelectedIndex = 0
+        cboE2FieldEnclosure.Items.Clear()
+        cboE2FieldEnclosure.Items.Add(StringLookup.GetString2(-871712580))
+        cboE2FieldEnclosure.Items.Add(StringLookup.GetString2(-871712407))
+        cboE2FieldEnclosure.SelectedIndex = 0
 
-        GetComboBox04.Items.Clear()
-        GetComboBox04.Items.Add(StringLookup.GetString2(-871712477))
-        GetComboBox04.Items.Add(StringLookup.GetString2(-871712454))
-        GetComboBox04.SelectedIndex = 0
+        cboE2FieldEnclosureChar.Items.Clear()
+        cboE2FieldEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
+        cboE2FieldEnclosureChar.Items.Add(StringLookup.GetString2(-871712454))
+        cboE2FieldEnclosureChar.SelectedIndex = 0
 
-        LevelComboBox2.Items.Clear()
-        LevelComboBox2.Items.Add(StringLookup.GetString2(-871712477))
-        LevelComboBox2.Items.Add(StringLookup.GetString2(-871712303))
-        LevelComboBox2.SelectedIndex = 0
+        cboE2EscapeEnclosureChar.Items.Clear()
+        cboE2EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
+        cboE2EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712303))
+        cboE2EscapeEnclosureChar.SelectedIndex = 0
 
-        GetOptionsPanel.Left = 0
-        GetOptionsPanel.Top = columnprovider_grid1.Height
-        GetOptionsPanel.Width = MainSplitter.Panel2.Width
-        ' This also takes ContentPanel.Height and depends on that block running first.
-        GetOptionsPanel.Height = ContentPanel.Height
-        GetOptionsPanel.Visible = False
+        pnlE3ExcelAnalysis.Left = 0
+        pnlE3ExcelAnalysis.Top = pnlTop.Height
+        pnlE3ExcelAnalysis.Width = spcMain.Panel2.Width
+        ' This also takes pnlE1ExcelConvertToCsv.Height and depends on that block running first.
+        pnlE3ExcelAnalysis.Height = pnlE1ExcelConvertToCsv.Height
+        pnlE3ExcelAnalysis.Visible = False
 
-        GetRowsGrid.DefaultCellStyle.ForeColor = Color.Black
-        GetRowsGrid.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
-        Grid2OffScnGrid_Login.DefaultCellStyle.ForeColor = Color.Black
-        Grid2OffScnGrid_Login.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvE3Files.DefaultCellStyle.ForeColor = Color.Black
+        dgvE3Files.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvE3Folders.DefaultCellStyle.ForeColor = Color.Black
+        dgvE3Folders.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
 
-        GetSourceComboBox.Items.Clear()
-        GetSourceComboBox.Items.Add(StringLookup.GetString2(-871710781))
-        GetSourceComboBox.Items.Add(StringLookup.GetString2(-871710758))
-        GetSourceComboBox.Items.Add(StringLookup.GetString2(-871710737))
-        GetSourceComboBox.SelectedIndex = 0
+        cboE3ExcelFileType.Items.Clear()
+        cboE3ExcelFileType.Items.Add(StringLookup.GetString2(-871710781))
+        cboE3ExcelFileType.Items.Add(StringLookup.GetString2(-871710758))
+        cboE3ExcelFileType.Items.Add(StringLookup.GetString2(-871710737))
+        cboE3ExcelFileType.SelectedIndex = 0
 
-        GetPresetComboBox.Items.Clear()
-        GetPresetComboBox.Items.Add(StringLookup.GetString2(-871712180))
-        GetPresetComboBox.Items.Add(StringLookup.GetString2(-871712132))
-        GetPresetComboBox.SelectedIndex = 0
+        cboE3AnalyseSheets.Items.Clear()
+        cboE3AnalyseSheets.Items.Add(StringLookup.GetString2(-871712180))
+        cboE3AnalyseSheets.Items.Add(StringLookup.GetString2(-871712132))
+        cboE3AnalyseSheets.SelectedIndex = 0
 
         ' These controls start hidden.
-        GetPreviewLabel.Visible = False
-        GetTargetList.Visible = False
-        GetTotalLabel.Visible = False
-        GetSourceList.Visible = False
-        GetMoveUpButton.Visible = False
-        GetAddButton.Visible = False
+        lblE3AllSheets.Visible = False
+        lstE3AllSheets.Visible = False
+        lblE3TargetCommonSheets.Visible = False
+        lstE3TargetCommonSheets.Visible = False
+        cmdE3RemoveCommonSheet.Visible = False
+        cmdE3AddCommonSheet.Visible = False
 
-        DropPanel.Left = 0
-        DropPanel.Top = columnprovider_grid1.Height
-        DropPanel.Width = MainSplitter.Panel2.Width
-        DropPanel.Height = MainSplitter.Panel2.Height - columnprovider_grid1.Height - ResultPanel.Height - 5
-        DropPanel.Visible = False
+        pnlC1CsvMergeToCsv.Left = 0
+        pnlC1CsvMergeToCsv.Top = pnlTop.Height
+        pnlC1CsvMergeToCsv.Width = spcMain.Panel2.Width
+        pnlC1CsvMergeToCsv.Height = spcMain.Panel2.Height - pnlTop.Height - pnlConsole.Height - 5
+        pnlC1CsvMergeToCsv.Visible = False
 
-        GetFourthGridView.DefaultCellStyle.ForeColor = Color.Black
-        GetFourthGridView.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
-        GetThirdGridView.DefaultCellStyle.ForeColor = Color.Black
-        GetThirdGridView.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvC1Files.DefaultCellStyle.ForeColor = Color.Black
+        dgvC1Files.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvC1Folders.DefaultCellStyle.ForeColor = Color.Black
+        dgvC1Folders.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
 
-        ModeComboBox.Items.Clear()
-        ModeComboBox.Items.Add(StringLookup.GetString2(-871712533))
-        ModeComboBox.Items.Add(StringLookup.GetString2(-871712620))
-        ModeComboBox.SelectedIndex = 0
-        ArchiveCheck.Checked = False
+        cboC1Header.Items.Clear()
+        cboC1Header.Items.Add(StringLookup.GetString2(-871712533))
+        cboC1Header.Items.Add(StringLookup.GetString2(-871712620))
+        cboC1Header.SelectedIndex = 0
+        chkC1Header.Checked = False
 
-        ModeComboBox.Enabled = False
+        cboC1Header.Enabled = False
 
-        HeaderLabel.Enabled = False
+        lblC1Header.Enabled = False
 
-        GetComboBox09.Items.Clear()
-        GetComboBox09.Items.Add(StringLookup.GetString2(-871712209))
-        GetComboBox09.Items.Add(StringLookup.GetString2(-871712206))
-        GetComboBox09.Items.Add(StringLookup.GetString2(-871712063))
-        GetComboBox09.Items.Add(StringLookup.GetString2(-871712035))
-        GetComboBox09.Items.Add(StringLookup.GetString2(-871712798))
-        GetComboBox09.SelectedIndex = 0
-        GetComboBox09.Visible = True
+        cboC1CommentChars.Items.Clear()
+        cboC1CommentChars.Items.Add(StringLookup.GetString2(-871712209))
+        cboC1CommentChars.Items.Add(StringLookup.GetString2(-871712206))
+        cboC1CommentChars.Items.Add(StringLookup.GetString2(-871712063))
+        cboC1CommentChars.Items.Add(StringLookup.GetString2(-871712035))
+        cboC1CommentChars.Items.Add(StringLookup.GetString2(-871712798))
+        cboC1CommentChars.SelectedIndex = 0
+        cboC1CommentChars.Visible = True
 
-        GetTextBox06.Visible = False
+        txtC1CommentChars.Visible = False
 
-        GetComboBox08.Items.Clear()
-        GetComboBox08.Items.Add(StringLookup.GetString2(-871712674))
-        GetComboBox08.Items.Add(StringLookup.GetString2(-871712658))
-        GetComboBox08.Items.Add(StringLookup.GetString2(-871712646))
-        GetComboBox08.Items.Add(StringLookup.GetString2(-871712756))
-        GetComboBox08.Items.Add(StringLookup.GetString2(-871712750))
-        GetComboBox08.Items.Add(StringLookup.GetString2(-871712798))
-        GetComboBox08.SelectedIndex = 0
-        GetComboBox08.Visible = True
+        cboC1DelimitChar.Items.Clear()
+        cboC1DelimitChar.Items.Add(StringLookup.GetString2(-871712674))
+        cboC1DelimitChar.Items.Add(StringLookup.GetString2(-871712658))
+        cboC1DelimitChar.Items.Add(StringLookup.GetString2(-871712646))
+        cboC1DelimitChar.Items.Add(StringLookup.GetString2(-871712756))
+        cboC1DelimitChar.Items.Add(StringLookup.GetString2(-871712750))
+        cboC1DelimitChar.Items.Add(StringLookup.GetString2(-871712798))
+        cboC1DelimitChar.SelectedIndex = 0
+        cboC1DelimitChar.Visible = True
 
-        GetSixthComboBox.Items.Clear()
-        GetSixthComboBox.Items.Add(StringLookup.GetString2(-871712012))
-        GetSixthComboBox.Items.Add(StringLookup.GetString2(-871712008))
-        GetSixthComboBox.SelectedIndex = 0
+        cboC1TargetFileType.Items.Clear()
+        cboC1TargetFileType.Items.Add(StringLookup.GetString2(-871712012))
+        cboC1TargetFileType.Items.Add(StringLookup.GetString2(-871712008))
+        cboC1TargetFileType.SelectedIndex = 0
 
-        UnitComboBox2.Items.Clear()
-        UnitComboBox2.Items.Add(StringLookup.GetString2(-871712477))
-        UnitComboBox2.Items.Add(StringLookup.GetString2(-871712454))
-        UnitComboBox2.SelectedIndex = 0
-        UnitComboBox2.Visible = True
+        cboC1FieldEnclosureChar.Items.Clear()
+        cboC1FieldEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
+        cboC1FieldEnclosureChar.Items.Add(StringLookup.GetString2(-871712454))
+        cboC1FieldEnclosureChar.SelectedIndex = 0
+        cboC1FieldEnclosureChar.Visible = True
 
-        GetComboBox10.Items.Clear()
-        GetComboBox10.Items.Add(StringLookup.GetString2(-871712477))
-        GetComboBox10.Items.Add(StringLookup.GetString2(-871712303))
-        GetComboBox10.SelectedIndex = 0
-        GetComboBox10.Visible = True
+        cboC1EscapeEnclosureChar.Items.Clear()
+        cboC1EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
+        cboC1EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712303))
+        cboC1EscapeEnclosureChar.SelectedIndex = 0
+        cboC1EscapeEnclosureChar.Visible = True
 
-        ' This list puts one extra key before the three used by ProjDb. Index n here matches index
-        ' n - 1 in ProjDb. GetComboBox022, GetComboBox07 and both PageSizeComboBox lists have the
+        ' This list puts one extra key before the three used by cboE1Linefeed. Index n here matches index
+        ' n - 1 in cboE1Linefeed. cboC2Linefeed, cboC3Linefeed and both cboC5Linefeed lists have the
         ' same layout.
-        GetComboBox072.Items.Clear()
-        GetComboBox072.Items.Add(StringLookup.GetString2(-871712116))
-        GetComboBox072.Items.Add(StringLookup.GetString2(-871712733))
-        GetComboBox072.Items.Add(StringLookup.GetString2(-871712572))
-        GetComboBox072.Items.Add(StringLookup.GetString2(-871712551))
-        GetComboBox072.SelectedIndex = 0
-        GetComboBox072.Visible = True
+        cboC1Linefeed.Items.Clear()
+        cboC1Linefeed.Items.Add(StringLookup.GetString2(-871712116))
+        cboC1Linefeed.Items.Add(StringLookup.GetString2(-871712733))
+        cboC1Linefeed.Items.Add(StringLookup.GetString2(-871712572))
+        cboC1Linefeed.Items.Add(StringLookup.GetString2(-871712551))
+        cboC1Linefeed.SelectedIndex = 0
+        cboC1Linefeed.Visible = True
 
-        GetTextBox07.Visible = False
+        txtC1CustomLinefeed.Visible = False
 
-        LocationComboBox.Items.Clear()
-        LocationComboBox.Items.Add(StringLookup.GetString2(-871707245))
-        LocationComboBox.Items.Add(StringLookup.GetString2(-871712098))
-        LocationComboBox.SelectedIndex = 0
-        LocationComboBox.Enabled = False
+        cboC1RemoveCommentLines.Items.Clear()
+        cboC1RemoveCommentLines.Items.Add(StringLookup.GetString2(-871707245))
+        cboC1RemoveCommentLines.Items.Add(StringLookup.GetString2(-871712098))
+        cboC1RemoveCommentLines.SelectedIndex = 0
+        cboC1RemoveCommentLines.Enabled = False
 
-        GetLabel172.Enabled = False
+        lblC1RemoveCommentLines.Enabled = False
 
-        BottomPanel.Left = 0
-        BottomPanel.Top = columnprovider_grid1.Height
-        BottomPanel.Width = MainSplitter.Panel2.Width
-        BottomPanel.Height = MainSplitter.Panel2.Height - columnprovider_grid1.Height - ResultPanel.Height - 5
-        BottomPanel.Visible = False
+        pnlC2CsvConvertToExcel.Left = 0
+        pnlC2CsvConvertToExcel.Top = pnlTop.Height
+        pnlC2CsvConvertToExcel.Width = spcMain.Panel2.Width
+        pnlC2CsvConvertToExcel.Height = spcMain.Panel2.Height - pnlTop.Height - pnlConsole.Height - 5
+        pnlC2CsvConvertToExcel.Visible = False
 
-        GetDataGrid01.DefaultCellStyle.ForeColor = Color.Black
-        GetDataGrid01.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
-        GetSixthGridView.DefaultCellStyle.ForeColor = Color.Black
-        GetSixthGridView.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvC2Files.DefaultCellStyle.ForeColor = Color.Black
+        dgvC2Files.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvC2Folders.DefaultCellStyle.ForeColor = Color.Black
+        dgvC2Folders.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
 
-        EncodingComboBox.Items.Clear()
-        EncodingComboBox.Items.Add(StringLookup.GetString2(-871712533))
-        EncodingComboBox.Items.Add(StringLookup.GetString2(-871712620))
-        EncodingComboBox.SelectedIndex = 0
-        ExportCheck.Checked = False
+        cboC2Header.Items.Clear()
+        cboC2Header.Items.Add(StringLookup.GetString2(-871712533))
+        cboC2Header.Items.Add(StringLookup.GetString2(-871712620))
+        cboC2Header.SelectedIndex = 0
+        chkC2Header.Checked = False
 
-        EncodingComboBox.Enabled = False
+        cboC2Header.Enabled = False
 
-        VersionLabel2.Enabled = False
+        lblC2Header.Enabled = False
 
-        GetComboBox022.Items.Clear()
-        GetComboBox022.Items.Add(StringLookup.GetString2(-871712116))
-        GetComboBox022.Items.Add(StringLookup.GetString2(-871712733))
-        GetComboBox022.Items.Add(StringLookup.GetString2(-871712572))
-        GetComboBox022.Items.Add(StringLookup.GetString2(-871712551))
-        GetComboBox022.SelectedIndex = 0
-        GetComboBox022.Visible = True
+        cboC2Linefeed.Items.Clear()
+        cboC2Linefeed.Items.Add(StringLookup.GetString2(-871712116))
+        cboC2Linefeed.Items.Add(StringLookup.GetString2(-871712733))
+        cboC2Linefeed.Items.Add(StringLookup.GetString2(-871712572))
+        cboC2Linefeed.Items.Add(StringLookup.GetString2(-871712551))
+        cboC2Linefeed.SelectedIndex = 0
+        cboC2Linefeed.Visible = True
 
-        GetTextBox012.Visible = False
+        txtC2CustomLinefeed.Visible = False
 
-        GetComboBox05.Items.Clear()
-        GetComboBox05.Items.Add(StringLookup.GetString2(-871712209))
-        GetComboBox05.Items.Add(StringLookup.GetString2(-871712206))
-        GetComboBox05.Items.Add(StringLookup.GetString2(-871712063))
-        GetComboBox05.Items.Add(StringLookup.GetString2(-871712035))
-        GetComboBox05.Items.Add(StringLookup.GetString2(-871712798))
-        GetComboBox05.SelectedIndex = 0
-        GetComboBox05.Visible = True
+        cboC2CommentChars.Items.Clear()
+        cboC2CommentChars.Items.Add(StringLookup.GetString2(-871712209))
+        cboC2CommentChars.Items.Add(StringLookup.GetString2(-871712206))
+        cboC2CommentChars.Items.Add(StringLookup.GetString2(-871712063))
+        cboC2CommentChars.Items.Add(StringLookup.GetString2(-871712035))
+        cboC2CommentChars.Items.Add(StringLookup.GetString2(-871712798))
+        cboC2CommentChars.SelectedIndex = 0
+        cboC2CommentChars.Visible = True
 
-        ' This shares keys with SortComboBox at positions 2, 3 and 5, but positions 0, 1 and 4
+        ' This shares keys with cboE1DelimitChar at positions 2, 3 and 5, but positions 0, 1 and 4
         ' differ. The two lists are not interchangeable by index.
-        ThemeComboBox.Items.Clear()
-        ThemeComboBox.Items.Add(StringLookup.GetString2(-871712073))
-        ThemeComboBox.Items.Add(StringLookup.GetString2(-871711930))
-        ThemeComboBox.Items.Add(StringLookup.GetString2(-871712646))
-        ThemeComboBox.Items.Add(StringLookup.GetString2(-871712756))
-        ThemeComboBox.Items.Add(StringLookup.GetString2(-871711919))
-        ThemeComboBox.Items.Add(StringLookup.GetString2(-871712798))
-        ThemeComboBox.SelectedIndex = 0
+        cboC2DelimitChar.Items.Clear()
+        cboC2DelimitChar.Items.Add(StringLookup.GetString2(-871712073))
+        cboC2DelimitChar.Items.Add(StringLookup.GetString2(-871711930))
+        cboC2DelimitChar.Items.Add(StringLookup.GetString2(-871712646))
+        cboC2DelimitChar.Items.Add(StringLookup.GetString2(-871712756))
+        cboC2DelimitChar.Items.Add(StringLookup.GetString2(-871711919))
+        cboC2DelimitChar.Items.Add(StringLookup.GetString2(-871712798))
+        cboC2DelimitChar.SelectedIndex = 0
 
-        GetComboBox042.Items.Clear()
-        GetComboBox042.Items.Add(StringLookup.GetString2(-871712477))
-        GetComboBox042.Items.Add(StringLookup.GetString2(-871712454))
-        GetComboBox042.SelectedIndex = 0
-        GetComboBox042.Visible = True
+        cboC2FieldEnclosureChar.Items.Clear()
+        cboC2FieldEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
+        cboC2FieldEnclosureChar.Items.Add(StringLookup.GetString2(-871712454))
+        cboC2FieldEnclosureChar.SelectedIndex = 0
+        cboC2FieldEnclosureChar.Visible = True
 
-        GetComboBox03.Items.Clear()
-        GetComboBox03.Items.Add(StringLookup.GetString2(-871712477))
-        GetComboBox03.Items.Add(StringLookup.GetString2(-871712303))
-        GetComboBox03.SelectedIndex = 0
-        GetComboBox03.Visible = True
+        cboC2EscapeEnclosureChar.Items.Clear()
+        cboC2EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
+        cboC2EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712303))
+        cboC2EscapeEnclosureChar.SelectedIndex = 0
+        cboC2EscapeEnclosureChar.Visible = True
 
-        OrderComboBox.Items.Clear()
-        OrderComboBox.Items.Add(StringLookup.GetString2(-871712012))
-        OrderComboBox.Items.Add(StringLookup.GetString2(-871712008))
-        OrderComboBox.SelectedIndex = 0
+        cboC2TargetFileType.Items.Clear()
+        cboC2TargetFileType.Items.Add(StringLookup.GetString2(-871712012))
+        cboC2TargetFileType.Items.Add(StringLookup.GetString2(-871712008))
+        cboC2TargetFileType.SelectedIndex = 0
 
-        ' Unlike the other check boxes in this method, this one starts checked. OffScnGrid_Projdb
-        ' and GetLabel09 below are still disabled directly.
-        chk_Y_UserDtls_OFf.Checked = True
+        ' Unlike the other check boxes in this method, this one starts checked. cboC2RemoveCommentLines
+        ' and lblC2RemoveCommentLines below are still disabled directly.
+        optC2ConvertToXls.Checked = True
 
         ' This list gets a single entry, so index 0 is its only possible selection.
-        OffScnGrid_Projdb.Items.Clear()
-        OffScnGrid_Projdb.Items.Add(StringLookup.GetString2(-871707245))
-        OffScnGrid_Projdb.SelectedIndex = 0
-        OffScnGrid_Projdb.Enabled = False
+        cboC2RemoveCommentLines.Items.Clear()
+        cboC2RemoveCommentLines.Items.Add(StringLookup.GetString2(-871707245))
+        cboC2RemoveCommentLines.SelectedIndex = 0
+        cboC2RemoveCommentLines.Enabled = False
 
-        GetLabel09.Enabled = False
+        lblC2RemoveCommentLines.Enabled = False
 
-        GetComboBox012.Items.Clear()
-        GetComboBox012.Items.Add(StringLookup.GetString2(-871711903))
-        GetComboBox012.Items.Add(StringLookup.GetString2(-871712798))
-        GetComboBox012.SelectedIndex = 0
+        cboC21SheetName.Items.Clear()
+        cboC21SheetName.Items.Add(StringLookup.GetString2(-871711903))
+        cboC21SheetName.Items.Add(StringLookup.GetString2(-871712798))
+        cboC21SheetName.SelectedIndex = 0
 
-        GetComboBox6.Items.Clear()
-        GetComboBox6.Items.Add(StringLookup.GetString2(-871711882))
-        GetComboBox6.Items.Add(StringLookup.GetString2(-871711976))
-        GetComboBox6.SelectedIndex = 0
+        cboC3RemoveRecords.Items.Clear()
+        cboC3RemoveRecords.Items.Add(StringLookup.GetString2(-871711882))
+        cboC3RemoveRecords.Items.Add(StringLookup.GetString2(-871711976))
+        cboC3RemoveRecords.SelectedIndex = 0
 
         ' This is made visible here, while its items are filled and it is disabled further down.
         ' The order has no effect on the result.
-        GetComboBox082.Visible = True
+        cboC3RemoveCommentLines.Visible = True
 
-        GetPanel02.Left = 0
-        GetPanel02.Top = columnprovider_grid1.Height
-        GetPanel02.Width = MainSplitter.Panel2.Width
-        GetPanel02.Height = MainSplitter.Panel2.Height - columnprovider_grid1.Height - ResultPanel.Height - 5
-        GetPanel02.Visible = False
+        pnlC3CsvSubtractTocsv.Left = 0
+        pnlC3CsvSubtractTocsv.Top = pnlTop.Height
+        pnlC3CsvSubtractTocsv.Width = spcMain.Panel2.Width
+        pnlC3CsvSubtractTocsv.Height = spcMain.Panel2.Height - pnlTop.Height - pnlConsole.Height - 5
+        pnlC3CsvSubtractTocsv.Visible = False
 
-        GetDataGridView2.DefaultCellStyle.ForeColor = Color.Black
-        GetDataGridView2.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
-        GetDataGridView1.DefaultCellStyle.ForeColor = Color.Black
-        GetDataGridView1.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvC3Files.DefaultCellStyle.ForeColor = Color.Black
+        dgvC3Files.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvC3Folders.DefaultCellStyle.ForeColor = Color.Black
+        dgvC3Folders.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
 
-        GetComboBox2.Items.Clear()
-        GetComboBox2.Items.Add(StringLookup.GetString2(-871712073))
-        GetComboBox2.Items.Add(StringLookup.GetString2(-871711930))
-        GetComboBox2.Items.Add(StringLookup.GetString2(-871712646))
-        GetComboBox2.Items.Add(StringLookup.GetString2(-871712756))
-        GetComboBox2.Items.Add(StringLookup.GetString2(-871711919))
-        GetComboBox2.Items.Add(StringLookup.GetString2(-871712798))
-        GetComboBox2.SelectedIndex = 0
+        cboC3DelimitChar.Items.Clear()
+        cboC3DelimitChar.Items.Add(StringLookup.GetString2(-871712073))
+        cboC3DelimitChar.Items.Add(StringLookup.GetString2(-871711930))
+        cboC3DelimitChar.Items.Add(StringLookup.GetString2(-871712646))
+        cboC3DelimitChar.Items.Add(StringLookup.GetString2(-871712756))
+        cboC3DelimitChar.Items.Add(StringLookup.GetString2(-871711919))
+        cboC3DelimitChar.Items.Add(StringLookup.GetString2(-871712798))
+        cboC3DelimitChar.SelectedIndex = 0
 
-        GetTextBox1.Clear()
-        GetTextBox1.Visible = False
+        txtC3CustomDelimitChar.Clear()
+        txtC3CustomDelimitChar.Visible = False
 
-        GetComboBox1.Items.Clear()
-        GetComboBox1.Items.Add(StringLookup.GetString2(-871712012))
-        GetComboBox1.Items.Add(StringLookup.GetString2(-871712008))
-        GetComboBox1.SelectedIndex = 0
+        cboC3TargetFileType.Items.Clear()
+        cboC3TargetFileType.Items.Add(StringLookup.GetString2(-871712012))
+        cboC3TargetFileType.Items.Add(StringLookup.GetString2(-871712008))
+        cboC3TargetFileType.SelectedIndex = 0
 
-        GetComboBox3.Items.Clear()
-        GetComboBox3.Items.Add(StringLookup.GetString2(-871712533))
-        GetComboBox3.Items.Add(StringLookup.GetString2(-871712620))
-        GetComboBox3.SelectedIndex = 0
-        EnableCheckBox2.Checked = False
+        cboC3Header.Items.Clear()
+        cboC3Header.Items.Add(StringLookup.GetString2(-871712533))
+        cboC3Header.Items.Add(StringLookup.GetString2(-871712620))
+        cboC3Header.SelectedIndex = 0
+        chkC3Header.Checked = False
 
-        GetComboBox3.Enabled = False
+        cboC3Header.Enabled = False
 
-        GetLabel4.Enabled = False
+        lblC3Header.Enabled = False
 
-        GetComboBox07.Items.Clear()
-        GetComboBox07.Items.Add(StringLookup.GetString2(-871712116))
-        GetComboBox07.Items.Add(StringLookup.GetString2(-871712733))
-        GetComboBox07.Items.Add(StringLookup.GetString2(-871712572))
-        GetComboBox07.Items.Add(StringLookup.GetString2(-871712551))
-        GetComboBox07.SelectedIndex = 0
-        GetComboBox07.Visible = True
+        cboC3Linefeed.Items.Clear()
+        cboC3Linefeed.Items.Add(StringLookup.GetString2(-871712116))
+        cboC3Linefeed.Items.Add(StringLookup.GetString2(-871712733))
+        cboC3Linefeed.Items.Add(StringLookup.GetString2(-871712572))
+        cboC3Linefeed.Items.Add(StringLookup.GetString2(-871712551))
+        cboC3Linefeed.SelectedIndex = 0
+        cboC3Linefeed.Visible = True
 
-        GetTextBox03.Visible = False
+        txtC3CustomLinefeed.Visible = False
 
-        GetComboBox11.Items.Clear()
-        GetComboBox11.Items.Add(StringLookup.GetString2(-871711793))
-        GetComboBox11.Items.Add(StringLookup.GetString2(-871711771))
-        GetComboBox11.SelectedIndex = 0
+        cboC3FieldEnclosureChar.Items.Clear()
+        cboC3FieldEnclosureChar.Items.Add(StringLookup.GetString2(-871711793))
+        cboC3FieldEnclosureChar.Items.Add(StringLookup.GetString2(-871711771))
+        cboC3FieldEnclosureChar.SelectedIndex = 0
 
-        GetComboBox102.Items.Clear()
-        GetComboBox102.Items.Add(StringLookup.GetString2(-871712477))
-        GetComboBox102.Items.Add(StringLookup.GetString2(-871712303))
-        GetComboBox102.SelectedIndex = 0
+        cboC3EscapeEnclosureChar.Items.Clear()
+        cboC3EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
+        cboC3EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712303))
+        cboC3EscapeEnclosureChar.SelectedIndex = 0
 
-        GetComboBox082.Items.Clear()
-        GetComboBox082.Items.Add(StringLookup.GetString2(-871707245))
-        GetComboBox082.Items.Add(StringLookup.GetString2(-871712098))
-        GetComboBox082.SelectedIndex = 0
-        GetComboBox082.Enabled = False
+        cboC3RemoveCommentLines.Items.Clear()
+        cboC3RemoveCommentLines.Items.Add(StringLookup.GetString2(-871707245))
+        cboC3RemoveCommentLines.Items.Add(StringLookup.GetString2(-871712098))
+        cboC3RemoveCommentLines.SelectedIndex = 0
+        cboC3RemoveCommentLines.Enabled = False
 
-        GetLabel112.Enabled = False
+        lblC3RemoveCommentLines.Enabled = False
 
-        GetComboBox092.Items.Clear()
-        GetComboBox092.Items.Add(StringLookup.GetString2(-871712209))
-        GetComboBox092.Items.Add(StringLookup.GetString2(-871712206))
-        GetComboBox092.Items.Add(StringLookup.GetString2(-871712063))
-        GetComboBox092.Items.Add(StringLookup.GetString2(-871712035))
-        GetComboBox092.Items.Add(StringLookup.GetString2(-871712798))
-        GetComboBox092.SelectedIndex = 0
+        cboC3CommentChars.Items.Clear()
+        cboC3CommentChars.Items.Add(StringLookup.GetString2(-871712209))
+        cboC3CommentChars.Items.Add(StringLookup.GetString2(-871712206))
+        cboC3CommentChars.Items.Add(StringLookup.GetString2(-871712063))
+        cboC3CommentChars.Items.Add(StringLookup.GetString2(-871712035))
+        cboC3CommentChars.Items.Add(StringLookup.GetString2(-871712798))
+        cboC3CommentChars.SelectedIndex = 0
 
-        GetPanel1.Left = 0
-        GetPanel1.Top = columnprovider_grid1.Height
-        GetPanel1.Width = MainSplitter.Panel2.Width
-        GetPanel1.Height = MainSplitter.Panel2.Height - columnprovider_grid1.Height - ResultPanel.Height - 5
-        GetPanel1.Visible = False
+        pnlC4CsvRemoveRowsCols.Left = 0
+        pnlC4CsvRemoveRowsCols.Top = pnlTop.Height
+        pnlC4CsvRemoveRowsCols.Width = spcMain.Panel2.Width
+        pnlC4CsvRemoveRowsCols.Height = spcMain.Panel2.Height - pnlTop.Height - pnlConsole.Height - 5
+        pnlC4CsvRemoveRowsCols.Visible = False
 
-        ItemGrid.DefaultCellStyle.ForeColor = Color.Black
-        ItemGrid.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
-        GetDataGridView3.DefaultCellStyle.ForeColor = Color.Black
-        GetDataGridView3.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvC4Files.DefaultCellStyle.ForeColor = Color.Black
+        dgvC4Files.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvC4Folders.DefaultCellStyle.ForeColor = Color.Black
+        dgvC4Folders.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
 
-        ModeComboBox3.Items.Clear()
-        ModeComboBox3.Items.Add(StringLookup.GetString2(-871712533))
-        ModeComboBox3.Items.Add(StringLookup.GetString2(-871712620))
-        ModeComboBox3.SelectedIndex = 0
-        EnableCheckBox3.Checked = False
+        cboC4Header.Items.Clear()
+        cboC4Header.Items.Add(StringLookup.GetString2(-871712533))
+        cboC4Header.Items.Add(StringLookup.GetString2(-871712620))
+        cboC4Header.SelectedIndex = 0
+        chkC4Header.Checked = False
 
-        ModeComboBox3.Enabled = False
+        cboC4Header.Enabled = False
 
-        NoteLabel.Enabled = False
+        lblC4Header.Enabled = False
 
-        PriorityCombo.Items.Clear()
-        PriorityCombo.Items.Add(StringLookup.GetString2(-871712209))
-        PriorityCombo.Items.Add(StringLookup.GetString2(-871712206))
-        PriorityCombo.Items.Add(StringLookup.GetString2(-871712063))
-        PriorityCombo.Items.Add(StringLookup.GetString2(-871712035))
-        PriorityCombo.Items.Add(StringLookup.GetString2(-871712798))
-        PriorityCombo.SelectedIndex = 0
-        PriorityCombo.Visible = True
+        cboC4CommentChars.Items.Clear()
+        cboC4CommentChars.Items.Add(StringLookup.GetString2(-871712209))
+        cboC4CommentChars.Items.Add(StringLookup.GetString2(-871712206))
+        cboC4CommentChars.Items.Add(StringLookup.GetString2(-871712063))
+        cboC4CommentChars.Items.Add(StringLookup.GetString2(-871712035))
+        cboC4CommentChars.Items.Add(StringLookup.GetString2(-871712798))
+        cboC4CommentChars.SelectedIndex = 0
+        cboC4CommentChars.Visible = True
 
-        PriceTextBox.Visible = False
+        txtC4CommentChars.Visible = False
 
-        SourceCombo.Items.Clear()
-        SourceCombo.Items.Add(StringLookup.GetString2(-871712674))
-        SourceCombo.Items.Add(StringLookup.GetString2(-871712658))
-        SourceCombo.Items.Add(StringLookup.GetString2(-871712646))
-        SourceCombo.Items.Add(StringLookup.GetString2(-871712756))
-        SourceCombo.Items.Add(StringLookup.GetString2(-871712750))
-        SourceCombo.Items.Add(StringLookup.GetString2(-871712798))
-        SourceCombo.SelectedIndex = 0
-        SourceCombo.Visible = True
+        cboC4DelimitChar.Items.Clear()
+        cboC4DelimitChar.Items.Add(StringLookup.GetString2(-871712674))
+        cboC4DelimitChar.Items.Add(StringLookup.GetString2(-871712658))
+        cboC4DelimitChar.Items.Add(StringLookup.GetString2(-871712646))
+        cboC4DelimitChar.Items.Add(StringLookup.GetString2(-871712756))
+        cboC4DelimitChar.Items.Add(StringLookup.GetString2(-871712750))
+        cboC4DelimitChar.Items.Add(StringLookup.GetString2(-871712798))
+        cboC4DelimitChar.SelectedIndex = 0
+        cboC4DelimitChar.Visible = True
 
-        GetComboBox9.Items.Clear()
-        GetComboBox9.Items.Add(StringLookup.GetString2(-871712012))
-        GetComboBox9.Items.Add(StringLookup.GetString2(-871712008))
-        GetComboBox9.SelectedIndex = 0
+        cboC4TargetFileType.Items.Clear()
+        cboC4TargetFileType.Items.Add(StringLookup.GetString2(-871712012))
+        cboC4TargetFileType.Items.Add(StringLookup.GetString2(-871712008))
+        cboC4TargetFileType.SelectedIndex = 0
 
-        UnitCombo.Items.Clear()
-        UnitCombo.Items.Add(StringLookup.GetString2(-871712477))
-        UnitCombo.Items.Add(StringLookup.GetString2(-871712454))
-        UnitCombo.SelectedIndex = 0
-        UnitCombo.Visible = True
+        cboC4FieldEnclosureChar.Items.Clear()
+        cboC4FieldEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
+        cboC4FieldEnclosureChar.Items.Add(StringLookup.GetString2(-871712454))
+        cboC4FieldEnclosureChar.SelectedIndex = 0
+        cboC4FieldEnclosureChar.Visible = True
 
-        RegionCombo.Items.Clear()
-        RegionCombo.Items.Add(StringLookup.GetString2(-871712477))
-        RegionCombo.Items.Add(StringLookup.GetString2(-871712303))
-        RegionCombo.SelectedIndex = 0
-        RegionCombo.Visible = True
+        cboC4EscapeEnclosureChar.Items.Clear()
+        cboC4EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
+        cboC4EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712303))
+        cboC4EscapeEnclosureChar.SelectedIndex = 0
+        cboC4EscapeEnclosureChar.Visible = True
 
-        PageSizeComboBox2.Items.Clear()
-        PageSizeComboBox2.Items.Add(StringLookup.GetString2(-871712116))
-        PageSizeComboBox2.Items.Add(StringLookup.GetString2(-871712733))
-        PageSizeComboBox2.Items.Add(StringLookup.GetString2(-871712572))
-        PageSizeComboBox2.Items.Add(StringLookup.GetString2(-871712551))
-        PageSizeComboBox2.SelectedIndex = 0
-        PageSizeComboBox2.Visible = True
+        cboC4Linefeed.Items.Clear()
+        cboC4Linefeed.Items.Add(StringLookup.GetString2(-871712116))
+        cboC4Linefeed.Items.Add(StringLookup.GetString2(-871712733))
+        cboC4Linefeed.Items.Add(StringLookup.GetString2(-871712572))
+        cboC4Linefeed.Items.Add(StringLookup.GetString2(-871712551))
+        cboC4Linefeed.SelectedIndex = 0
+        cboC4Linefeed.Visible = True
 
-        NameTextBox.Visible = False
+        txtC4CustomLinefeed.Visible = False
 
-        GetFooterPanel.Left = 0
-        GetFooterPanel.Top = columnprovider_grid1.Height
-        GetFooterPanel.Width = MainSplitter.Panel2.Width
-        GetFooterPanel.Height = MainSplitter.Panel2.Height - columnprovider_grid1.Height - ResultPanel.Height - 5
-        GetFooterPanel.Visible = False
+        pnlC5CsvAnalysis.Left = 0
+        pnlC5CsvAnalysis.Top = pnlTop.Height
+        pnlC5CsvAnalysis.Width = spcMain.Panel2.Width
+        pnlC5CsvAnalysis.Height = spcMain.Panel2.Height - pnlTop.Height - pnlConsole.Height - 5
+        pnlC5CsvAnalysis.Visible = False
 
-        HistoryGrid.DefaultCellStyle.ForeColor = Color.Black
-        HistoryGrid.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
-        ItemsGrid.DefaultCellStyle.ForeColor = Color.Black
-        ItemsGrid.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvC5Files.DefaultCellStyle.ForeColor = Color.Black
+        dgvC5Files.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvC5Folders.DefaultCellStyle.ForeColor = Color.Black
+        dgvC5Folders.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
 
-        GetAutoCheckBox.Checked = False
+        chkC5Header.Checked = False
 
-        GetFormatComboBox.Items.Clear()
-        GetFormatComboBox.Items.Add(StringLookup.GetString2(-871712209))
-        GetFormatComboBox.Items.Add(StringLookup.GetString2(-871712206))
-        GetFormatComboBox.Items.Add(StringLookup.GetString2(-871712063))
-        GetFormatComboBox.Items.Add(StringLookup.GetString2(-871712035))
-        GetFormatComboBox.Items.Add(StringLookup.GetString2(-871712798))
-        GetFormatComboBox.SelectedIndex = 0
-        GetFormatComboBox.Visible = True
+        cboC5CommentChars.Items.Clear()
+        cboC5CommentChars.Items.Add(StringLookup.GetString2(-871712209))
+        cboC5CommentChars.Items.Add(StringLookup.GetString2(-871712206))
+        cboC5CommentChars.Items.Add(StringLookup.GetString2(-871712063))
+        cboC5CommentChars.Items.Add(StringLookup.GetString2(-871712035))
+        cboC5CommentChars.Items.Add(StringLookup.GetString2(-871712798))
+        cboC5CommentChars.SelectedIndex = 0
+        cboC5CommentChars.Visible = True
 
-        SearchTextBox.Visible = False
+        txtC5CommentChars.Visible = False
 
-        CategoryComboBox.Items.Clear()
-        CategoryComboBox.Items.Add(StringLookup.GetString2(-871712674))
-        CategoryComboBox.Items.Add(StringLookup.GetString2(-871712658))
-        CategoryComboBox.Items.Add(StringLookup.GetString2(-871712646))
-        CategoryComboBox.Items.Add(StringLookup.GetString2(-871712756))
-        CategoryComboBox.Items.Add(StringLookup.GetString2(-871712750))
-        CategoryComboBox.Items.Add(StringLookup.GetString2(-871712798))
-        CategoryComboBox.SelectedIndex = 0
-        CategoryComboBox.Visible = True
+        cboC5DelimitChar.Items.Clear()
+        cboC5DelimitChar.Items.Add(StringLookup.GetString2(-871712674))
+        cboC5DelimitChar.Items.Add(StringLookup.GetString2(-871712658))
+        cboC5DelimitChar.Items.Add(StringLookup.GetString2(-871712646))
+        cboC5DelimitChar.Items.Add(StringLookup.GetString2(-871712756))
+        cboC5DelimitChar.Items.Add(StringLookup.GetString2(-871712750))
+        cboC5DelimitChar.Items.Add(StringLookup.GetString2(-871712798))
+        cboC5DelimitChar.SelectedIndex = 0
+        cboC5DelimitChar.Visible = True
 
-        SortComboBox2.Items.Clear()
-        SortComboBox2.Items.Add(StringLookup.GetString2(-871712012))
-        SortComboBox2.Items.Add(StringLookup.GetString2(-871712008))
-        SortComboBox2.SelectedIndex = 0
+        cboC5TargetFileType.Items.Clear()
+        cboC5TargetFileType.Items.Add(StringLookup.GetString2(-871712012))
+        cboC5TargetFileType.Items.Add(StringLookup.GetString2(-871712008))
+        cboC5TargetFileType.SelectedIndex = 0
 
-        StatusComboBox.Items.Clear()
-        StatusComboBox.Items.Add(StringLookup.GetString2(-871712477))
-        StatusComboBox.Items.Add(StringLookup.GetString2(-871712454))
-        StatusComboBox.SelectedIndex = 0
-        StatusComboBox.Visible = True
+        cboC5FieldEnclosureChar.Items.Clear()
+        cboC5FieldEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
+        cboC5FieldEnclosureChar.Items.Add(StringLookup.GetString2(-871712454))
+        cboC5FieldEnclosureChar.SelectedIndex = 0
+        cboC5FieldEnclosureChar.Visible = True
 
-        FilterComboBox2.Items.Clear()
-        FilterComboBox2.Items.Add(StringLookup.GetString2(-871712477))
-        FilterComboBox2.Items.Add(StringLookup.GetString2(-871712303))
-        FilterComboBox2.SelectedIndex = 0
-        FilterComboBox2.Visible = True
+        cboC5EscapeEnclosureChar.Items.Clear()
+        cboC5EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
+        cboC5EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712303))
+        cboC5EscapeEnclosureChar.SelectedIndex = 0
+        cboC5EscapeEnclosureChar.Visible = True
 
-        PageSizeComboBox.Items.Clear()
-        PageSizeComboBox.Items.Add(StringLookup.GetString2(-871712116))
-        PageSizeComboBox.Items.Add(StringLookup.GetString2(-871712733))
-        PageSizeComboBox.Items.Add(StringLookup.GetString2(-871712572))
-        PageSizeComboBox.Items.Add(StringLookup.GetString2(-871712551))
-        PageSizeComboBox.SelectedIndex = 0
-        PageSizeComboBox.Visible = True
+        cboC5Linefeed.Items.Clear()
+        cboC5Linefeed.Items.Add(StringLookup.GetString2(-871712116))
+        cboC5Linefeed.Items.Add(StringLookup.GetString2(-871712733))
+        cboC5Linefeed.Items.Add(StringLookup.GetString2(-871712572))
+        cboC5Linefeed.Items.Add(StringLookup.GetString2(-871712551))
+        cboC5Linefeed.SelectedIndex = 0
+        cboC5Linefeed.Visible = True
 
-        SearchBox.Visible = False
+        txtC5CustomLinefeed.Visible = False
 
-        SidePanel.Left = 0
-        SidePanel.Top = columnprovider_grid1.Height
-        SidePanel.Width = MainSplitter.Panel2.Width
-        SidePanel.Height = MainSplitter.Panel2.Height - columnprovider_grid1.Height - ResultPanel.Height - 5
-        SidePanel.Visible = False
+        pnlF1FileOperation.Left = 0
+        pnlF1FileOperation.Top = pnlTop.Height
+        pnlF1FileOperation.Width = spcMain.Panel2.Width
+        pnlF1FileOperation.Height = spcMain.Panel2.Height - pnlTop.Height - pnlConsole.Height - 5
+        pnlF1FileOperation.Visible = False
 
-        ArchiveGrid.DefaultCellStyle.ForeColor = Color.Black
-        ArchiveGrid.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
-        ResultsGrid.DefaultCellStyle.ForeColor = Color.Black
-        ResultsGrid.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvF1Files.DefaultCellStyle.ForeColor = Color.Black
+        dgvF1Files.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgvF1Folders.DefaultCellStyle.ForeColor = Color.Black
+        dgvF1Folders.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
 
         ' No SelectedIndex is set here, so the combo starts with no selection (SelectedIndex -1).
         ' Code reading SelectedItem gets Nothing until the user picks an entry.
-        ArchiveComboBox.Items.Clear()
-        ArchiveComboBox.Items.Add(StringLookup.GetString2(-871711757))
-        ArchiveComboBox.Items.Add(StringLookup.GetString2(-871711860))
-        ArchiveComboBox.Items.Add(StringLookup.GetString2(-871711843))
-        ArchiveComboBox.Items.Add(StringLookup.GetString2(-871711832))
+        cboF1Operation.Items.Clear()
+        cboF1Operation.Items.Add(StringLookup.GetString2(-871711757))
+        cboF1Operation.Items.Add(StringLookup.GetString2(-871711860))
+        cboF1Operation.Items.Add(StringLookup.GetString2(-871711843))
+        cboF1Operation.Items.Add(StringLookup.GetString2(-871711832))
 
         ' These controls are hidden here whatever the designer set.
-        GetLblF1ConditionNote.Visible = False
-        SortOrderComboBox.Visible = False
-        GetLblF1Value1.Visible = False
-        GetTxtF1Value.Visible = False
-        GetChkF1CaseSensitive.Visible = False
-        GetDtpF1DateValue.Visible = False
-        GetLblF1RenameApproach.Visible = False
+        lblF1ConditionNote.Visible = False
+        cboF1Condition2.Visible = False
+        lblF1Value1.Visible = False
+        txtF1Value.Visible = False
+        chkF1CaseSensitive.Visible = False
+        dtpF1DateValue.Visible = False
+        lblF1RenameApproach.Visible = False
 
         ' No SelectedIndex is set here either. The rename choice stays unselected until it is
         ' picked.
-        GetCboF1RenameApproach.Items.Clear()
-        GetCboF1RenameApproach.Items.Add(StringLookup.GetString2(-871711813))
-        GetCboF1RenameApproach.Items.Add(StringLookup.GetString2(-871725992))
-        GetCboF1RenameApproach.Items.Add(StringLookup.GetString2(-871726066))
-        GetCboF1RenameApproach.Visible = False
+        cboF1RenameApproach.Items.Clear()
+        cboF1RenameApproach.Items.Add(StringLookup.GetString2(-871711813))
+        cboF1RenameApproach.Items.Add(StringLookup.GetString2(-871725992))
+        cboF1RenameApproach.Items.Add(StringLookup.GetString2(-871726066))
+        cboF1RenameApproach.Visible = False
 
-        GetLblF1DeleteWarning.Visible = False
-        GetChkF1RenIncExt.Visible = False
-        GetLblF1Rename1.Visible = False
+        lblF1DeleteWarning.Visible = False
+        chkF1RenIncExt.Visible = False
+        lblF1Rename1.Visible = False
         lblF1Rename2.Visible = False
-        GetTxtF1Rename1.Visible = False
-        GetChkF1RenCaseSensitive.Visible = False
-        GetTxtF1Rename2.Visible = False
+        txtF1Rename1.Visible = False
+        chkF1RenCaseSensitive.Visible = False
+        txtF1Rename2.Visible = False
         lblF1OutputFolder.Visible = False
-        ArchiveTextBox.Visible = False
-        GetCmdF1OutputFolderPath.Visible = False
-        GetCmdF1ViewOutputFolder.Visible = False
+        txtF1OutputFolder.Visible = False
+        cmdF1OutputFolderPath.Visible = False
+        cmdF1ViewOutputFolder.Visible = False
 
-        FunctionPanel.Left = 0
-        FunctionPanel.Top = columnprovider_grid1.Height
-        FunctionPanel.Width = MainSplitter.Panel2.Width
-        ' FunctionPanel leaves out ResultPanel.Height, so it reaches 100 pixels lower than the
-        ' other task panels and covers the strip kept for ResultPanel. With Panel2 600 high and
-        ' columnprovider_grid1 150 high it is 445 high, against 345 for the others.
-        FunctionPanel.Height = MainSplitter.Panel2.Height - columnprovider_grid1.Height - 5
-        FunctionPanel.Visible = False
+        pnlLicense.Left = 0
+        pnlLicense.Top = pnlTop.Height
+        pnlLicense.Width = spcMain.Panel2.Width
+        ' pnlLicense leaves out pnlConsole.Height, so it reaches 100 pixels lower than the
+        ' other task panels and covers the strip kept for pnlConsole. With Panel2 600 high and
+        ' pnlTop 150 high it is 445 high, against 345 for the others.
+        pnlLicense.Height = spcMain.Panel2.Height - pnlTop.Height - 5
+        pnlLicense.Visible = False
 
-        GetPanel01.Left = 0
-        GetPanel01.Top = columnprovider_grid1.Height
-        GetPanel01.Width = MainSplitter.Panel2.Width
-        ' GetPanel01 uses the same formula as FunctionPanel. It also runs down over the
-        ' ResultPanel strip, unlike ContentPanel and its siblings.
-        GetPanel01.Height = MainSplitter.Panel2.Height - columnprovider_grid1.Height - 5
-        GetPanel01.Visible = False
+        pnlSettings.Left = 0
+        pnlSettings.Top = pnlTop.Height
+        pnlSettings.Width = spcMain.Panel2.Width
+        ' pnlSettings uses the same formula as pnlLicense. It also runs down over the
+        ' pnlConsole strip, unlike pnlE1ExcelConvertToCsv and its siblings.
+        pnlSettings.Height = spcMain.Panel2.Height - pnlTop.Height - 5
+        pnlSettings.Visible = False
 
         ' The encoding list gets no default selection.
-        GetComboBox01.Items.Clear()
+        cboSEncodingOther.Items.Clear()
 
         ' Item i is built from GetEncodings()(i), so its index matches the position in that array.
         ' Each entry is DisplayName, one lookup string, Name, then another. Code that recovers
         ' Name from the item text must use the same two strings.
         For j11 As Int32 = 0 To System.Text.Encoding.GetEncodings().Length - 1
-            GetComboBox01.Items.Add(System.Text.Encoding.GetEncodings()(j11).DisplayName & StringLookup.GetString2(-871701065) & System.Text.Encoding.GetEncodings()(j11).Name & StringLookup.GetString2(-871701264))
+            cboSEncodingOther.Items.Add(System.Text.Encoding.GetEncodings()(j11).DisplayName & StringLookup.GetString2(-871701065) & System.Text.Encoding.GetEncodings()(j11).Name & StringLookup.GetString2(-871701264))
         Next
 
         ' Disabled until a task is chosen.
-        GetTabControl01.Enabled = False
+        tabSettings.Enabled = False
 
-        ' Matching ContentPanel.Width makes the grid span the full width of Panel2, the same width
+        ' Matching pnlE1ExcelConvertToCsv.Width makes the grid span the full width of Panel2, the same width
         ' given to every task panel.
-        columnprovider_grid1.Width = ContentPanel.Width
-        columnprovider_grid1.Visible = True
+        pnlTop.Width = pnlE1ExcelConvertToCsv.Width
+        pnlTop.Visible = True
 
     End Sub
 

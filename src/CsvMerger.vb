@@ -1,0 +1,2 @@
+Public NotInheritable Class CsvMerger
+End Class

@@ -1,0 +1,2 @@
+Public NotInheritable Class FileOperator
+End Class
