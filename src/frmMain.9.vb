@@ -333,7 +333,7 @@ Partial Public Class frmMain
         Me.cmdE3ShowAnalysisReport.Enabled = Not Me.optE3ShowReportDirectly.Checked
     End Sub
 
-    Private Sub RunCurrentAction(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RunCurrentAction(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdConsoleRun.Click
         ' The status line is cleared before any action; the reset path in RunCurrentUndo leaves it
         ' as it is.
         DoStatusText(String.Empty)
@@ -369,7 +369,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub RunCurrentUndo(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RunCurrentUndo(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdConsoleResetAll.Click
         ' Each mode's reset is paired with its action in RunCurrentAction. A mode not listed here
         ' does nothing.
         Select Case AppUtils._modeFlag

@@ -477,10 +477,9 @@ Partial Public Class frmMain
 
 #Region "Constructor / Variable declaration"
     ''' <summary>
-    ''' This holds Nothing until something assigns it. A SyncLock on a Nothing reference throws, so
-    ''' it must be set before any lock on it is taken.
+    ''' Created with the form, before any lock on it is taken: a SyncLock on Nothing throws.
     ''' </summary>
-    Private _syncRoot As Object
+    Private _syncRoot As New Object
     ''' <summary>
     ''' These fields hold Nothing until assigned. They are declared without WithEvents, so any
     ''' events they raise reach this form only through AddHandler, never through a Handles clause.
