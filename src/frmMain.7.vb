@@ -237,7 +237,7 @@ Partial Public Class frmMain
     ''' because the list always holds exactly two items again, so an index of -1, 0 or 1 stays
     ''' valid.
     ''' </summary>
-    Private Sub RebuildPeriodItems(ByVal e As System.Object, ByVal m As System.EventArgs)
+    Private Sub RebuildPeriodItems(ByVal e As System.Object, ByVal m As System.EventArgs) Handles cboE1FieldEnclosureChar.SelectedIndexChanged
 
         Dim CurSel As Integer = cboE1EscapeEnclosureChar.SelectedIndex
         cboE1EscapeEnclosureChar.Items.Clear()
@@ -256,7 +256,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Same rebuild as RebuildPeriodItems, driven by ComboBox04.
     ''' </summary>
-    Private Sub RebuildUnitItems(ByVal e As System.Object, ByVal m As System.EventArgs)
+    Private Sub RebuildUnitItems(ByVal e As System.Object, ByVal m As System.EventArgs) Handles cboE2FieldEnclosureChar.SelectedIndexChanged
 
         Dim CurSel As Integer = cboE2EscapeEnclosureChar.SelectedIndex
         cboE2EscapeEnclosureChar.Items.Clear()
@@ -359,7 +359,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub OpenUrl(ByVal e As Object, ByVal m As System.EventArgs)
+    Private Sub OpenUrl(ByVal e As Object, ByVal m As System.EventArgs) Handles cmdLicPurchase.Click
 
         ' No URL is configured when the section is empty. Start failures are ignored.
         If Not AppUtils._defaultSection = String.Empty Then
@@ -372,7 +372,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub CopyTextToClipboard(ByVal e As Object, ByVal m As System.EventArgs)
+    Private Sub CopyTextToClipboard(ByVal e As Object, ByVal m As System.EventArgs) Handles cmdLicCopyPcId.Click
 
         Dim sTextToCopy As String = txtLicPcIdEnc.Text.Trim(" "c, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf)
 
@@ -387,7 +387,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ActivateLicense(ByVal e As Object, ByVal m As System.EventArgs)
+    Private Sub ActivateLicense(ByVal e As Object, ByVal m As System.EventArgs) Handles cmdLicInstallKey.Click
 
         ' A blank key, or one made only of whitespace, is ignored with no message.
         If Me.txtLicKey.Text.Trim(" "c, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf, Microsoft.VisualBasic.vbTab) = String.Empty Then
@@ -480,7 +480,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub OpenAppFolder(ByVal e As Object, ByVal m As System.EventArgs)
+    Private Sub OpenAppFolder(ByVal e As Object, ByVal m As System.EventArgs) Handles cmdLicHelp.Click
 
         If Directory.Exists(Application.StartupPath + StringLookup.GetString2(-871721154)) Then
             Try
@@ -592,7 +592,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ToggleCustomFieldBox(ByVal e As Object, ByVal m As System.EventArgs)
+    Private Sub ToggleCustomFieldBox(ByVal e As Object, ByVal m As System.EventArgs) Handles cboC1DelimitChar.SelectedIndexChanged
 
         ' The custom field box is cleared every time index 5 is chosen, so earlier text is not
         ' kept.
@@ -610,7 +610,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ToggleOptionControls(ByVal e As Object, ByVal m As System.EventArgs)
+    Private Sub ToggleOptionControls(ByVal e As Object, ByVal m As System.EventArgs) Handles cboC1CommentChars.SelectedIndexChanged
 
         ' Index 0 disables both captions and hides the box. Index 4 shows a cleared box and moves
         ' focus to it.
@@ -632,7 +632,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ToggleSecondaryOptions(ByVal e As Object, ByVal m As System.EventArgs)
+    Private Sub ToggleSecondaryOptions(ByVal e As Object, ByVal m As System.EventArgs) Handles cboC2CommentChars.SelectedIndexChanged
 
         ' Same pattern as ToggleOptionControls, driven by ComboBox05.
         If cboC2CommentChars.SelectedIndex = 0 Then

@@ -102,6 +102,44 @@ Partial Public Class frmMain
         DoStatusEncodingText(AppUtils.GetTextEncoding().WebName)
     End Sub
 
+    Private Sub cmdSEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSEdit.Click
+        tabSettings.Enabled = True
+        cmdSEdit.Enabled = False
+        cmdSSave.Enabled = True
+        cmdSCancel.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the chosen encoding in AppUtils and in the settings file, then locks the panel again.
+    ''' </summary>
+    Private Sub cmdSSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSSave.Click
+        AppUtils._encodingChoice = Array.FindIndex(EncodingRadios(), Function(radio) radio.Checked)
+        If optSEncodeOther.Checked AndAlso cboSEncodingOther.SelectedIndex >= 0 Then
+            AppUtils._encodingName = System.Text.Encoding.GetEncodings()(cboSEncodingOther.SelectedIndex).Name
+        End If
+        AppUtils._useByteOrderMark = chkSAddUtf8Bom.Checked
+        AppUtils.SaveConfig()
+        DisplayErrorToggle()
+    End Sub
+
+    Private Sub cmdSCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSCancel.Click
+        DisplayErrorToggle()
+    End Sub
+
+    Private Sub optSEncodeOther_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optSEncodeOther.CheckedChanged
+        cboSEncodingOther.Enabled = optSEncodeOther.Checked
+    End Sub
+
 #End Region
+
+    ''' <summary>
+    ''' Opens the usage window for the chosen task; one window, reused.
+    ''' </summary>
+    Private Sub cmdUsage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdUsage.Click
+        If _usageForm Is Nothing OrElse _usageForm.IsDisposed Then _usageForm = New frmUsage
+        _usageForm.Text = lblTopTitle.Text
+        _usageForm.Show()
+        _usageForm.Activate()
+    End Sub
 
 End Class
