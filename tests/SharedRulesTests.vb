@@ -1,8 +1,20 @@
 Public Class SharedRulesTests
 
     <Fact>
-    Public Sub EscapeFieldDoublesTheQualifier()
-        Assert.Equal("a""""b", AppUtils.ExportWriter.EscapeField("a""b", """", """", 0))
+    Public Sub AFieldHoldingTheDelimiterAndTheQualifierIsReadBackWhole()
+        Dim path As String = IO.Path.Combine(FormHost.NewFolder(), "q.csv")
+        Dim field As String = "a,""b"
+        IO.File.WriteAllText(path, "x,""" & AppUtils.ExportWriter.EscapeField(field, """", """", 0) & """" & vbCrLf & "y,z")
+        Dim record As String = Nothing
+        Dim fields As New ArrayList
+        Assert.Equal(AppUtils.ResultCode.Success, AppUtils.ExportWriter.HandleFile(path))
+        Try
+            Assert.Equal(AppUtils.ResultCode.Success, AppUtils.ExportWriter.HandleFile(AppUtils.DataSpec.Positional, ",", """", """", vbCrLf, True, record))
+            AppUtils.ExportWriter.HandleFile(record, ",", """", """", fields)
+        Finally
+            AppUtils.ExportWriter.HandleFile()
+        End Try
+        Assert.Equal(New Object() {"x", field}, fields.ToArray())
     End Sub
 
 End Class
