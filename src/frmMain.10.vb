@@ -12,7 +12,7 @@ Partial Public Class frmMain
 	''' lists. dgvC5Files rows of the other type are dropped, and files from the dgvC5Folders folders
 	''' are added again.
 	''' </summary>
-	Private Sub ApplyModeFilter(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub ApplyModeFilter(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5TargetFileType.SelectedIndexChanged
 		If cboC5TargetFileType.SelectedIndex = 0 Then
 			cboC5DelimitChar.SelectedIndex = 0
 			gpC5CsvFileFormat.Text = StringLookup.GetString2(-871710125)
@@ -83,7 +83,7 @@ Partial Public Class frmMain
 		UpdateHeaderCount()
 	End Sub
 
-	Private Sub BrowseFiles(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub BrowseFiles(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5SelectFiles.Click
 		Select Case cboC5TargetFileType.SelectedIndex
 			Case 0
 				ofdMain.Filter = StringLookup.GetString2(-871726894)
@@ -145,7 +145,7 @@ Partial Public Class frmMain
 		UpdateHeaderCount()
 	End Sub
 
-	Private Sub RemoveSelectedRows4(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub RemoveSelectedRows4(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5DeleteFileItem.Click
 		If dgvC5Files.SelectedRows.Count > 0 Then
 			Dim row As DataGridViewRow
 			For Each row In dgvC5Files.SelectedRows
@@ -160,7 +160,7 @@ Partial Public Class frmMain
 		UpdateHeaderCount()
 	End Sub
 
-	Private Sub ClearAllRows(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub ClearAllRows(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5ClearAll.Click
 		dgvC5Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
 		dgvC5Files.Rows.Clear()
 		dgvC5Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
@@ -169,7 +169,7 @@ Partial Public Class frmMain
 		Me.UpdateNinthGridHeader()
 	End Sub
 
-	Private Sub UpdateExtraBoxVisibility(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub UpdateExtraBoxVisibility(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5DelimitChar.SelectedIndexChanged
 		If cboC5DelimitChar.SelectedIndex = 5 Then
 			txtC5CustomDelimitChar.Clear()
 			txtC5CustomDelimitChar.Visible = True
@@ -179,7 +179,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub UpdateSecondExtraBox(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub UpdateSecondExtraBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5Linefeed.SelectedIndexChanged
 		If cboC5Linefeed.SelectedIndex = 4 Then
 			txtC5CustomLinefeed.Clear()
 			txtC5CustomLinefeed.Visible = True
@@ -189,7 +189,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub UpdateThirdExtraBox(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub UpdateThirdExtraBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5CommentChars.SelectedIndexChanged
 		If cboC5CommentChars.SelectedIndex = 0 Then
 			txtC5CommentChars.Visible = False
 		ElseIf cboC5CommentChars.SelectedIndex = 4 Then
@@ -201,7 +201,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub UpdateEnabledStates(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub UpdateEnabledStates(ByVal sender As Object, ByVal e As EventArgs) Handles optC5ShowReportDirectly.CheckedChanged
 		lblC5ReportFilePath.Enabled = Not optC5ShowReportDirectly.Checked
 		txtC5ReportFilePath.Enabled = Not optC5ShowReportDirectly.Checked
 		cmdC5ReportFilePath.Enabled = Not optC5ShowReportDirectly.Checked
@@ -209,7 +209,7 @@ Partial Public Class frmMain
 		cmdC5ShowAnalysisReport.Enabled = Not optC5ShowReportDirectly.Checked
 	End Sub
 
-	Private Sub BrowseOutputFile(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub BrowseOutputFile(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5ReportFilePath.Click
 		sfdMain.Filter = StringLookup.GetString2(-871719879)
 		sfdMain.Title = StringLookup.GetString2(-871719713)
 		sfdMain.FileName = String.Empty
@@ -224,7 +224,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub OpenOutputFolder2(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub OpenOutputFolder2(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5BrowseReportFilePath.Click
 		Try
 			' A blank or whitespace-only path returns without a message. Any exception from path
 			' handling or Process.Start is caught here, so the button then does nothing.
@@ -245,7 +245,7 @@ Partial Public Class frmMain
 		End Try
 	End Sub
 
-	Private Sub ShowReport(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub ShowReport(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5ShowAnalysisReport.Click
 		If optC5ShowReportDirectly.Checked Then
 			If dgvC5Files.Rows.Count > 0 Then
 				' This default report path must stay equal to the one RunAnalysis writes to when
@@ -394,7 +394,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub UpdateSecondBoxVisibility(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub UpdateSecondBoxVisibility(ByVal sender As Object, ByVal e As EventArgs) Handles cboC4DelimitChar.SelectedIndexChanged
 		If cboC4DelimitChar.SelectedIndex = 5 Then
 			txtC4CustomDelimitChar.Clear()
 			txtC4CustomDelimitChar.Visible = True
@@ -404,7 +404,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub BrowseFolder3(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub BrowseFolder3(ByVal sender As Object, ByVal e As EventArgs) Handles cmdF1SelectFolder.Click
 		If System.IO.Directory.Exists(AppUtils._workFolder) Then
 			fbdMain.SelectedPath = AppUtils._workFolder
 		Else
@@ -419,7 +419,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub RemoveSelectedWithSubfolders(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub RemoveSelectedWithSubfolders(ByVal sender As Object, ByVal e As EventArgs) Handles cmdF1DeleteFolderItem.Click
 		If dgvF1Folders.SelectedRows.Count > 0 Then
 			Dim removedFiles As New ArrayList
 			Dim row As DataGridViewRow
@@ -472,7 +472,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub BrowseAddFiles(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub BrowseAddFiles(ByVal sender As Object, ByVal e As EventArgs) Handles cmdF1SelectFiles.Click
 
 		Me.ofdMain.Filter = StringLookup.GetString2(-871720821)
 		Me.ofdMain.FileName = String.Empty
@@ -492,7 +492,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub RemoveSelectedSecondList(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub RemoveSelectedSecondList(ByVal sender As Object, ByVal e As EventArgs) Handles cmdF1DeleteFileItem.Click
 		If dgvF1Files.SelectedRows.Count > 0 Then
 			Dim row As DataGridViewRow
 			For Each row In dgvF1Files.SelectedRows
@@ -507,7 +507,7 @@ Partial Public Class frmMain
 		UpdateSheetCountHeader()
 	End Sub
 
-	Private Sub ClearBothLists(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub ClearBothLists(ByVal sender As Object, ByVal e As EventArgs) Handles cmdF1ClearAll.Click
 		dgvF1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
 		dgvF1Files.Rows.Clear()
 		dgvF1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None

@@ -243,7 +243,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Config"
-    Private Sub AddSelectedSheet(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub AddSelectedSheet(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1AddCommonSheet.Click
         If lstE1AllSheets.SelectedIndex >= 0 Then
             Dim szTextSelected As String = String.Empty
             ' The entry is added only if the checked list does not already contain it, so picking
@@ -257,13 +257,13 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub RemoveSelectedSheet(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub RemoveSelectedSheet(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1RemoveCommonSheet.Click
         ' Only the highlighted entry is removed. Check marks do not decide what gets removed.
         If lstE1TargetCommonSheets.SelectedIndex >= 0 Then
             lstE1TargetCommonSheets.Items.RemoveAt(lstE1TargetCommonSheets.SelectedIndex)
         End If
     End Sub
-    Private Sub ClearFileGrid(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub ClearFileGrid(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1ClearAll.Click
         ' Auto-sizing is turned off before the rows are cleared, and the headers are rebuilt
         ' afterwards so they show a count of zero.
         dgvE1Files.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
@@ -279,7 +279,7 @@ Partial Public Class frmMain
         lstE1TargetCommonSheets.Items.Clear()
     End Sub
 
-    Private Sub ClearSecondFileGrid(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub ClearSecondFileGrid(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE2ClearAll.Click
         ' Same clearing order as ClearFileGrid, for the second file list.
         dgvE2Files.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
         dgvE2Files.Rows.Clear()
@@ -292,7 +292,7 @@ Partial Public Class frmMain
         lstE2TargetCommonSheets.Items.Clear()
     End Sub
 
-    Private Sub RemoveSelectedFiles(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub RemoveSelectedFiles(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1DeleteFileItem.Click
         Dim row As DataGridViewRow
         Dim t As Thread
         If dgvE1Files.SelectedRows.Count > 0 Then
@@ -573,11 +573,11 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Same as UpdateSheetCountHeaderWithMode, driven by cboC1Header for dgvC2Files.
+    ''' Same as UpdateSheetCountHeaderWithMode, driven by cboC2TargetFileType for dgvC2Files.
     ''' </summary>
     Private Sub UpdateSheetCountHeaderWithModeSecond()
         Dim szMode As String = StringLookup.GetString2(-871726506)
-        If cboC1Header.SelectedIndex = 0 Then
+        If cboC2TargetFileType.SelectedIndex = 0 Then
             szMode = StringLookup.GetString2(-871726506)
         Else
             szMode = StringLookup.GetString2(-871726504)

@@ -5,7 +5,7 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
 #Region "WinForm Events"
-    Private Sub OnBrowseSourceFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnBrowseSourceFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE1SelectFolder.Click
         'Browse for folder to import files from
         If IO.Directory.Exists(AppUtils._workFolder) Then
             fbdMain.SelectedPath = AppUtils._workFolder
@@ -122,7 +122,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub OnBrowseTargetFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnBrowseTargetFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE2SelectFolder.Click
         'Browse for folder to import files from
         If IO.Directory.Exists(AppUtils._workFolder) Then
             fbdMain.SelectedPath = AppUtils._workFolder
@@ -318,7 +318,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub OnBrowseFilterFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnBrowseFilterFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC1SelectFolder.Click
         'Browse for folder to import files from
         If IO.Directory.Exists(AppUtils._workFolder) Then
             fbdMain.SelectedPath = AppUtils._workFolder
@@ -405,7 +405,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub OnBrowseTypedFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnBrowseTypedFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC2SelectFolder.Click
         'Browse for folder to import files from
         If IO.Directory.Exists(AppUtils._workFolder) Then
             fbdMain.SelectedPath = AppUtils._workFolder
@@ -494,7 +494,7 @@ Partial Public Class frmMain
     ''' Removes the selected folder rows and the dgvE1Files file rows that came from them. All paths
     ''' are compared in lower case, so a difference in letter case alone still matches.
     ''' </summary>
-    Private Sub RemoveSelectedFolders(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RemoveSelectedFolders(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE1DeleteFolderItem.Click
         If dgvE1Folders.SelectedRows.Count > 0 Then
             Dim ChkFile, SubFile As String
             Dim ChkFiles As New ArrayList
@@ -553,7 +553,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub ToggleOptionPanel(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToggleOptionPanel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboE1DelimitChar.SelectedIndexChanged
         ' Only index 5 shows the panel. Focus moves to it so the user can use its controls right
         ' away.
         If cboE1DelimitChar.SelectedIndex = 5 Then
@@ -568,7 +568,7 @@ Partial Public Class frmMain
     ''' Removes the selected rows, then restarts sheet loading for whichever file is now first in
     ''' the list.
     ''' </summary>
-    Private Sub RemoveSelectedAndStartScan(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RemoveSelectedAndStartScan(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE2DeleteFileItem.Click
         If dgvE2Files.SelectedRows.Count > 0 Then
             For Each row As DataGridViewRow In dgvE2Files.SelectedRows
                 dgvE2Files.Rows.Remove(row)
@@ -601,7 +601,7 @@ Partial Public Class frmMain
     ''' Removes the selected rows from dgvC1Files and refreshes its count. An empty selection
     ''' only refreshes the count.
     ''' </summary>
-    Private Sub RemoveSelectedEntries(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RemoveSelectedEntries(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC1DeleteFileItem.Click
         If dgvC1Files.SelectedRows.Count > 0 Then
             For Each row As DataGridViewRow In dgvC1Files.SelectedRows
                 dgvC1Files.Rows.Remove(row)

@@ -303,7 +303,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ToggleCustomFilterBox(ByVal e As Object, ByVal m As System.EventArgs)
+    Private Sub ToggleCustomFilterBox(ByVal e As Object, ByVal m As System.EventArgs) Handles cboC3DelimitChar.SelectedIndexChanged
 
         If cboC3DelimitChar.SelectedIndex = 5 Then
             txtC3CustomDelimitChar.Visible = True
@@ -576,7 +576,7 @@ Partial Public Class frmMain
     ''' Same rebuild, driven by scope. This keeps the grouping texts in step with the scope choice
     ''' used for the separator.
     ''' </summary>
-    Private Sub RebuildSecondaryItems(ByVal e As Object, ByVal m As System.EventArgs)
+    Private Sub RebuildSecondaryItems(ByVal e As Object, ByVal m As System.EventArgs) Handles cboC3FieldEnclosureChar.SelectedIndexChanged
 
         Dim CurSel As Integer = cboC3EscapeEnclosureChar.SelectedIndex
         cboC3EscapeEnclosureChar.Items.Clear()

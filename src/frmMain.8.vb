@@ -123,7 +123,7 @@ Partial Public Class frmMain
 
 #Region "Events c"
 
-    Private Sub RemoveSelectedRows(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RemoveSelectedRows(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4DeleteFileItem.Click
 
         If dgvC4Files.SelectedRows.Count > 0 Then
             For Each row As DataGridViewRow In dgvC4Files.SelectedRows
@@ -140,7 +140,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub RemoveSelectedFolders2(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RemoveSelectedFolders2(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4DeleteFolderItem.Click
 
         If dgvC4Folders.SelectedRows.Count > 0 Then
 
@@ -209,7 +209,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ClearAll(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ClearAll(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4ClearAll.Click
 
         dgvC4Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
         dgvC4Files.Rows.Clear()
@@ -222,7 +222,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub BrowseFolder(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub BrowseFolder(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4OutputFolderPath.Click
 
         ' The dialog starts at the typed folder if it exists, otherwise at the last used folder.
         If IO.Directory.Exists(txtC4OutputFolderPath.Text) Then
@@ -241,7 +241,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub OpenFolder(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OpenFolder(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4ViewOutputFolder.Click
 
         Try
 
@@ -272,7 +272,9 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub FilterKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+    Private Sub FilterKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtC4RemoveFirstXRows.KeyPress, _
+        txtC4RemoveLastXRows.KeyPress, txtC4KeepFirstXRows.KeyPress, txtC4KeepLastXRows.KeyPress, txtC4RemoveMidXRowsFrom.KeyPress, _
+        txtC4RemoveMidXRowsTo.KeyPress, txtC4KeepMidXRowsFrom.KeyPress, txtC4KeepMidXRowsto.KeyPress
 
         ' A key is blocked only when it is a symbol, punctuation, whitespace, letter or digit and
         ' is absent from the allowed set. Control keys such as Backspace match none of these tests

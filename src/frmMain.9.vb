@@ -3,7 +3,7 @@ Imports System.IO
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub AddSelectedItem(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AddSelectedItem(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3AddCommonSheet.Click
         If Me.lstE3AllSheets.SelectedIndex >= 0 Then
             Dim mys As String = lstE3AllSheets.Items(lstE3AllSheets.SelectedIndex).ToString
             ' No duplicates are allowed, so each chosen column reaches the exporter only once.
@@ -13,7 +13,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub RemoveSelectedItem(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RemoveSelectedItem(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3RemoveCommonSheet.Click
         If Me.lstE3TargetCommonSheets.SelectedIndex >= 0 Then
             Me.lstE3TargetCommonSheets.Items.RemoveAt(Me.lstE3TargetCommonSheets.SelectedIndex)
         End If
@@ -22,7 +22,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' A save dialog is used, so the report file does not have to exist yet.
     ''' </summary>
-    Private Sub ChooseInputFile(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ChooseInputFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3ReportFilePath.Click
 
         Me.sfdMain.Filter = StringLookup.GetString2(-871719879)
         Me.sfdMain.Title = StringLookup.GetString2(-871719713)
@@ -44,7 +44,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub OpenOutputFolder(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenOutputFolder(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3BrowseReportFilePath.Click
         Try
             ' CChar(vbCrLf) keeps only the carriage return; the separate vbLf entry covers the
             ' line feed. A blank or whitespace-only path does nothing.
@@ -311,7 +311,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub ViewReport(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ViewReport(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3ShowAnalysisReport.Click
         ' In preview mode the table opens only when files are listed. A path that does not exist
         ' shows nothing, because DoShowAnalysisReport checks the file first.
         If Me.optE3ShowReportDirectly.Checked Then
@@ -323,7 +323,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub ToggleInputControls(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToggleInputControls(ByVal sender As Object, ByVal e As System.EventArgs) Handles optE3ShowReportDirectly.CheckedChanged
         ' The report path controls only matter when saving to a file, so they are disabled while
         ' preview is chosen.
         Me.lblE3ReportFilePath.Enabled = Not Me.optE3ShowReportDirectly.Checked
@@ -404,7 +404,7 @@ Partial Public Class frmMain
         End Select
     End Sub
 
-    Private Sub ChooseFolder(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ChooseFolder(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdC5SelectFolder.Click
         ' If the remembered folder no longer exists, the dialog falls back to the startup folder.
         If Directory.Exists(AppUtils._workFolder) Then
             Me.fbdMain.SelectedPath = AppUtils._workFolder
@@ -566,7 +566,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub RemoveSelectedRows3(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RemoveSelectedRows3(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdC5DeleteFolderItem.Click
         If Me.dgvC5Folders.SelectedRows.Count > 0 Then
             Dim alCompareRemoveFiles As New ArrayList
 
