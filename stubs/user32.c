@@ -22,6 +22,8 @@ MonoClass *mono_class_from_name(MonoImage *image, const char *name_space, const 
 MonoMethod *mono_class_get_method_from_name(MonoClass *klass, const char *name, int param_count);
 MonoObject *mono_runtime_invoke(MonoMethod *method, void *obj, void **params, MonoObject **exc);
 void *mono_object_unbox(MonoObject *obj);
+void *mono_threads_enter_gc_unsafe_region(void **stackdata);
+void mono_threads_exit_gc_unsafe_region(void *cookie, void **stackdata);
 
 /* Matches AppUtils.SendMessage: (Integer, Integer, Integer, ByRef CopyDataStruct) As Integer. */
 int SendMessageA(int hwnd, int msg, int wParam, void *lParam)
@@ -32,19 +34,17 @@ int SendMessageA(int hwnd, int msg, int wParam, void *lParam)
     intptr_t hwndPtr = (intptr_t)hwnd;
     intptr_t wParamPtr = (intptr_t)wParam;
     void *args[4];
+    void *stackdata;
+    void *cookie;
+    int answer = 0;
 
+    /* A P/Invoke leaves the calling thread in GC-safe mode; calls into the runtime need GC-unsafe. */
+    cookie = mono_threads_enter_gc_unsafe_region(&stackdata);
     mono_thread_attach(mono_get_root_domain());
     if (method == NULL) {
         MonoImage *image = mono_image_loaded("System.Windows.Forms");
-        MonoClass *klass;
-        if (image == NULL)
-            return 0;
-        klass = mono_class_from_name(image, "System.Windows.Forms", "XplatUI");
-        if (klass == NULL)
-            return 0;
-        method = mono_class_get_method_from_name(klass, "SendMessage", 4);
-        if (method == NULL)
-            return 0;
+        MonoClass *klass = image == NULL ? NULL : mono_class_from_name(image, "System.Windows.Forms", "XplatUI");
+        method = klass == NULL ? NULL : mono_class_get_method_from_name(klass, "SendMessage", 4);
     }
 
     /* XplatUI.SendMessage(IntPtr hWnd, Msg message, IntPtr wParam, IntPtr lParam) As IntPtr */
@@ -52,8 +52,11 @@ int SendMessageA(int hwnd, int msg, int wParam, void *lParam)
     args[1] = &msg;
     args[2] = &wParamPtr;
     args[3] = &lParam;
-    result = mono_runtime_invoke(method, NULL, args, &exc);
-    if (exc != NULL || result == NULL)
-        return 0;
-    return (int)*(intptr_t *)mono_object_unbox(result);
+    if (method != NULL) {
+        result = mono_runtime_invoke(method, NULL, args, &exc);
+        if (exc == NULL && result != NULL)
+            answer = (int)*(intptr_t *)mono_object_unbox(result);
+    }
+    mono_threads_exit_gc_unsafe_region(cookie, &stackdata);
+    return answer;
 }
