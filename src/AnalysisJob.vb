@@ -61,57 +61,11 @@ Public NotInheritable Class AnalysisJob
     ''' the job logs why and sends Finished itself, so the form is enabled again.
     ''' </summary>
     Public Function Start() As AppUtils.ResultCode
-        Select Case Filter2
-            Case AppUtils.FilterKind2.Semicolon
-                _delimiter = ";"
-            Case AppUtils.FilterKind2.Tab
-                _delimiter = vbTab
-            Case AppUtils.FilterKind2.Pipe
-                _delimiter = "|"
-            Case AppUtils.FilterKind2.Period
-                _delimiter = "."
-            Case AppUtils.FilterKind2.Custom
-                _delimiter = Filter2Text
-            Case Else
-                _delimiter = ","
-        End Select
-
-        If Scope = AppUtils.ScopeKind.DoubleQuote Then
-            _qualifier = """"
-        Else
-            _qualifier = "'"
-        End If
-        If Grouping = AppUtils.GroupKind.DoubleQualifier Then
-            _escape = _qualifier
-        Else
-            _escape = "\"
-        End If
-
-        ' The three markers of the list are the texts of its items 1 to 3.
-        Select Case Filter
-            Case AppUtils.FilterKind.Item1
-                _comment = StringLookup.GetString2(-871712206)
-            Case AppUtils.FilterKind.Item2
-                _comment = StringLookup.GetString2(-871712063)
-            Case AppUtils.FilterKind.Item3
-                _comment = StringLookup.GetString2(-871712035)
-            Case AppUtils.FilterKind.Custom
-                _comment = FilterText
-            Case Else
-                _comment = String.Empty
-        End Select
-
-        ' An empty line break lets the reader end a record at CRLF, LF or CR.
-        Select Case Edition
-            Case AppUtils.EditionKind.Lf
-                _lineBreak = vbLf
-            Case AppUtils.EditionKind.Cr
-                _lineBreak = vbCr
-            Case AppUtils.EditionKind.Custom
-                _lineBreak = EditionText
-            Case Else
-                _lineBreak = String.Empty
-        End Select
+        _delimiter = CsvSubtractor.DelimiterOf(Filter2, Filter2Text)
+        _qualifier = CsvSubtractor.QualifierOf(Scope)
+        _escape = CsvSubtractor.EscapeOf(Grouping, _qualifier)
+        _comment = CsvSubtractor.MarkerOf(Filter, FilterText)
+        _lineBreak = CsvSubtractor.LineBreakOf(Edition, EditionText)
 
         Try
             If File.Exists(OutputPath) Then File.Delete(OutputPath)
@@ -148,10 +102,8 @@ Public NotInheritable Class AnalysisJob
     Private Sub CountAll()
         Dim index As Integer = 0
         Dim total As Integer = 0
-        Dim mode As AppUtils.DataSpec = AppUtils.DataSpec.Whole
-        Dim status As AppUtils.ResultCode
         Dim record As String = String.Empty
-        Dim fields As New ArrayList
+        Dim fields As ArrayList
         Dim names As ArrayList
         Dim rows As Integer
         Dim maxFields As Integer
@@ -171,28 +123,19 @@ Public NotInheritable Class AnalysisJob
             names = Nothing
             rows = 0
             maxFields = 0
-            Do
-                status = AppUtils.ExportWriter.HandleFile(mode, _delimiter, _qualifier, _escape, _lineBreak, True, record)
-                ' Empty records are skipped by the reader; comment records are skipped here.
-                If status = AppUtils.ResultCode.Success AndAlso Not (_comment <> String.Empty AndAlso record.StartsWith(_comment)) Then
-                    fields.Clear()
-                    AppUtils.ExportWriter.HandleFile(record, _delimiter, _qualifier, _escape, fields)
-                    If Spec = AppUtils.DataSpec.Automatic AndAlso names Is Nothing Then
-                        names = New ArrayList(fields)
-                    Else
-                        rows += 1
-                        maxFields = Math.Max(maxFields, fields.Count)
-                    End If
+            ' Empty records and comment records are passed over.
+            Do While CsvSubtractor.NextRecord(_delimiter, _qualifier, _escape, _lineBreak, _comment, record)
+                fields = CsvSubtractor.SplitRecord(record, _delimiter, _qualifier, _escape)
+                If Spec = AppUtils.DataSpec.Automatic AndAlso names Is Nothing Then
+                    names = fields
+                Else
+                    rows += 1
+                    maxFields = Math.Max(maxFields, fields.Count)
                 End If
-            Loop While status <> AppUtils.ResultCode.EndOfData
+            Loop
             AppUtils.ExportWriter.HandleFile()
 
-            If names Is Nothing Then
-                names = New ArrayList
-                For n As Integer = 1 To maxFields
-                    names.Add(StringLookup.GetString2(-871701505) & n)
-                Next
-            End If
+            If names Is Nothing Then names = CsvSubtractor.NumberedNames(StringLookup.GetString2(-871701505), maxFields)
             total += rows
 
             line = vbCrLf & index & "," & Quote(Path.GetFileName(sourceFile)) & "," & Quote(sourceFile) & "," & _
@@ -219,6 +162,6 @@ Public NotInheritable Class AnalysisJob
     End Function
 
     Public Function GetTrialMessage() As String
-        Return StringLookup.GetString2(-871697755) & 10 & StringLookup.GetString2(-871697609)
+        Return CsvSubtractor.DescribeFileLimit()
     End Function
 End Class

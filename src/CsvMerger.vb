@@ -54,56 +54,20 @@ Public NotInheritable Class CsvMerger
     ''' SendCommand messages, ending with Finished.
     ''' </summary>
     Public Function StartMerge() As AppUtils.ResultCode
-        Select Case DelimiterChoice
-            Case AppUtils.FilterKind2.Comma
-                Delimiter = ","
-            Case AppUtils.FilterKind2.Semicolon
-                Delimiter = ";"
-            Case AppUtils.FilterKind2.Tab
-                Delimiter = vbTab
-            Case AppUtils.FilterKind2.Pipe
-                Delimiter = "|"
-            Case AppUtils.FilterKind2.Period
-                Delimiter = "."
-        End Select
-
-        If QualifierChoice = AppUtils.ScopeKind.DoubleQuote Then
-            _qualifier = """"
-        Else
-            _qualifier = "'"
-        End If
-
-        If EscapeChoice = AppUtils.GroupKind.DoubleQualifier Then
-            _escape = _qualifier
-        Else
-            _escape = "\"
-        End If
+        ' A custom delimiter keeps the caller's Delimiter.
+        Delimiter = CsvSubtractor.DelimiterOf(DelimiterChoice, Delimiter)
+        _qualifier = CsvSubtractor.QualifierOf(QualifierChoice)
+        _escape = CsvSubtractor.EscapeOf(EscapeChoice, _qualifier)
 
         ' None (automatic) reads any break and writes CRLF.
-        Select Case LineBreakChoice
-            Case AppUtils.EditionKind.CrLf
-                _lineBreak = vbCrLf
-            Case AppUtils.EditionKind.Lf
-                _lineBreak = vbLf
-            Case AppUtils.EditionKind.Cr
-                _lineBreak = vbCr
-            Case AppUtils.EditionKind.Custom
-                _lineBreak = LineBreakText
-            Case Else
-                _lineBreak = String.Empty
-        End Select
+        _lineBreak = CsvSubtractor.LineBreakOf(LineBreakChoice, LineBreakText)
         If _lineBreak = String.Empty Then
             _writeBreak = vbCrLf
         Else
             _writeBreak = _lineBreak
         End If
 
-        Select Case CommentChoice
-            Case AppUtils.FilterKind.Custom
-                _comment = CommentText
-            Case Else
-                _comment = String.Empty
-        End Select
+        _comment = CsvSubtractor.MarkerOf(CommentChoice, CommentText)
 
         If _worker IsNot Nothing Then
             _worker.Abort()
@@ -135,7 +99,7 @@ Public NotInheritable Class CsvMerger
             writer = New StreamWriter(OutputPath, True, AppUtils.GetTextEncoding())
 
             For Each sourceFile As String In Files
-                ' Unlicensed copies stop after 5 files. DescribeLimits reports the same number.
+                ' Unlicensed copies stop after 5 files. CsvSubtractor.DescribeLimits reports the same number.
                 If AppUtils._registration.Edition = AppUtils.LicenseStatus.Unlicensed AndAlso fileCount >= 5 Then
                     Exit For
                 End If
@@ -157,7 +121,7 @@ Public NotInheritable Class CsvMerger
                     If AppUtils.ExportWriter.HandleFile(AppUtils.DataSpec.Whole, Delimiter, _qualifier, _escape, _lineBreak, RemoveEmptyLines, record) = AppUtils.ResultCode.EndOfData Then
                         Exit Do
                     End If
-                    If _comment <> String.Empty AndAlso record.StartsWith(_comment) Then
+                    If CsvSubtractor.IsComment(record, _comment) Then
                         ' A comment line is copied or dropped as it is, and is never the header.
                         If Not KeepComments Then Continue Do
                     ElseIf isFirst AndAlso HeaderMode <> AppUtils.DataSpec.None Then
@@ -197,12 +161,5 @@ Public NotInheritable Class CsvMerger
         AppUtils.SendCommand(AppUtils.MessageKind.Log, "Merge finished.")
         AppUtils.SendCommand(AppUtils.MessageKind.Finished, String.Empty)
     End Sub
-
-    ''' <summary>
-    ''' These numbers must match the file and record caps used in MergeAll.
-    ''' </summary>
-    Public Function DescribeLimits() As String
-        Return StringLookup.GetString2(-871697943) & CStr(5) & StringLookup.GetString2(-871696455) & CStr(100) & StringLookup.GetString2(-871701699)
-    End Function
 
 End Class

@@ -6,7 +6,8 @@ Imports System.Threading
 ''' SourcePath, on a background thread. Records match on all their fields or on the FilterItems
 ''' fields; with a header line the fields are found by name, so the files may order them
 ''' differently. The options are resolved once, in Run. The Friend Shared members also serve
-''' CsvRowColumnRemover and the form's field lists.
+''' the other engines (option characters, reading, output names, trial texts) and the form's
+''' field lists.
 ''' </summary>
 Public NotInheritable Class CsvSubtractor
 
@@ -55,7 +56,7 @@ Public NotInheritable Class CsvSubtractor
     ''' </summary>
     Public Sub Run()
         _delimiter = DelimiterOf(ExtensionOption, ExtensionText)
-        _qualifier = If(Scope = AppUtils.ScopeKind.DoubleQuote, """", "'")
+        _qualifier = QualifierOf(Scope)
         _marker = MarkerOf(MatchKind, MatchText)
         Dim worker As New Thread(AddressOf SubtractAll)
         worker.IsBackground = True
@@ -210,12 +211,48 @@ Public NotInheritable Class CsvSubtractor
         Return ","
     End Function
 
+    Friend Shared Function QualifierOf(ByVal kind As AppUtils.ScopeKind) As String
+        Return If(kind = AppUtils.ScopeKind.DoubleQuote, """", "'")
+    End Function
+
+    Friend Shared Function EscapeOf(ByVal kind As AppUtils.GroupKind, ByVal qualifier As String) As String
+        Return If(kind = AppUtils.GroupKind.DoubleQualifier, qualifier, "\")
+    End Function
+
     ''' <summary>
-    ''' The comment-line marker: the custom text. The fixed markers of the other kinds are the texts
-    ''' of their list items, which are not known here, so those kinds mark no line.
+    ''' The comment-line marker: the custom text, or for kinds 1 to 3 the text of that item of the
+    ''' comment lists.
     ''' </summary>
     Friend Shared Function MarkerOf(ByVal kind As AppUtils.FilterKind, ByVal text As String) As String
-        Return If(kind = AppUtils.FilterKind.Custom, text, String.Empty)
+        Select Case kind
+            Case AppUtils.FilterKind.Item1
+                Return StringLookup.GetString2(-871712206)
+            Case AppUtils.FilterKind.Item2
+                Return StringLookup.GetString2(-871712063)
+            Case AppUtils.FilterKind.Item3
+                Return StringLookup.GetString2(-871712035)
+            Case AppUtils.FilterKind.Custom
+                Return text
+        End Select
+        Return String.Empty
+    End Function
+
+    ''' <summary>
+    ''' The line break that ends a record. Automatic gives none, so that the reader ends a record at
+    ''' CRLF, LF or CR.
+    ''' </summary>
+    Friend Shared Function LineBreakOf(ByVal kind As AppUtils.EditionKind, ByVal text As String) As String
+        Select Case kind
+            Case AppUtils.EditionKind.CrLf
+                Return vbCrLf
+            Case AppUtils.EditionKind.Lf
+                Return vbLf
+            Case AppUtils.EditionKind.Cr
+                Return vbCr
+            Case AppUtils.EditionKind.Specified
+                Return text
+        End Select
+        Return String.Empty
     End Function
 
     ''' <summary>
@@ -226,15 +263,8 @@ Public NotInheritable Class CsvSubtractor
         If kind = AppUtils.EditionKind.None Then
             AppUtils.ExportWriter.HandleFile(path, String.Empty, 0, String.Empty, String.Empty, String.Empty, kind)
         End If
-        Select Case kind
-            Case AppUtils.EditionKind.Lf
-                Return vbLf
-            Case AppUtils.EditionKind.Cr
-                Return vbCr
-            Case AppUtils.EditionKind.Specified
-                Return text
-        End Select
-        Return vbCrLf
+        If kind = AppUtils.EditionKind.None Then Return vbCrLf
+        Return LineBreakOf(kind, text)
     End Function
 
     Friend Shared Function IsComment(ByVal record As String, ByVal marker As String) As Boolean
@@ -274,11 +304,7 @@ Public NotInheritable Class CsvSubtractor
         Dim names As ArrayList = SplitRecord(header, delimiter, qualifier, escape)
         If hasHeader Then Return names
 
-        Dim count As Integer = names.Count
-        names.Clear()
-        For number As Integer = 1 To count
-            names.Add(prefix & CStr(number))
-        Next
+        names = NumberedNames(prefix, names.Count)
         header = String.Empty
         AppUtils.ExportWriter.HandleFile(path)
         Return names
@@ -307,17 +333,54 @@ Public NotInheritable Class CsvSubtractor
     ''' </summary>
     Friend Shared Function CreateTarget(ByVal outputFolder As String, ByVal sourceFile As String) As String
         Dim name As String = Path.GetFileNameWithoutExtension(sourceFile)
-        Dim target As String = Path.Combine(outputFolder, name & Path.GetExtension(sourceFile))
-        Dim suffix As Integer = 0
-        Do While File.Exists(target)
-            suffix += 1
-            target = Path.Combine(outputFolder, name & StringLookup.GetString2(-871702200) & CStr(suffix) & StringLookup.GetString2(-871697286) & Path.GetExtension(sourceFile))
-        Loop
-        If suffix > 0 Then
+        Dim target As String = FreePath(outputFolder, name, StringLookup.GetString2(-871702200), StringLookup.GetString2(-871697286), Path.GetExtension(sourceFile))
+        If target <> Path.Combine(outputFolder, name & Path.GetExtension(sourceFile)) Then
             AppUtils.SendCommand(AppUtils.MessageKind.Log, "The output file exists already; writing to " & target & ".")
         End If
         AppUtils.ExportWriter.CreateFile(target, AppUtils._useByteOrderMark, AppUtils.DataSpec.None, String.Empty, Nothing, String.Empty, String.Empty, String.Empty)
         Return target
+    End Function
+
+    ''' <summary>
+    ''' The path of name and extension in folder or, while a file stands there, of name with the
+    ''' next number between opening and closing.
+    ''' </summary>
+    Friend Shared Function FreePath(ByVal folder As String, ByVal name As String, ByVal opening As String, ByVal closing As String, ByVal extension As String) As String
+        Dim target As String = Path.Combine(folder, name & extension)
+        Dim suffix As Integer = 0
+        Do While File.Exists(target)
+            suffix += 1
+            target = Path.Combine(folder, name & opening & CStr(suffix) & closing & extension)
+        Loop
+        Return target
+    End Function
+
+    ''' <summary>
+    ''' prefix with each number from 1 to count: the field names of records read without a header
+    ''' line.
+    ''' </summary>
+    Friend Shared Function NumberedNames(ByVal prefix As String, ByVal count As Integer) As ArrayList
+        Dim names As New ArrayList
+        For number As Integer = 1 To count
+            names.Add(prefix & CStr(number))
+        Next
+        Return names
+    End Function
+
+    ''' <summary>
+    ''' The trial text of CsvMerger, ScanJob and ExcelMerger, as SpreadsheetToCsvExporter gives it
+    ''' for the same caps: 5 files, 100 records of each.
+    ''' </summary>
+    Friend Shared Function DescribeLimits() As String
+        Return StringLookup.GetString2(-871697943) & CStr(5) & StringLookup.GetString2(-871696455) & CStr(100) & StringLookup.GetString2(-871701699)
+    End Function
+
+    ''' <summary>
+    ''' The trial text of AnalysisJob and FileOperator, as ReportExporter gives it for the same cap:
+    ''' 10 files.
+    ''' </summary>
+    Friend Shared Function DescribeFileLimit() As String
+        Return StringLookup.GetString2(-871697755) & 10 & StringLookup.GetString2(-871697609)
     End Function
 
 End Class

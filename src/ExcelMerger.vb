@@ -49,29 +49,11 @@ Public NotInheritable Class ExcelMerger
     ''' messages, ending with Finished. A custom delimiter keeps the caller's Delimiter.
     ''' </summary>
     Public Function StartExport() As AppUtils.ResultCode
-        Select Case DelimiterChoice
-            Case AppUtils.FilterKind2.Comma
-                Delimiter = ","
-            Case AppUtils.FilterKind2.Semicolon
-                Delimiter = ";"
-            Case AppUtils.FilterKind2.Tab
-                Delimiter = vbTab
-            Case AppUtils.FilterKind2.Pipe
-                Delimiter = "|"
-            Case AppUtils.FilterKind2.Period
-                Delimiter = "."
-        End Select
-        Select Case HeaderPolicy
-            Case AppUtils.EditionKind.CrLf
-                _lineBreak = vbCrLf
-            Case AppUtils.EditionKind.Lf
-                _lineBreak = vbLf
-            Case AppUtils.EditionKind.Cr
-                _lineBreak = vbCr
-        End Select
+        Delimiter = CsvSubtractor.DelimiterOf(DelimiterChoice, Delimiter)
+        _lineBreak = CsvSubtractor.LineBreakOf(HeaderPolicy, String.Empty)
         _extension = If(OutputFormat = AppUtils.OutputFormat.CSV, "csv", "txt")
-        _qualifier = If(QualifierChoice = AppUtils.ScopeKind.DoubleQuote, """", "'")
-        _escape = If(EscapeChoice = AppUtils.GroupKind.DoubleQualifier, _qualifier, "\")
+        _qualifier = CsvSubtractor.QualifierOf(QualifierChoice)
+        _escape = CsvSubtractor.EscapeOf(EscapeChoice, _qualifier)
         _wroteRecord = False
 
         If _worker IsNot Nothing Then
@@ -87,26 +69,16 @@ Public NotInheritable Class ExcelMerger
     Private Sub MergeAll()
         Dim sheets As ArrayList = Nothing
         Dim fileCount As Integer = 0
-        Dim suffix As Integer = 0
-        Dim target As String
         Dim writer As StreamWriter = Nothing
 
         ' One target for the whole run, chosen before any workbook is read.
-        Do
-            If suffix = 0 Then
-                target = Path.Combine(OutputFolder, "Merged." & _extension)
-            Else
-                target = Path.Combine(OutputFolder, "Merged(" & CStr(suffix) & ")." & _extension)
-            End If
-            If Not File.Exists(target) Then Exit Do
-            suffix += 1
-        Loop
-        If suffix > 0 Then
+        Dim target As String = CsvSubtractor.FreePath(OutputFolder, "Merged", "(", ")", "." & _extension)
+        If target <> Path.Combine(OutputFolder, "Merged." & _extension) Then
             AppUtils.SendCommand(AppUtils.MessageKind.Log, StringLookup.GetString2(-871698377) & _extension.ToUpper() & StringLookup.GetString2(-871698228) & _extension.ToUpper() & StringLookup.GetString2(-871698208) & target & StringLookup.GetString2(-871701264))
         End If
 
         For Each sourceFile As String In Files
-            ' Unlicensed copies stop after 5 files, as DescribeLimits says.
+            ' Unlicensed copies stop after 5 files, as CsvSubtractor.DescribeLimits says.
             If AppUtils._registration.Edition = AppUtils.LicenseStatus.Unlicensed AndAlso fileCount >= 5 Then Exit For
             fileCount += 1
             AppUtils.SendCommand(AppUtils.MessageKind.Log, StringLookup.GetString2(-871701096) & CStr(fileCount) & StringLookup.GetString2(-871701065) & sourceFile & StringLookup.GetString2(-871701264))
@@ -183,9 +155,7 @@ Public NotInheritable Class ExcelMerger
                         status = AppUtils._appOptions.GetColumnNames(sourceFile, sheet, columns)
                     Else
                         status = AppUtils._appOptions.GetColumnCount(sourceFile, sheet, columnCount)
-                        For position As Integer = 1 To columnCount
-                            columns.Add(StringLookup.GetString2(-871701505) & CStr(position))
-                        Next
+                        columns.AddRange(CsvSubtractor.NumberedNames(StringLookup.GetString2(-871701505), columnCount))
                     End If
                     If status <> AppUtils.ResultCode.Success Then
                         If status = AppUtils.ResultCode.DriverMissing Then AppUtils.SendCommand(AppUtils.MessageKind.Log, StringLookup.GetString2(-871698319))
@@ -264,12 +234,5 @@ Public NotInheritable Class ExcelMerger
         If HeaderPolicy = AppUtils.EditionKind.None Then Exit Sub
         If _wroteRecord OrElse FormatMode = AppUtils.DataSpec.WithHeader Then writer.Write(_lineBreak)
     End Sub
-
-    ''' <summary>
-    ''' The numbers match the caps in MergeAll and MergeFile.
-    ''' </summary>
-    Public Function DescribeLimits() As String
-        Return StringLookup.GetString2(-871697943) & CStr(5) & StringLookup.GetString2(-871696455) & CStr(100) & StringLookup.GetString2(-871701699)
-    End Function
 
 End Class

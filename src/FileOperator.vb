@@ -186,8 +186,4 @@ Public NotInheritable Class FileOperator
                 Return RenameText & fileName
         End Select
     End Function
-
-    Public Function GetTrialMessage() As String
-        Return StringLookup.GetString2(-871697755) & 10 & StringLookup.GetString2(-871697609)
-    End Function
 End Class

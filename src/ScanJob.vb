@@ -66,51 +66,12 @@ Public NotInheritable Class ScanJob
     ''' SendCommand messages, ending with Finished.
     ''' </summary>
     Public Function Start() As AppUtils.ResultCode
-        Select Case DelimiterChoice
-            Case AppUtils.FilterKind2.Comma
-                Delimiter = ","
-            Case AppUtils.FilterKind2.Semicolon
-                Delimiter = ";"
-            Case AppUtils.FilterKind2.Tab
-                Delimiter = vbTab
-            Case AppUtils.FilterKind2.Pipe
-                Delimiter = "|"
-            Case AppUtils.FilterKind2.Period
-                Delimiter = "."
-        End Select
-
-        If QualifierChoice = AppUtils.ScopeKind.DoubleQuote Then
-            _qualifier = """"
-        Else
-            _qualifier = "'"
-        End If
-
-        If EscapeChoice = AppUtils.GroupKind.DoubleQualifier Then
-            _escape = _qualifier
-        Else
-            _escape = "\"
-        End If
-
-        ' None (automatic) reads any break.
-        Select Case LineBreakChoice
-            Case AppUtils.EditionKind.CrLf
-                _lineBreak = vbCrLf
-            Case AppUtils.EditionKind.Lf
-                _lineBreak = vbLf
-            Case AppUtils.EditionKind.Cr
-                _lineBreak = vbCr
-            Case AppUtils.EditionKind.Custom
-                _lineBreak = LineBreakText
-            Case Else
-                _lineBreak = String.Empty
-        End Select
-
-        Select Case CommentChoice
-            Case AppUtils.FilterKind.Custom
-                _comment = CommentText
-            Case Else
-                _comment = String.Empty
-        End Select
+        ' A custom delimiter keeps the caller's Delimiter; None (automatic) reads any break.
+        Delimiter = CsvSubtractor.DelimiterOf(DelimiterChoice, Delimiter)
+        _qualifier = CsvSubtractor.QualifierOf(QualifierChoice)
+        _escape = CsvSubtractor.EscapeOf(EscapeChoice, _qualifier)
+        _lineBreak = CsvSubtractor.LineBreakOf(LineBreakChoice, LineBreakText)
+        _comment = CsvSubtractor.MarkerOf(CommentChoice, CommentText)
 
         ' The extension also picks the Jet or ACE connection in DatabaseHelper.Open.
         If OutputFormat = AppUtils.OutputFormat.Xls Then
@@ -138,15 +99,11 @@ Public NotInheritable Class ScanJob
     Friend Function ReadRows(ByVal sourceFile As String) As ArrayList
         Dim rows As New ArrayList
         Dim record As String = String.Empty
-        Dim fields As ArrayList
         If AppUtils.ExportWriter.HandleFile(sourceFile) <> AppUtils.ResultCode.Success Then
             Return rows
         End If
         Do While AppUtils.ExportWriter.HandleFile(AppUtils.DataSpec.Whole, Delimiter, _qualifier, _escape, _lineBreak, False, record) = AppUtils.ResultCode.Success
-            If _comment <> String.Empty AndAlso record.StartsWith(_comment) Then Continue Do
-            fields = New ArrayList
-            AppUtils.ExportWriter.HandleFile(record, Delimiter, _qualifier, _escape, fields)
-            rows.Add(fields)
+            If Not CsvSubtractor.IsComment(record, _comment) Then rows.Add(CsvSubtractor.SplitRecord(record, Delimiter, _qualifier, _escape))
         Loop
         AppUtils.ExportWriter.HandleFile()
         Return rows
@@ -167,7 +124,7 @@ Public NotInheritable Class ScanJob
         Dim total As Integer = 0
 
         For Each sourceFile As String In Files
-            ' Unlicensed copies stop after 5 files. DescribeLimits reports the same number.
+            ' Unlicensed copies stop after 5 files. CsvSubtractor.DescribeLimits reports the same number.
             If AppUtils._registration.Edition = AppUtils.LicenseStatus.Unlicensed AndAlso fileCount >= 5 Then
                 Exit For
             End If
@@ -194,20 +151,12 @@ Public NotInheritable Class ScanJob
                 For Each row As ArrayList In rows
                     columnCount = Math.Max(columnCount, row.Count)
                 Next
-                names = New ArrayList
-                For position As Integer = 1 To columnCount
-                    names.Add(StringLookup.GetString2(-871701505) & CStr(position))
-                Next
+                names = CsvSubtractor.NumberedNames(StringLookup.GetString2(-871701505), columnCount)
 
                 baseName = Path.GetFileNameWithoutExtension(sourceFile)
                 If Target = TargetKind.PerFile Then
                     ' An existing workbook is never overwritten: a numbered name is taken instead.
-                    workbook = Path.Combine(OutputFolder, baseName & _extension)
-                    suffix = 0
-                    Do While File.Exists(workbook)
-                        suffix += 1
-                        workbook = Path.Combine(OutputFolder, baseName & "(" & CStr(suffix) & ")" & _extension)
-                    Loop
+                    workbook = CsvSubtractor.FreePath(OutputFolder, baseName, "(", ")", _extension)
                     If CustomSheetName Then
                         sheet = SheetName
                     Else
@@ -291,12 +240,5 @@ Public NotInheritable Class ScanJob
             row.Add(String.Empty)
         End While
     End Sub
-
-    ''' <summary>
-    ''' These numbers must match the file and row caps used in ScanAll.
-    ''' </summary>
-    Public Function DescribeLimits() As String
-        Return StringLookup.GetString2(-871697943) & CStr(5) & StringLookup.GetString2(-871696455) & CStr(100) & StringLookup.GetString2(-871701699)
-    End Function
 
 End Class

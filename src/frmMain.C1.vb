@@ -279,7 +279,7 @@ Partial Public Class frmMain
         ' Only unlicensed runs show the limits. The box is modal, so the merge starts after it is
         ' closed.
         If AppUtils._registration.Edition = AppUtils.LicenseStatus.None Then
-            MsgBox(_csvMerger.DescribeLimits(), MsgBoxStyle.OkOnly, AppUtils._appTitle)
+            MsgBox(CsvSubtractor.DescribeLimits(), MsgBoxStyle.OkOnly, AppUtils._appTitle)
         End If
 
         _csvMerger.StartMerge()

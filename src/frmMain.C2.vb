@@ -367,7 +367,7 @@ Partial Public Class frmMain
         ' Only unlicensed runs show the limits. The box is modal, so the job starts after it is
         ' closed.
         If AppUtils._registration.Edition = AppUtils.LicenseStatus.None Then
-            MsgBox(_currentJob.DescribeLimits(), MsgBoxStyle.OkOnly, AppUtils._appTitle)
+            MsgBox(CsvSubtractor.DescribeLimits(), MsgBoxStyle.OkOnly, AppUtils._appTitle)
         End If
 
         _currentJob.Start()

@@ -26,7 +26,7 @@ Partial Public Class frmMain
         Dim names As ArrayList = Nothing
         If dgvC3Files.Rows.Count > 0 Then
             Dim filePath As String = dgvC3Files.Rows(0).Cells(0).Value.ToString
-            Dim qualifier As String = If(cboC3FieldEnclosureChar.SelectedIndex = 0, """", "'")
+            Dim qualifier As String = CsvSubtractor.QualifierOf(CType(cboC3FieldEnclosureChar.SelectedIndex, AppUtils.ScopeKind))
             ' The escape as SaveLicenseEntry hands it to the run.
             Dim escape As String = StringLookup.GetString2(-871701495)
             Dim marker As String = String.Empty

@@ -126,8 +126,8 @@ Partial Public Class frmMain
     Private Function NewC4Remover() As CsvRowColumnRemover
         Dim remover As New CsvRowColumnRemover
         remover.Delimiter = CsvSubtractor.DelimiterOf(CType(cboC4DelimitChar.SelectedIndex, AppUtils.FilterKind2), txtC4CustomDelimitChar.Text)
-        remover.Qualifier = If(cboC4FieldEnclosureChar.SelectedIndex = 0, """", "'")
-        remover.Escape = If(cboC4EscapeEnclosureChar.SelectedIndex = 0, remover.Qualifier, "\")
+        remover.Qualifier = CsvSubtractor.QualifierOf(CType(cboC4FieldEnclosureChar.SelectedIndex, AppUtils.ScopeKind))
+        remover.Escape = CsvSubtractor.EscapeOf(CType(cboC4EscapeEnclosureChar.SelectedIndex, AppUtils.GroupKind), remover.Qualifier)
         remover.Marker = CsvSubtractor.MarkerOf(CType(cboC4CommentChars.SelectedIndex, AppUtils.FilterKind), txtC4CommentChars.Text)
         remover.Criteria = CType(cboC4Linefeed.SelectedIndex, AppUtils.EditionKind)
         remover.CriteriaText = txtC4CustomLinefeed.Text

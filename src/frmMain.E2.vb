@@ -192,7 +192,7 @@ Partial Public Class frmMain
         End If
 
         If AppUtils._registration.Edition = AppUtils.LicenseStatus.Unlicensed Then
-            MsgBox(_excelMerger.DescribeLimits(), MsgBoxStyle.OkOnly, AppUtils._appTitle)
+            MsgBox(CsvSubtractor.DescribeLimits(), MsgBoxStyle.OkOnly, AppUtils._appTitle)
         End If
         _excelMerger.StartExport()
     End Sub

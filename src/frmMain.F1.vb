@@ -129,7 +129,7 @@ Partial Public Class frmMain
 
         ' An unregistered status only shows a message. The run still starts after it is dismissed.
         If AppUtils._registration.Edition = AppUtils.LicenseStatus.Unregistered Then
-            MsgBox(_fileOperator.GetTrialMessage(), MsgBoxStyle.OkOnly, AppUtils._appTitle)
+            MsgBox(CsvSubtractor.DescribeFileLimit(), MsgBoxStyle.OkOnly, AppUtils._appTitle)
         End If
 
         _fileOperator.Start()
