@@ -4,145 +4,31 @@ Partial Public Class frmMain
 
 #Region "C1 Merge CSV files"
 
-    ''' <summary>
-    ''' Adds each non-empty path that dgvC1Files does not already hold exactly. The work folder is
-    ''' then taken from the first path; an empty array makes that index throw, and the catch ends
-    ''' the call without changing the folder or the header.
-    ''' </summary>
     Private Sub AddFilesAndRefreshView(ByVal files As String())
-        Dim found As Boolean
-        Try
-            For Each filePath As String In files
-                If filePath <> String.Empty Then
-                    found = False
-                    For Each row As DataGridViewRow In dgvC1Files.Rows
-                        If row.Cells(0).Value = filePath Then
-                            found = True
-                            Exit For
-                        End If
-                    Next
-                    If Not found Then
-                        dgvC1Files.Rows.Add(filePath)
-                    End If
-                End If
-            Next
-            AppUtils._workFolder = Path.GetDirectoryName(files(0))
-            dgvC1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-            UpdateSheetCountHeaderWithMode()
-        Catch ex As Exception
-        End Try
+        AddFilesToGrid(files, dgvC1Files, AddressOf UpdateSheetCountHeaderWithMode)
     End Sub
 
     Private Sub BrowseMergeFiles(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC1SelectFiles.Click
-        Select Case cboC1TargetFileType.SelectedIndex
-            Case 0
-                ofdMain.Filter = StringLookup.GetString2(-871726894)
-                ofdMain.Title = StringLookup.GetString2(-871726864)
-            Case 1
-                ofdMain.Filter = StringLookup.GetString2(-871726961)
-                ofdMain.Title = StringLookup.GetString2(-871726931)
-        End Select
-        ofdMain.FileName = String.Empty
-        If AppUtils._workFolder = String.Empty Then
-            ofdMain.InitialDirectory = Application.StartupPath
-        Else
-            ofdMain.InitialDirectory = AppUtils._workFolder
-        End If
-        ofdMain.Multiselect = True
-        ofdMain.ShowDialog()
-        If Not ofdMain.FileName = String.Empty Then
-            AddFilesAndRefreshView(ofdMain.FileNames)
-        End If
+        Dim files() As String = PickFiles(cboC1TargetFileType.SelectedIndex, True)
+        If files.Length > 0 Then AddFilesAndRefreshView(files)
     End Sub
 
-    ''' <summary>
-    ''' Removes the selected folder rows and the dgvC1Files rows that came from them, compared in
-    ''' lower case: the whole tree when chkC1SubFolders is checked, else the folder itself.
-    ''' </summary>
     Private Sub RemoveMergeFolders(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC1DeleteFolderItem.Click
-        If dgvC1Folders.SelectedRows.Count > 0 Then
-            Dim paths As New ArrayList
-            For Each folderRow As DataGridViewRow In dgvC1Folders.SelectedRows
-                Dim filePath As String
-                Dim folder As String = folderRow.Cells(0).Value.ToString.ToLower
-                For Each row As DataGridViewRow In dgvC1Files.Rows
-                    filePath = row.Cells(0).Value.ToString.ToLower
-                    If chkC1SubFolders.Checked Then
-                        If Path.GetDirectoryName(filePath).StartsWith(folder) Then paths.Add(filePath)
-                    ElseIf Path.GetDirectoryName(filePath) = folder Then
-                        paths.Add(filePath)
-                    End If
-                Next
-                dgvC1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
-                For Each filePath In paths
-                    For Each row As DataGridViewRow In dgvC1Files.Rows
-                        If row.Cells(0).Value.ToString.ToLower = filePath Then
-                            dgvC1Files.Rows.Remove(row)
-                            Exit For
-                        End If
-                    Next
-                Next
-                dgvC1Folders.Rows.Remove(folderRow)
-            Next
-            If dgvC1Files.SelectedRows.Count > 0 Then
-                dgvC1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-            Else
-                dgvC1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
-            End If
-            UpdateSheetCountHeaderWithMode()
-            If dgvC1Folders.SelectedRows.Count > 0 Then
-                dgvC1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-            Else
-                dgvC1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
-            End If
-            UpdateFourthGridHeader()
-        End If
+        RemoveFolderRows(dgvC1Folders, dgvC1Files, chkC1SubFolders.Checked, AddressOf UpdateSheetCountHeaderWithMode, AddressOf UpdateFourthGridHeader)
     End Sub
 
     Private Sub ClearMergeLists(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC1ClearAll.Click
-        dgvC1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
-        dgvC1Files.Rows.Clear()
-        dgvC1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
-        dgvC1Folders.Rows.Clear()
+        ClearGrids(dgvC1Files, dgvC1Folders)
         UpdateSheetCountHeaderWithMode()
         UpdateFourthGridHeader()
     End Sub
 
     Private Sub BrowseMergeOutputFile(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC1OutputFilePath.Click
-        If cboC1TargetFileType.SelectedIndex = 0 Then
-            sfdMain.Filter = StringLookup.GetString2(-871726894)
-        Else
-            sfdMain.Filter = StringLookup.GetString2(-871726961)
-        End If
-        sfdMain.Title = "Save merged file as"
-        sfdMain.FileName = String.Empty
-        If AppUtils._workFolder = String.Empty Then
-            sfdMain.InitialDirectory = Application.StartupPath
-        Else
-            sfdMain.InitialDirectory = AppUtils._workFolder
-        End If
-        If sfdMain.ShowDialog = Windows.Forms.DialogResult.OK AndAlso sfdMain.FileName <> String.Empty Then
-            AppUtils._workFolder = Path.GetDirectoryName(sfdMain.FileName)
-            txtC1OutputFilePath.Text = sfdMain.FileName
-        End If
+        PickOutputFile(If(cboC1TargetFileType.SelectedIndex = 0, StringLookup.GetString2(-871726894), StringLookup.GetString2(-871726961)), "Save merged file as", txtC1OutputFilePath)
     End Sub
 
     Private Sub OpenMergeOutputFolder(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC1ViewOutputFilePath.Click
-        Try
-            If txtC1OutputFilePath.Text.Trim(New Char() {" "c, ControlChars.Cr, ControlChars.Lf}) = String.Empty Then
-                Exit Sub
-            End If
-            If Directory.Exists(Path.GetDirectoryName(txtC1OutputFilePath.Text)) Then
-                Dim startInfo As New ProcessStartInfo
-                startInfo.FileName = Path.GetDirectoryName(txtC1OutputFilePath.Text.Trim(New Char() {" "c, ControlChars.Cr, ControlChars.Lf}))
-                startInfo.WindowStyle = ProcessWindowStyle.Normal
-                Process.Start(startInfo)
-            Else
-                MsgBox(StringLookup.GetString2(-871726225), MsgBoxStyle.Information, AppUtils._appTitle)
-            End If
-        Catch ex As Exception
-
-        End Try
+        OpenTypedFolder(txtC1OutputFilePath.Text, True)
     End Sub
 
     Private Sub ToggleMergeHeader(ByVal sender As Object, ByVal e As EventArgs) Handles chkC1Header.CheckedChanged
@@ -150,31 +36,12 @@ Partial Public Class frmMain
         lblC1Header.Enabled = chkC1Header.Checked
     End Sub
 
-    ''' <summary>
-    ''' Same rebuild as RebuildSecondaryItems, driven by cboC1FieldEnclosureChar.
-    ''' </summary>
     Private Sub RebuildMergeEscapeItems(ByVal sender As Object, ByVal e As EventArgs) Handles cboC1FieldEnclosureChar.SelectedIndexChanged
-        Dim CurSel As Integer = cboC1EscapeEnclosureChar.SelectedIndex
-        cboC1EscapeEnclosureChar.Items.Clear()
-
-        If cboC1FieldEnclosureChar.SelectedIndex = 0 Then
-            cboC1EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
-        Else
-            cboC1EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712454))
-        End If
-
-        cboC1EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712303))
-        cboC1EscapeEnclosureChar.SelectedIndex = CurSel
+        FillEscapeItems(cboC1FieldEnclosureChar, cboC1EscapeEnclosureChar)
     End Sub
 
     Private Sub ToggleMergeLinefeedBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC1Linefeed.SelectedIndexChanged
-        If cboC1Linefeed.SelectedIndex = 4 Then
-            txtC1CustomLinefeed.Clear()
-            txtC1CustomLinefeed.Visible = True
-            txtC1CustomLinefeed.Focus()
-        Else
-            txtC1CustomLinefeed.Visible = False
-        End If
+        ShowCustomBox(cboC1Linefeed, 4, txtC1CustomLinefeed)
     End Sub
 
     Private Sub ApplyMergeFileType(ByVal sender As Object, ByVal e As EventArgs) Handles cboC1TargetFileType.SelectedIndexChanged
@@ -183,37 +50,8 @@ Partial Public Class frmMain
 
     Private Sub RunImport()
 
-        If dgvC1Files.Rows.Count <= 0 Then
-            If cboC1TargetFileType.SelectedIndex = 0 Then
-                MsgBox(StringLookup.GetString2(-871726280), MsgBoxStyle.Information, AppUtils._appTitle)
-            Else
-                MsgBox(StringLookup.GetString2(-871726117), MsgBoxStyle.Information, AppUtils._appTitle)
-            End If
+        If Not CsvOptionsGiven(dgvC1Files, cboC1TargetFileType, cboC1Linefeed, txtC1CustomLinefeed, cboC1DelimitChar, txtC1CustomDelimitChar, cboC1CommentChars, txtC1CommentChars) Then
             Exit Sub
-        End If
-
-        If cboC1Linefeed.SelectedIndex = 4 Then
-            If txtC1CustomLinefeed.Text = String.Empty Then
-                MsgBox(StringLookup.GetString2(-871723032), MsgBoxStyle.Information, AppUtils._appTitle)
-                txtC1CustomLinefeed.Focus()
-                Exit Sub
-            End If
-        End If
-
-        If cboC1DelimitChar.SelectedIndex = 5 Then
-            If txtC1CustomDelimitChar.Text = String.Empty Then
-                MsgBox(StringLookup.GetString2(-871726386), MsgBoxStyle.Information, AppUtils._appTitle)
-                txtC1CustomDelimitChar.Focus()
-                Exit Sub
-            End If
-        End If
-
-        If cboC1CommentChars.SelectedIndex = 4 Then
-            If txtC1CommentChars.Text = String.Empty Then
-                MsgBox(StringLookup.GetString2(-871723126), MsgBoxStyle.Information, AppUtils._appTitle)
-                txtC1CommentChars.Focus()
-                Exit Sub
-            End If
         End If
 
         Dim outputPath As String = txtC1OutputFilePath.Text.Trim(" "c, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf, Microsoft.VisualBasic.vbTab)
@@ -227,31 +65,13 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        pnlC1CsvMergeToCsv.Enabled = False
-        CType(lbrMain, Control).Enabled = False
-        cmdConsoleRun.Enabled = False
-        cmdConsoleResetAll.Enabled = False
+        DisableForRun(pnlC1CsvMergeToCsv)
 
         _csvMerger = Nothing
         _csvMerger = New CsvMerger
-
-        For Each dgvRow As DataGridViewRow In dgvC1Files.Rows
-            If Not _csvMerger.Files.Contains(dgvRow.Cells(0).Value.ToString) Then
-                _csvMerger.Files.Add(dgvRow.Cells(0).Value.ToString)
-            End If
-        Next
-
+        AddListedFiles(dgvC1Files, _csvMerger.Files)
         _csvMerger.OutputPath = outputPath
-
-        If chkC1Header.Checked Then
-            If cboC1Header.SelectedIndex = 0 Then
-                _csvMerger.HeaderMode = AppUtils.DataSpec.Primary
-            Else
-                _csvMerger.HeaderMode = AppUtils.DataSpec.Secondary
-            End If
-        Else
-            _csvMerger.HeaderMode = AppUtils.DataSpec.None
-        End If
+        _csvMerger.HeaderMode = HeaderModeOf(chkC1Header, cboC1Header)
 
         _csvMerger.DelimiterChoice = CType(cboC1DelimitChar.SelectedIndex, AppUtils.FilterKind2)
         If _csvMerger.DelimiterChoice = AppUtils.FilterKind2.Custom Then

@@ -7,10 +7,7 @@ Partial Public Class frmMain
     ''' ClearFileGrid does for E1.
     ''' </summary>
     Private Sub SelectAllItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC3ClearAll.Click
-        dgvC3Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
-        dgvC3Files.Rows.Clear()
-        dgvC3Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
-        dgvC3Folders.Rows.Clear()
+        ClearGrids(dgvC3Files, dgvC3Folders)
         UpdateSheetCountHeaderWithModeThird()
         UpdateSeventhGridHeader()
         cboC3RemoveRecords.SelectedIndex = 0
@@ -64,12 +61,14 @@ Partial Public Class frmMain
     ''' </summary>
     Private Function PickFiles(ByVal typeIndex As Integer, ByVal multiselect As Boolean) As String()
         If typeIndex = 0 Then
-            ofdMain.Filter = StringLookup.GetString2(-871726894)
-            ofdMain.Title = StringLookup.GetString2(-871726864)
-        Else
-            ofdMain.Filter = StringLookup.GetString2(-871726961)
-            ofdMain.Title = StringLookup.GetString2(-871726931)
+            Return PickFiles(StringLookup.GetString2(-871726894), StringLookup.GetString2(-871726864), multiselect)
         End If
+        Return PickFiles(StringLookup.GetString2(-871726961), StringLookup.GetString2(-871726931), multiselect)
+    End Function
+
+    Private Function PickFiles(ByVal filter As String, ByVal title As String, ByVal multiselect As Boolean) As String()
+        ofdMain.Filter = filter
+        ofdMain.Title = title
         ofdMain.FileName = String.Empty
         If AppUtils._workFolder = String.Empty Then
             ofdMain.InitialDirectory = Application.StartupPath
@@ -83,20 +82,27 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
+    ''' The Excel workbooks picked for E1, E2 or E3, as PickFiles returns them.
+    ''' </summary>
+    Private Function PickWorkbooks() As String()
+        Return PickFiles("Excel workbooks (*.xls;*.xlsx)|*.xls;*.xlsx", "Select Excel files", True)
+    End Function
+
+    ''' <summary>
     ''' Shows fbdMain for a folder of files of the type at typeIndex, as ChooseFolder does, and
     ''' returns the folder picked: empty when the dialog was cancelled.
     ''' </summary>
     Private Function PickFolder(ByVal typeIndex As Integer) As String
+        Return PickFolder(If(typeIndex = 0, StringLookup.GetString2(-871723800), StringLookup.GetString2(-871723874)))
+    End Function
+
+    Private Function PickFolder(ByVal description As String) As String
         If Directory.Exists(AppUtils._workFolder) Then
             fbdMain.SelectedPath = AppUtils._workFolder
         Else
             fbdMain.SelectedPath = Application.StartupPath
         End If
-        If typeIndex = 0 Then
-            fbdMain.Description = StringLookup.GetString2(-871723800)
-        Else
-            fbdMain.Description = StringLookup.GetString2(-871723874)
-        End If
+        fbdMain.Description = description
         fbdMain.ShowNewFolderButton = False
         If fbdMain.ShowDialog() = Windows.Forms.DialogResult.OK AndAlso Directory.Exists(fbdMain.SelectedPath) Then
             Return fbdMain.SelectedPath
@@ -137,10 +143,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub RemoveC3Files(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC3DeleteFileItem.Click
-        For Each row As DataGridViewRow In dgvC3Files.SelectedRows
-            dgvC3Files.Rows.Remove(row)
-        Next
-        If dgvC3Files.Rows.Count = 0 Then dgvC3Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+        RemoveFileRows(dgvC3Files)
         UpdateSheetCountHeaderWithModeThird()
         RefreshExtensionOptions(sender, e)
     End Sub
@@ -173,35 +176,12 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    ''' <summary>
-    ''' As BrowseFolder does for C4.
-    ''' </summary>
     Private Sub BrowseC3OutputFolder(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC3OutputFolder.Click
-        If Directory.Exists(txtC3OutputFolder.Text) Then
-            fbdMain.SelectedPath = txtC3OutputFolder.Text
-        ElseIf Directory.Exists(AppUtils._workFolder) Then
-            fbdMain.SelectedPath = AppUtils._workFolder
-        End If
-        fbdMain.ShowNewFolderButton = True
-        If fbdMain.ShowDialog() = Windows.Forms.DialogResult.OK AndAlso fbdMain.SelectedPath <> String.Empty Then
-            txtC3OutputFolder.Text = fbdMain.SelectedPath
-        End If
+        PickOutputFolder(txtC3OutputFolder)
     End Sub
 
-    ''' <summary>
-    ''' As OpenFolder does for C4.
-    ''' </summary>
     Private Sub OpenC3OutputFolder(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC3ViewOutputFolder.Click
-        Dim folder As String = txtC3OutputFolder.Text.Trim(" "c, ControlChars.Cr, ControlChars.Lf)
-        If folder = String.Empty Then Exit Sub
-        If Directory.Exists(folder) Then
-            Try
-                Process.Start(folder)
-            Catch ex As Exception
-            End Try
-        Else
-            MsgBox(StringLookup.GetString2(-871726225), MsgBoxStyle.Information, AppUtils._appTitle)
-        End If
+        OpenTypedFolder(txtC3OutputFolder.Text, False)
     End Sub
 
     ''' <summary>
@@ -238,11 +218,7 @@ Partial Public Class frmMain
     Private Sub ToggleC3CommentOptions(ByVal sender As Object, ByVal e As EventArgs) Handles cboC3CommentChars.SelectedIndexChanged
         cboC3RemoveCommentLines.Enabled = cboC3CommentChars.SelectedIndex <> 0
         lblC3RemoveCommentLines.Enabled = cboC3CommentChars.SelectedIndex <> 0
-        txtC3CommentChars.Visible = cboC3CommentChars.SelectedIndex = 4
-        If cboC3CommentChars.SelectedIndex = 4 Then
-            txtC3CommentChars.Clear()
-            txtC3CommentChars.Focus()
-        End If
+        ShowCustomBox(cboC3CommentChars, 4, txtC3CommentChars)
     End Sub
 
 End Class

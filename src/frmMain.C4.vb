@@ -18,30 +18,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub RunArchive()
 
-        If dgvC4Files.Rows.Count <= 0 Then
-            If cboC4TargetFileType.SelectedIndex = 0 Then
-                MsgBox(StringLookup.GetString2(-871726280), MsgBoxStyle.Information, AppUtils._appTitle)
-            Else
-                MsgBox(StringLookup.GetString2(-871726117), MsgBoxStyle.Information, AppUtils._appTitle)
-            End If
-            Exit Sub
-        End If
-
-        If cboC4Linefeed.SelectedIndex = 4 AndAlso txtC4CustomLinefeed.Text = String.Empty Then
-            MsgBox(StringLookup.GetString2(-871723032), MsgBoxStyle.Information, AppUtils._appTitle)
-            txtC4CustomLinefeed.Focus()
-            Exit Sub
-        End If
-
-        If cboC4DelimitChar.SelectedIndex = 5 AndAlso txtC4CustomDelimitChar.Text = String.Empty Then
-            MsgBox(StringLookup.GetString2(-871726386), MsgBoxStyle.Information, AppUtils._appTitle)
-            txtC4CustomDelimitChar.Focus()
-            Exit Sub
-        End If
-
-        If cboC4CommentChars.SelectedIndex = 4 AndAlso txtC4CommentChars.Text = String.Empty Then
-            MsgBox(StringLookup.GetString2(-871723126), MsgBoxStyle.Information, AppUtils._appTitle)
-            txtC4CommentChars.Focus()
+        If Not CsvOptionsGiven(dgvC4Files, cboC4TargetFileType, cboC4Linefeed, txtC4CustomLinefeed, cboC4DelimitChar, txtC4CustomDelimitChar, cboC4CommentChars, txtC4CommentChars) Then
             Exit Sub
         End If
 
@@ -91,17 +68,10 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        pnlC4CsvRemoveRowsCols.Enabled = False
-        CType(lbrMain, Control).Enabled = False
-        cmdConsoleRun.Enabled = False
-        cmdConsoleResetAll.Enabled = False
+        DisableForRun(pnlC4CsvRemoveRowsCols)
 
         _csvRemover = NewC4Remover()
-        For Each row As DataGridViewRow In dgvC4Files.Rows
-            If Not _csvRemover.InputFiles.Contains(row.Cells(0).Value.ToString) Then
-                _csvRemover.InputFiles.Add(row.Cells(0).Value.ToString)
-            End If
-        Next
+        AddListedFiles(dgvC4Files, _csvRemover.InputFiles)
         _csvRemover.OutputFolder = outputFolder
         _csvRemover.Target = CType(tabC4RemoveTarget.SelectedIndex, CsvRowColumnRemover.TargetKind)
         _csvRemover.RowAction = CType(action, CsvRowColumnRemover.RowKind)
@@ -132,9 +102,7 @@ Partial Public Class frmMain
         remover.Criteria = CType(cboC4Linefeed.SelectedIndex, AppUtils.EditionKind)
         remover.CriteriaText = txtC4CustomLinefeed.Text
         ' Header index 0 writes the header line (Primary), index 1 only reads its names (Secondary).
-        If chkC4Header.Checked Then
-            remover.DataOption = CType(cboC4Header.SelectedIndex + 1, AppUtils.DataSpec)
-        End If
+        remover.DataOption = HeaderModeOf(chkC4Header, cboC4Header)
         Return remover
     End Function
 
@@ -227,34 +195,15 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ToggleC4Linefeed(ByVal sender As Object, ByVal e As EventArgs) Handles cboC4Linefeed.SelectedIndexChanged
-        txtC4CustomLinefeed.Visible = cboC4Linefeed.SelectedIndex = 4
-        If cboC4Linefeed.SelectedIndex = 4 Then
-            txtC4CustomLinefeed.Clear()
-            txtC4CustomLinefeed.Focus()
-        End If
+        ShowCustomBox(cboC4Linefeed, 4, txtC4CustomLinefeed)
     End Sub
 
     Private Sub ToggleC4CommentChars(ByVal sender As Object, ByVal e As EventArgs) Handles cboC4CommentChars.SelectedIndexChanged
-        txtC4CommentChars.Visible = cboC4CommentChars.SelectedIndex = 4
-        If cboC4CommentChars.SelectedIndex = 4 Then
-            txtC4CommentChars.Clear()
-            txtC4CommentChars.Focus()
-        End If
+        ShowCustomBox(cboC4CommentChars, 4, txtC4CommentChars)
     End Sub
 
-    ''' <summary>
-    ''' As RebuildSecondaryItems does for C3: the first escape item names the chosen enclosure.
-    ''' </summary>
     Private Sub RebuildC4EscapeItems(ByVal sender As Object, ByVal e As EventArgs) Handles cboC4FieldEnclosureChar.SelectedIndexChanged
-        Dim selected As Integer = cboC4EscapeEnclosureChar.SelectedIndex
-        cboC4EscapeEnclosureChar.Items.Clear()
-        If cboC4FieldEnclosureChar.SelectedIndex = 0 Then
-            cboC4EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712477))
-        Else
-            cboC4EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712454))
-        End If
-        cboC4EscapeEnclosureChar.Items.Add(StringLookup.GetString2(-871712303))
-        cboC4EscapeEnclosureChar.SelectedIndex = selected
+        FillEscapeItems(cboC4FieldEnclosureChar, cboC4EscapeEnclosureChar)
     End Sub
 
     Private Sub ToggleC4Header(ByVal sender As Object, ByVal e As EventArgs) Handles chkC4Header.CheckedChanged

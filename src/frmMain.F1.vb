@@ -5,32 +5,10 @@ Partial Public Class frmMain
     Private Delegate Sub FileDoneInvoker(ByVal oldPath As String, ByVal newPath As String)
 
     ''' <summary>
-    ''' Adds every non-empty path not already in dgvF1Files, whatever its extension. files must
-    ''' hold at least one element, because files(0) sets the work folder.
+    ''' Lists the files whatever their extension.
     ''' </summary>
     Private Sub AddFilesAndRefresh(ByVal files As String())
-        Dim found As Boolean
-        Try
-            For Each filePath As String In files
-                If filePath <> String.Empty Then
-                    found = False
-                    For Each row As DataGridViewRow In dgvF1Files.Rows
-                        If row.Cells(0).Value = filePath Then
-                            found = True
-                            Exit For
-                        End If
-                    Next
-                    If Not found Then
-                        dgvF1Files.Rows.Add(New Object() {filePath})
-                    End If
-                End If
-            Next
-            AppUtils._workFolder = Path.GetDirectoryName(files(0))
-            dgvF1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-            UpdateSheetCountHeader()
-        Catch ex As Exception
-
-        End Try
+        AddFilesToGrid(files, dgvF1Files, AddressOf UpdateSheetCountHeader)
     End Sub
 
     ''' <summary>
@@ -100,18 +78,11 @@ Partial Public Class frmMain
                 End If
         End Select
 
-        pnlF1FileOperation.Enabled = False
-        CType(lbrMain, Control).Enabled = False
-        cmdConsoleRun.Enabled = False
-        cmdConsoleResetAll.Enabled = False
+        DisableForRun(pnlF1FileOperation)
 
         ' A new operator is built on every run, so no settings carry over from a previous run.
         _fileOperator = New FileOperator
-        For Each row As DataGridViewRow In dgvF1Files.Rows
-            If Not _fileOperator.FileList.Contains(row.Cells(0).Value.ToString) Then
-                _fileOperator.FileList.Add(row.Cells(0).Value.ToString)
-            End If
-        Next
+        AddListedFiles(dgvF1Files, _fileOperator.FileList)
         _fileOperator.Operation = CType(cboF1Operation.SelectedIndex, FileOperator.OperationKind)
         _fileOperator.Condition = CType(cboF1Condition.SelectedIndex, FileOperator.ConditionKind)
         _fileOperator.Choice = cboF1Condition2.SelectedIndex
