@@ -89,13 +89,7 @@ Public NotInheritable Class AnalysisJob
             Return AppUtils.ResultCode.FileNotFound
         End If
 
-        If _worker IsNot Nothing Then
-            _worker.Abort()
-            _worker = Nothing
-        End If
-        _worker = New Thread(AddressOf CountAll)
-        _worker.IsBackground = True
-        _worker.Start()
+        CsvSubtractor.StartWorker(_worker, AddressOf CountAll)
         Return AppUtils.ResultCode.Success
     End Function
 

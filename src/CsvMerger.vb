@@ -69,14 +69,7 @@ Public NotInheritable Class CsvMerger
 
         _comment = CsvSubtractor.MarkerOf(CommentChoice, CommentText)
 
-        If _worker IsNot Nothing Then
-            _worker.Abort()
-            _worker = Nothing
-        End If
-
-        _worker = New Thread(AddressOf MergeAll)
-        _worker.IsBackground = True
-        _worker.Start()
+        CsvSubtractor.StartWorker(_worker, AddressOf MergeAll)
 
         Return AppUtils.ResultCode.Success
     End Function

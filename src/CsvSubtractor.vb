@@ -195,6 +195,17 @@ Public NotInheritable Class CsvSubtractor
         AppUtils.SendCommand(AppUtils.MessageKind.Finished, String.Empty)
     End Sub
 
+    ''' <summary>
+    ''' Starts work on a new background thread held in worker, after aborting the thread it held
+    ''' before, as SpreadsheetToCsvExporter.StartExport does.
+    ''' </summary>
+    Friend Shared Sub StartWorker(ByRef worker As Thread, ByVal work As ThreadStart)
+        If worker IsNot Nothing Then worker.Abort()
+        worker = New Thread(work)
+        worker.IsBackground = True
+        worker.Start()
+    End Sub
+
     Friend Shared Function DelimiterOf(ByVal kind As AppUtils.FilterKind2, ByVal text As String) As String
         Select Case kind
             Case AppUtils.FilterKind2.Semicolon

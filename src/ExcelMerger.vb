@@ -56,13 +56,7 @@ Public NotInheritable Class ExcelMerger
         _escape = CsvSubtractor.EscapeOf(EscapeChoice, _qualifier)
         _wroteRecord = False
 
-        If _worker IsNot Nothing Then
-            _worker.Abort()
-            _worker = Nothing
-        End If
-        _worker = New Thread(AddressOf MergeAll)
-        _worker.IsBackground = True
-        _worker.Start()
+        CsvSubtractor.StartWorker(_worker, AddressOf MergeAll)
         Return AppUtils.ResultCode.Success
     End Function
 

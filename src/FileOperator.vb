@@ -55,13 +55,7 @@ Public NotInheritable Class FileOperator
 #End Region
 
     Public Function Start() As AppUtils.ResultCode
-        If _worker IsNot Nothing Then
-            _worker.Abort()
-            _worker = Nothing
-        End If
-        _worker = New Thread(AddressOf OperateAll)
-        _worker.IsBackground = True
-        _worker.Start()
+        CsvSubtractor.StartWorker(_worker, AddressOf OperateAll)
         Return AppUtils.ResultCode.Success
     End Function
 

@@ -80,14 +80,7 @@ Public NotInheritable Class ScanJob
             _extension = StringLookup.GetString2(-871696875)
         End If
 
-        If _worker IsNot Nothing Then
-            _worker.Abort()
-            _worker = Nothing
-        End If
-
-        _worker = New Thread(AddressOf ScanAll)
-        _worker.IsBackground = True
-        _worker.Start()
+        CsvSubtractor.StartWorker(_worker, AddressOf ScanAll)
 
         Return AppUtils.ResultCode.Success
     End Function

@@ -1,5 +1,3 @@
-Imports System.IO
-
 Partial Public Class frmMain
 
     Private Sub AddFilesAndStartLoader(ByVal files As String())
@@ -25,26 +23,8 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub RunConvert()
-        If dgvE1Files.Rows.Count <= 0 Then
-            MsgBox("No files are processing now.", MsgBoxStyle.Information, AppUtils._appTitle)
-            Exit Sub
-        ElseIf cboE1ConvertSheets.SelectedIndex <> 0 AndAlso lstE1TargetCommonSheets.Items.Count <= 0 Then
-            MsgBox("It is necessary to select at least one sheet to convert.", MsgBoxStyle.Information, AppUtils._appTitle)
-            Exit Sub
-        ElseIf cboE1DelimitChar.SelectedIndex = 5 AndAlso txtE1CustomDelimitChar.Text = String.Empty Then
-            MsgBox(StringLookup.GetString2(-871726386), MsgBoxStyle.Information, AppUtils._appTitle)
-            txtE1CustomDelimitChar.Focus()
-            Exit Sub
-        End If
-
-        ' One trailing backslash is dropped before the check, as the output folder is joined to
-        ' the file name by the exporter.
-        Dim outFolder As String = txtE1OutputFolder.Text.Trim(" "c, ControlChars.Cr, ControlChars.Lf, ControlChars.Tab)
-        If outFolder.EndsWith("\") Then outFolder = outFolder.Substring(0, outFolder.Length - 1)
-        If Not Directory.Exists(outFolder) Then
-            MsgBox(StringLookup.GetString2(-871726358), MsgBoxStyle.Information, AppUtils._appTitle)
-            Exit Sub
-        End If
+        Dim outFolder As String = CheckedExcelOutputFolder(dgvE1Files, cboE1ConvertSheets, lstE1TargetCommonSheets, cboE1DelimitChar, txtE1CustomDelimitChar, txtE1OutputFolder, "convert")
+        If outFolder Is Nothing Then Exit Sub
 
         DisableForRun(pnlE1ExcelConvertToCsv)
 

@@ -1,5 +1,3 @@
-Imports System.IO
-
 Partial Public Class frmMain
 
     Private Sub AddFilesAndStartScanner(ByVal files As String())
@@ -51,24 +49,8 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub RunExtract()
-        If dgvE2Files.Rows.Count <= 0 Then
-            MsgBox("No files are processing now.", MsgBoxStyle.Information, AppUtils._appTitle)
-            Exit Sub
-        ElseIf cboE2MergeSheets.SelectedIndex <> 0 AndAlso lstE2TargetCommonSheets.Items.Count <= 0 Then
-            MsgBox("It is necessary to select at least one sheet to merge.", MsgBoxStyle.Information, AppUtils._appTitle)
-            Exit Sub
-        ElseIf cboE2DelimitChar.SelectedIndex = 5 AndAlso txtE2CustomDelimitChar.Text = String.Empty Then
-            MsgBox(StringLookup.GetString2(-871726386), MsgBoxStyle.Information, AppUtils._appTitle)
-            txtE2CustomDelimitChar.Focus()
-            Exit Sub
-        End If
-
-        Dim outFolder As String = txtE2OutputFolder.Text.Trim(" "c, ControlChars.Cr, ControlChars.Lf, ControlChars.Tab)
-        If outFolder.EndsWith("\") Then outFolder = outFolder.Substring(0, outFolder.Length - 1)
-        If Not Directory.Exists(outFolder) Then
-            MsgBox(StringLookup.GetString2(-871726358), MsgBoxStyle.Information, AppUtils._appTitle)
-            Exit Sub
-        End If
+        Dim outFolder As String = CheckedExcelOutputFolder(dgvE2Files, cboE2MergeSheets, lstE2TargetCommonSheets, cboE2DelimitChar, txtE2CustomDelimitChar, txtE2OutputFolder, "merge")
+        If outFolder Is Nothing Then Exit Sub
 
         DisableForRun(pnlE2ExcelMergeToCsv)
 

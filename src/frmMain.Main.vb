@@ -119,6 +119,36 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
+    ''' The checks of an Excel run: a file listed, a sheet chosen unless all sheets are taken (item
+    ''' 0 of sheetChoice), a text for the custom delimiter (index 5) and an existing output folder.
+    ''' Returns that folder, or Nothing after the message when a check fails.
+    ''' </summary>
+    Private Function CheckedExcelOutputFolder(ByVal files As DataGridView, ByVal sheetChoice As ComboBox, ByVal sheets As ListBox, ByVal delimiter As ComboBox, _
+            ByVal customDelimiter As TextBox, ByVal folderBox As TextBox, ByVal action As String) As String
+        If files.Rows.Count <= 0 Then
+            MsgBox("No files are processing now.", MsgBoxStyle.Information, AppUtils._appTitle)
+            Return Nothing
+        ElseIf sheetChoice.SelectedIndex <> 0 AndAlso sheets.Items.Count <= 0 Then
+            MsgBox("It is necessary to select at least one sheet to " & action & ".", MsgBoxStyle.Information, AppUtils._appTitle)
+            Return Nothing
+        ElseIf delimiter.SelectedIndex = 5 AndAlso customDelimiter.Text = String.Empty Then
+            MsgBox(StringLookup.GetString2(-871726386), MsgBoxStyle.Information, AppUtils._appTitle)
+            customDelimiter.Focus()
+            Return Nothing
+        End If
+
+        ' One trailing backslash is dropped before the check, as the output folder is joined to
+        ' the file name by the exporter.
+        Dim folder As String = folderBox.Text.Trim(" "c, ControlChars.Cr, ControlChars.Lf, ControlChars.Tab)
+        If folder.EndsWith("\") Then folder = folder.Substring(0, folder.Length - 1)
+        If Not Directory.Exists(folder) Then
+            MsgBox(StringLookup.GetString2(-871726358), MsgBoxStyle.Information, AppUtils._appTitle)
+            Return Nothing
+        End If
+        Return folder
+    End Function
+
+    ''' <summary>
     ''' Adds each path listed in grid to files, once.
     ''' </summary>
     Private Sub AddListedFiles(ByVal grid As DataGridView, ByVal files As ArrayList)
