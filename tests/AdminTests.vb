@@ -37,6 +37,20 @@ Public Class AdminTests
     End Sub
 
     <Fact>
+    Public Sub UsageOpensOneWindowForTheChosenTask()
+        Dim f As frmMain = FormHost.Form
+        FormHost.SelectTask("CSV analysis")
+        FormHost.OnUi(Sub()
+                          f.cmdUsage.PerformClick()
+                          f.cmdUsage.PerformClick()
+                      End Sub)
+        Dim usage = FormHost.OnUi(Function() Application.OpenForms.OfType(Of frmUsage)().ToList())
+        Assert.Single(usage)
+        Assert.Equal("CSV analysis", FormHost.OnUi(Function() usage(0).Text))
+        FormHost.OnUi(Sub() usage(0).Close())
+    End Sub
+
+    <Fact>
     Public Sub CancelDropsTheEdits()
         Dim f As frmMain = FormHost.Form
         FormHost.SelectTask("Settings")
