@@ -40,9 +40,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub lbrMain_ItemClicked(ByVal sender As Object, ByVal e As ItemClickedEventArgs) Handles lbrMain.ItemClicked
         Dim target As Panel = CType(CType(e.Item.Tag, Object())(0), Panel)
-        For Each panel As Panel In New Panel() {pnlE1ExcelConvertToCsv, pnlE2ExcelMergeToCsv, pnlE3ExcelAnalysis, _
-                pnlC1CsvMergeToCsv, pnlC2CsvConvertToExcel, pnlC3CsvSubtractTocsv, pnlC4CsvRemoveRowsCols, _
-                pnlC5CsvAnalysis, pnlF1FileOperation, pnlLicense, pnlSettings}
+        For Each panel As Panel In TaskPanels().Concat(New Panel() {pnlLicense, pnlSettings})
             panel.Visible = panel Is target
         Next
         target.BringToFront()
@@ -61,12 +59,19 @@ Partial Public Class frmMain
 #End Region
 
     ''' <summary>
+    ''' The nine task panels, each of which a run disables.
+    ''' </summary>
+    Private Function TaskPanels() As Panel()
+        Return New Panel() {pnlE1ExcelConvertToCsv, pnlE2ExcelMergeToCsv, pnlE3ExcelAnalysis, _
+            pnlC1CsvMergeToCsv, pnlC2CsvConvertToExcel, pnlC3CsvSubtractTocsv, pnlC4CsvRemoveRowsCols, _
+            pnlC5CsvAnalysis, pnlF1FileOperation}
+    End Function
+
+    ''' <summary>
     ''' Enables again what a run disabled: the task panels, the navigation bar and the console buttons.
     ''' </summary>
     Private Sub SetControlsEnabled(ByVal bEnabled As Boolean)
-        For Each panel As Panel In New Panel() {pnlE1ExcelConvertToCsv, pnlE2ExcelMergeToCsv, pnlE3ExcelAnalysis, _
-                pnlC1CsvMergeToCsv, pnlC2CsvConvertToExcel, pnlC3CsvSubtractTocsv, pnlC4CsvRemoveRowsCols, _
-                pnlC5CsvAnalysis, pnlF1FileOperation}
+        For Each panel As Panel In TaskPanels()
             panel.Enabled = bEnabled
         Next
         lbrMain.Enabled = bEnabled
