@@ -14,6 +14,9 @@ Partial Public Module AppUtils
         Private Shared ReadOnly AnyBreak() As String = New String() {vbCrLf, vbLf, vbCr}
         Private Shared _cursor As TextCursor
 
+        ''' <summary>Set while DoShowAnalysisReport reads back a report the program wrote.</summary>
+        Public Shared ReadingReport As Boolean
+
         Private Sub New()
         End Sub
 
@@ -257,13 +260,13 @@ Partial Public Module AppUtils
             End If
         End Sub
 
-        ' The byte order mark decides the encoding when there is one.
+        ' The byte order mark decides the encoding when there is one; else input files are UTF-8
+        ' and a report read back while ReadingReport is set is in the output encoding.
         Private Shared Function OpenReader(ByVal path As String) As TextReader
-            Dim encoding As Encoding
+            Dim encoding As Encoding = Encoding.UTF8
             Try
-                encoding = GetTextEncoding()
+                If ReadingReport Then encoding = GetTextEncoding()
             Catch ex As Exception
-                encoding = Encoding.UTF8
             End Try
             Dim stream As New FileStream(path, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             Return New StreamReader(stream, encoding, True)

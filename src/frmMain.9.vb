@@ -246,6 +246,7 @@ Partial Public Class frmMain
             Dim fTableForm As New frmTable()
 
             Dim DateTimeString As String = String.Empty
+            AppUtils.ExportWriter.ReadingReport = True
             If File.Exists(szReportPath) Then
                 If AppUtils.ExportWriter.HandleFile(szReportPath, String.Empty, tempFileID, SaveDlgCommaTabChar, SecondRowData, sFirstRowData, enDataFileType) = AppUtils.ResultCode.Success Then
                     '1. set the column header information
@@ -306,6 +307,7 @@ Partial Public Class frmMain
                     End If
                 End If
             End If
+            AppUtils.ExportWriter.ReadingReport = False
 
 
         End If

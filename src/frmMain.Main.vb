@@ -411,6 +411,8 @@ Partial Public Class frmMain
             AppUtils._encodingName = System.Text.Encoding.GetEncodings()(cboSEncodingOther.SelectedIndex).Name
         End If
         AppUtils._useByteOrderMark = chkSAddUtf8Bom.Checked
+        ' As in LoadConfig: Custom with no encoding name falls back to Utf8.
+        If AppUtils._encodingChoice = AppUtils.EncodingChoice.Custom And AppUtils._encodingName.Trim() = String.Empty Then AppUtils._encodingChoice = AppUtils.EncodingChoice.Utf8
         AppUtils.SaveConfig()
         DisplayErrorToggle()
     End Sub

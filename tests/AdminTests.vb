@@ -36,6 +36,25 @@ Public Class AdminTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' "Other" with nothing picked is saved as LoadConfig reads it back: UTF-8 without a byte order mark.
+    ''' </summary>
+    <Fact>
+    Public Sub OtherWithNothingPickedIsSavedAsPlainUtf8()
+        Dim f As frmMain = FormHost.Form
+        FormHost.SelectTask("Settings")
+        FormHost.OnUi(Sub()
+                          f.cmdSEdit.PerformClick()
+                          f.optSEncodeOther.Checked = True
+                          f.cboSEncodingOther.SelectedIndex = -1
+                          f.chkSAddUtf8Bom.Checked = False
+                          f.cmdSSave.PerformClick()
+                      End Sub)
+        Assert.Equal(AppUtils.EncodingChoice.Utf8, AppUtils._encodingChoice)
+        Assert.Empty(AppUtils.GetTextEncoding().GetPreamble())
+        Assert.True(FormHost.OnUi(Function() f.optSEncodeUtf8.Checked AndAlso f.slbEncoding.Text = "utf-8"))
+    End Sub
+
     <Fact>
     Public Sub UsageOpensOneWindowForTheChosenTask()
         Dim f As frmMain = FormHost.Form

@@ -25,7 +25,7 @@ Public Class CsvAnalysisTests
     ''' </summary>
     Private Shared Function ReportLines(ByVal reportPath As String) As List(Of String())
         Dim lines As New List(Of String())
-        For Each line As String In File.ReadAllLines(reportPath).Skip(1)
+        For Each line As String In File.ReadAllLines(reportPath, AppUtils.GetTextEncoding()).Skip(1)
             Dim fields As New ArrayList
             AppUtils.ExportWriter.HandleFile(line, ",", """", """", fields)
             lines.Add(CType(fields.ToArray(GetType(String)), String()))
@@ -44,25 +44,33 @@ Public Class CsvAnalysisTests
         Prepare(report, a, b)
         FormHost.OnUi(Sub() FormHost.Form.chkC5Header.Checked = True)
 
-        FormHost.Run()
+        ' The report is written in UTF-16 without a byte order mark.
+        AppUtils._encodingChoice = AppUtils.EncodingChoice.Unicode
+        AppUtils._useByteOrderMark = False
+        Try
+            FormHost.Run()
 
-        Assert.Equal("No.,File name,File path,Records,Total records,Fields,Field names", File.ReadAllLines(report)(0))
-        Dim lines As List(Of String()) = ReportLines(report)
-        Assert.Equal(2, lines.Count)
-        Assert.Equal(New String() {"1", "a.cif", a, "3", "3", "3", "id,name,value"}, lines(0))
-        Assert.Equal(New String() {"2", "b.cif", b, "2", "5", "2", "k,v"}, lines(1))
+            Assert.Equal("No.,File name,File path,Records,Total records,Fields,Field names", File.ReadAllLines(report, AppUtils.GetTextEncoding())(0))
+            Dim lines As List(Of String()) = ReportLines(report)
+            Assert.Equal(2, lines.Count)
+            Assert.Equal(New String() {"1", "a.cif", a, "3", "3", "3", "id,name,value"}, lines(0))
+            Assert.Equal(New String() {"2", "b.cif", b, "2", "5", "2", "k,v"}, lines(1))
 
-        ' Show Report opens the saved report in frmTable, one row per file.
-        FormHost.Form.BeginInvoke(New Action(Sub() FormHost.Form.cmdC5ShowAnalysisReport.PerformClick()))
-        Dim table As frmTable = Nothing
-        For i As Integer = 1 To 100
-            Thread.Sleep(100)
-            table = FormHost.OnUi(Function() Application.OpenForms.OfType(Of frmTable)().FirstOrDefault())
-            If table IsNot Nothing Then Exit For
-        Next
-        Assert.NotNull(table)
-        Assert.Equal(2, FormHost.OnUi(Function() table.dgvTable.Rows.Count))
-        FormHost.AnswerDialogs(DialogResult.OK)
+            ' Show Report reads the saved report back in the output encoding and opens it in frmTable,
+            ' one row per file.
+            FormHost.Form.BeginInvoke(New Action(Sub() FormHost.Form.cmdC5ShowAnalysisReport.PerformClick()))
+            Dim table As frmTable = Nothing
+            For i As Integer = 1 To 100
+                Thread.Sleep(100)
+                table = FormHost.OnUi(Function() Application.OpenForms.OfType(Of frmTable)().FirstOrDefault())
+                If table IsNot Nothing Then Exit For
+            Next
+            Assert.NotNull(table)
+            Assert.Equal(2, FormHost.OnUi(Function() table.dgvTable.Rows.Count))
+            FormHost.AnswerDialogs(DialogResult.OK)
+        Finally
+            AppUtils._encodingChoice = AppUtils.EncodingChoice.Utf8
+        End Try
     End Sub
 
     ''' <summary>

@@ -41,6 +41,35 @@ Public Class CsvMergeTests
     End Sub
 
     ''' <summary>
+    ''' Input files without a byte order mark are read as UTF-8 whatever the output encoding.
+    ''' </summary>
+    <Fact>
+    Public Sub InputWithoutByteOrderMarkIsReadAsUtf8UnderAUtf16Setting()
+        Dim folder As String = FormHost.NewFolder()
+        Dim a As String = Path.Combine(folder, "a.csv")
+        Dim b As String = Path.Combine(folder, "b.csv")
+        Dim output As String = Path.Combine(folder, "merged.csv")
+        File.WriteAllText(a, "id,name" & vbCrLf & "1,alpha" & vbCrLf & "2,beta" & vbCrLf)
+        File.WriteAllText(b, "id,name" & vbCrLf & "3,gamma" & vbCrLf & vbCrLf & "4,d" & ChrW(&HE9) & "lta" & vbCrLf)
+        Prepare(a, b)
+        FormHost.OnUi(Sub()
+                          FormHost.Form.chkC1Header.Checked = True
+                          FormHost.Form.chkC1RemoveEmptyLines.Checked = True
+                          FormHost.Form.txtC1OutputFilePath.Text = output
+                      End Sub)
+        AppUtils._encodingChoice = AppUtils.EncodingChoice.Unicode
+        AppUtils._useByteOrderMark = False
+        Try
+            FormHost.Run()
+        Finally
+            AppUtils._encodingChoice = AppUtils.EncodingChoice.Utf8
+        End Try
+
+        Dim expected As String = "id,name" & vbCrLf & "1,alpha" & vbCrLf & "2,beta" & vbCrLf & "3,gamma" & vbCrLf & "4,d" & ChrW(&HE9) & "lta"
+        Assert.Equal(System.Text.Encoding.Unicode.GetBytes(expected), File.ReadAllBytes(output))
+    End Sub
+
+    ''' <summary>
     ''' A quoted field holding the delimiter, a line break and the comment marker is one record;
     ''' comment lines are never the header; comment and empty lines are dropped or kept as chosen.
     ''' </summary>
