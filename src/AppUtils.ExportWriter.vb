@@ -14,9 +14,6 @@ Partial Public Module AppUtils
         Private Shared ReadOnly AnyBreak() As String = New String() {vbCrLf, vbLf, vbCr}
         Private Shared _cursor As TextCursor
 
-        ''' <summary>Set while DoShowAnalysisReport reads back a report the program wrote.</summary>
-        Public Shared ReadingReport As Boolean
-
         Private Sub New()
         End Sub
 
@@ -93,13 +90,14 @@ Partial Public Module AppUtils
         ''' with it, then empty lines. headerLine is the next line without its break, firstLine all
         ''' text from the start up to the end of headerLine, lineBreakKind the first break found.
         ''' fileId is the number of lines read. EndOfData when the file has no non-empty line.
+        ''' asWritten as for OpenReader.
         ''' </summary>
-        Public Shared Function HandleFile(ByVal path As String, ByVal reserved As String, ByRef fileId As Integer, ByRef delimiter As String, ByRef headerLine As String, ByRef firstLine As String, ByRef lineBreakKind As EditionKind) As ResultCode
+        Public Shared Function HandleFile(ByVal path As String, ByVal reserved As String, ByRef fileId As Integer, ByRef delimiter As String, ByRef headerLine As String, ByRef firstLine As String, ByRef lineBreakKind As EditionKind, Optional ByVal asWritten As Boolean = False) As ResultCode
             If Not File.Exists(path) Then Return ResultCode.FileNotFound
 
             Dim cursor As TextCursor
             Try
-                cursor = New TextCursor(OpenReader(path))
+                cursor = New TextCursor(OpenReader(path, asWritten))
             Catch ex As Exception
                 Return ResultCode.OpenFailed
             End Try
@@ -153,13 +151,14 @@ Partial Public Module AppUtils
         End Function
 
         ''' <summary>
-        ''' Closes any reader still open and opens path for sequential reading.
+        ''' Closes any reader still open and opens path for sequential reading, asWritten as for
+        ''' OpenReader.
         ''' </summary>
-        Public Shared Function HandleFile(ByVal path As String) As ResultCode
+        Public Shared Function HandleFile(ByVal path As String, Optional ByVal asWritten As Boolean = False) As ResultCode
             CloseReader()
             If Not File.Exists(path) Then Return ResultCode.FileNotFound
             Try
-                _cursor = New TextCursor(OpenReader(path))
+                _cursor = New TextCursor(OpenReader(path, asWritten))
                 Return ResultCode.Success
             Catch ex As Exception
                 Return ResultCode.OpenFailed
@@ -261,11 +260,11 @@ Partial Public Module AppUtils
         End Sub
 
         ' The byte order mark decides the encoding when there is one; else input files are UTF-8
-        ' and a report read back while ReadingReport is set is in the output encoding.
-        Private Shared Function OpenReader(ByVal path As String) As TextReader
+        ' and a file this program wrote (asWritten) is in the output encoding.
+        Private Shared Function OpenReader(ByVal path As String, ByVal asWritten As Boolean) As TextReader
             Dim encoding As Encoding = Encoding.UTF8
             Try
-                If ReadingReport Then encoding = GetTextEncoding()
+                If asWritten Then encoding = GetTextEncoding()
             Catch ex As Exception
             End Try
             Dim stream As New FileStream(path, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)

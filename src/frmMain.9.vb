@@ -246,9 +246,8 @@ Partial Public Class frmMain
             Dim fTableForm As New frmTable()
 
             Dim DateTimeString As String = String.Empty
-            AppUtils.ExportWriter.ReadingReport = True
             If File.Exists(szReportPath) Then
-                If AppUtils.ExportWriter.HandleFile(szReportPath, String.Empty, tempFileID, SaveDlgCommaTabChar, SecondRowData, sFirstRowData, enDataFileType) = AppUtils.ResultCode.Success Then
+                If AppUtils.ExportWriter.HandleFile(szReportPath, String.Empty, tempFileID, SaveDlgCommaTabChar, SecondRowData, sFirstRowData, enDataFileType, True) = AppUtils.ResultCode.Success Then
                     '1. set the column header information
                     HeadTitle = Split(SecondRowData, CommaTabChar)
                     fTableForm.dgvTable.ReadOnly = True
@@ -263,7 +262,7 @@ Partial Public Class frmMain
                         fTableForm.dgvTable.Columns("Column" & CStr(i)).SortMode = DataGridViewColumnSortMode.NotSortable
                     Next
 
-                    If AppUtils.ExportWriter.HandleFile(szReportPath) = AppUtils.ResultCode.Success Then 'no error for loading the data file
+                    If AppUtils.ExportWriter.HandleFile(szReportPath, True) = AppUtils.ResultCode.Success Then 'no error for loading the data file
                         Status = AppUtils.ExportWriter.HandleFile(0, sFirstRowData, readpos, SaveDlgCommaTabChar, rcrdsep)
 
                         Do
@@ -307,7 +306,6 @@ Partial Public Class frmMain
                     End If
                 End If
             End If
-            AppUtils.ExportWriter.ReadingReport = False
 
 
         End If
