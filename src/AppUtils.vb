@@ -718,12 +718,14 @@ Partial Public Module AppUtils
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function UpdateZipEntry(ByVal zipPath As String, ByVal dataFile As String) As ResultCode
-        Dim zip As Ionic.Zip.ZipFile = Ionic.Zip.ZipFile.Read(zipPath)
+        Using zip As Ionic.Zip.ZipFile = Ionic.Zip.ZipFile.Read(zipPath)
 
-        ' The file is taken from the zip's own folder and stored at the archive root ("" path),
-        ' replacing any entry with the same name. Save rewrites the zip in place.
-        zip.UpdateFile(System.IO.Path.GetDirectoryName(zipPath) & "\" & dataFile, "")
-        zip.Save()
+            ' The file is taken from the zip's own folder and stored at the archive root ("" path),
+            ' replacing any entry with the same name. Save rewrites the zip in place.
+            zip.UpdateFile(System.IO.Path.GetDirectoryName(zipPath) & "\" & dataFile, "")
+            zip.Save()
+        End Using
+        Return ResultCode.Success
     End Function
 
     ''' <summary>
@@ -735,9 +737,10 @@ Partial Public Module AppUtils
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function ExtractZipEntry(ByVal zipPath As String, ByVal dataFile As String, ByVal tempDir As String) As ResultCode
+        Dim zip As Ionic.Zip.ZipFile = Nothing
         Try
             Dim pos As Integer
-            Dim zip As Ionic.Zip.ZipFile = Ionic.Zip.ZipFile.Read(zipPath)
+            zip = Ionic.Zip.ZipFile.Read(zipPath)
             Dim folder As String
             Dim fileName As String = String.Empty
             'Tách tên file data và đường dẫn
@@ -760,6 +763,7 @@ Partial Public Module AppUtils
             zip.Dispose()
             Return ResultCode.Success
         Catch ex As Exception
+            If zip IsNot Nothing Then zip.Dispose()
             Return ResultCode.ExtractFailed
         End Try
     End Function
@@ -777,6 +781,7 @@ Partial Public Module AppUtils
             Return ResultCode.InvalidData
         End If
 
+        key.Close()
         Return ResultCode.Success
     End Function
 

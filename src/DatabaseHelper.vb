@@ -17,6 +17,9 @@ Public NotInheritable Class DatabaseHelper
         Dim strWrite As String
 
         Try
+            ' A connection left by an earlier Open is closed before it is replaced.
+            If Not adoCon Is Nothing Then adoCon.Dispose()
+            adoCon = Nothing
             ' blnIsTmp chooses which piece is placed in the connection string after the file name.
             strReadOrWrite = IIf(blnIsTmp, StringLookup.GetString2(-871697462), StringLookup.GetString2(-871697444))
             strWrite = IIf(blnNewFile, StringLookup.GetString2(-871697435), StringLookup.GetString2(-871697427))
@@ -51,6 +54,8 @@ Public NotInheritable Class DatabaseHelper
             adoCmd.Connection = adoCon
             Return AppUtils.ResultCode.SuccessCode
         Catch ex As Exception
+            ' A connection that failed to open is not kept.
+            Close()
             Return AppUtils.ResultCode.UnkownActionCode
         End Try
     End Function
@@ -157,14 +162,16 @@ Public NotInheritable Class DatabaseHelper
             ' The counter starts at 1, and CStr(j) numbers each entry from 1. For example, three
             ' values are numbered 1, 2 and 3.
             For j = 1 To arrValueList.Count
-                strValue = FormatSqlValue(arrValueList(j - 1), 0)
+                strValue = arrValueList(j - 1)
                 If blnLimit = True Then
-                    ' The 255 limit is applied after escaping, so it counts the escaped text. A
-                    ' 300-character result keeps its first 255 characters.
-                    If strValue.Length > 255 Then
+                    ' The 255 limit is applied before escaping, so it counts the value's own
+                    ' characters and never cuts an escaped quote in half. A 300-character value
+                    ' keeps its first 255 characters.
+                    If Len(strValue) > 255 Then
                         strValue = strValue.Substring(0, 255)
                     End If
                 End If
+                strValue = FormatSqlValue(strValue, 0)
                 strValueList = strValueList + StringLookup.GetString2(-871701505) + CStr(j) _
                                      + StringLookup.GetString2(-871695127) + strValue + StringLookup.GetString2(-871701416)
                 If j < arrValueList.Count Then
@@ -350,7 +357,7 @@ Public NotInheritable Class DatabaseHelper
 #Region "Schema"
     Public Function GetTableNames(ByVal strFileName As String, ByRef arrList As ArrayList) As AppUtils.ResultCode
 
-        Dim adoCon As OleDbConnection
+        Dim adoCon As OleDbConnection = Nothing
         Dim adoTbl As DataTable
         Dim adoRow As DataRow
         Dim strTableName As String
@@ -403,6 +410,9 @@ Public NotInheritable Class DatabaseHelper
         Catch ex As Exception
 
             Return AppUtils.ResultCode.GetNoneDataesultCode
+        Finally
+            ' Also on an early return or a failure after the connection was made.
+            If adoCon IsNot Nothing Then adoCon.Dispose()
         End Try
 
     End Function
@@ -428,7 +438,7 @@ Public NotInheritable Class DatabaseHelper
     Public Function GetColumnCount(ByVal strFileName As String, _
                                    ByVal strTableName As String, ByRef lngCount As Integer) As AppUtils.ResultCode
 
-        Dim adoCon As OleDbConnection
+        Dim adoCon As OleDbConnection = Nothing
         Dim adoTbl As DataTable
         Try
             If Not File.Exists(strFileName.Trim) Then
@@ -466,13 +476,15 @@ Public NotInheritable Class DatabaseHelper
             Return AppUtils.ResultCode.SuccessCode
         Catch ex As Exception
             Return AppUtils.ResultCode.GetNoneDataesultCode
+        Finally
+            If adoCon IsNot Nothing Then adoCon.Dispose()
         End Try
 
     End Function
 
     Public Function GetColumnNames(ByVal strFileName As String, _
                                ByVal strTableName As String, ByRef arrColumn As ArrayList) As AppUtils.ResultCode
-        Dim adoCon As OleDbConnection
+        Dim adoCon As OleDbConnection = Nothing
         Dim adoTbl As DataTable
         Dim strConString As String
         Dim adoRows As DataRow()
@@ -524,6 +536,8 @@ Public NotInheritable Class DatabaseHelper
         Catch ex As Exception
 
             Return AppUtils.ResultCode.UnkownActionCode
+        Finally
+            If adoCon IsNot Nothing Then adoCon.Dispose()
         End Try
     End Function
 #End Region

@@ -186,15 +186,15 @@ Public NotInheritable Class SpreadsheetToCsvExporter
         Dim result As AppUtils.ResultCode
         Dim workbookSheets As ArrayList
         Dim columns As ArrayList
-        Dim command As OleDbCommand
-        Dim connection As OleDbConnection
+        Dim command As OleDbCommand = Nothing
+        Dim connection As OleDbConnection = Nothing
         Dim status As AppUtils.ResultCode
         Dim position As Integer
         Dim rowIndex As Integer
         Dim totalRows As Integer
         Dim sheetRows As Integer
-        Dim reader As OleDbDataReader
-        Dim writer As StreamWriter
+        Dim reader As OleDbDataReader = Nothing
+        Dim writer As StreamWriter = Nothing
         Dim line As String
         Dim sheetLabel As String
         Dim value As String
@@ -382,13 +382,25 @@ Public NotInheritable Class SpreadsheetToCsvExporter
                         reader = Nothing
                     End If
                 Catch sheetEx As Exception
+                    AppUtils.SendCommand(AppUtils.MessageKind.Log, sheet & ": " & sheetEx.Message)
                 End Try
 
-                ' Logged even when the sheet failed, showing the rows written for this sheet and
-                ' for the whole file.
+                ' Logged even when the sheet failed, after its error, showing the rows written for
+                ' this sheet and for the whole file.
                 AppUtils.SendCommand(AppUtils.MessageKind.Log, CStr(sheetRows) & StringLookup.GetString2(-871697978) & Path.GetFileName(target) & StringLookup.GetString2(-871697959) & CStr(totalRows) & StringLookup.GetString2(-871701961))
             Next
 
+            status = AppUtils.ResultCode.Success
+            result = status
+        Catch methodEx As Exception
+            AppUtils.SendCommand(AppUtils.MessageKind.Log, Path.GetFileName(sourceFile) & ": " & methodEx.Message)
+            result = AppUtils.ResultCode.UnexpectedError
+        Finally
+            ' Also on an early return, a failure or an abort, so the rows already written are
+            ' flushed and the workbook is released.
+            If reader IsNot Nothing Then
+                reader.Close()
+            End If
             If command IsNot Nothing Then
                 command.Dispose()
             End If
@@ -400,11 +412,6 @@ Public NotInheritable Class SpreadsheetToCsvExporter
                 writer.Close()
                 writer.Dispose()
             End If
-
-            status = AppUtils.ResultCode.Success
-            result = status
-        Catch methodEx As Exception
-            result = AppUtils.ResultCode.UnexpectedError
         End Try
 
         Return result

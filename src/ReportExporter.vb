@@ -56,6 +56,13 @@ Public NotInheritable Class ReportExporter
     Public Function StartExport() As AppUtils.ResultCode
         '決定目的資料檔格式,如果已存在先刪除掉
         Dim AL As New ArrayList
+        If GetDataThread IsNot Nothing Then
+            ' A previous collection thread that still exists is aborted, which raises
+            ' ThreadAbortException in it, and then it is replaced. This comes first, so that it
+            ' cannot write into the new output file.
+            GetDataThread.Abort()
+            GetDataThread = Nothing
+        End If
         Try
             ' If the old output cannot be deleted, DelExcelError is returned before anything is
             ' written.
@@ -89,12 +96,6 @@ Public NotInheritable Class ReportExporter
         If AppUtils.ExportWriter.CreateNewFile(_outputPath, AppUtils._useByteOrderMark, AppUtils.DataSpec.CSV, String.Empty, AL, String.Empty, _separator, StringLookup.GetString2(-871701487)) <> AppUtils.ResultCode.Success Then Return AppUtils.ResultCode.FileNotFound
         '------------------------準備產生新檔案end-----------------------------------
         '開始收集資料
-        If GetDataThread IsNot Nothing Then
-            ' A previous collection thread that still exists is aborted, which raises
-            ' ThreadAbortException in it, and then it is replaced.
-            GetDataThread.Abort()
-            GetDataThread = Nothing
-        End If
         GetDataThread = New Thread(AddressOf collectAndProduceData)
         ' As a background thread it does not keep the process alive when the application exits.
         GetDataThread.IsBackground = True
@@ -223,45 +224,56 @@ Public NotInheritable Class ReportExporter
         Else
             Return AppUtils.ResultCode.ExcelFileTypeNotSupport
         End If
-        OLEDBConnection.Open()
-        If OLEDBCommand Is Nothing Then OLEDBCommand = New OleDbCommand
-        OLEDBCommand.Connection = OLEDBConnection
-        If dataParameter.EndsWith(StringLookup.GetString2(-871702208)) Or dataParameter.EndsWith(StringLookup.GetString2(-871696725)) Then
-            ' The count query uses the first entry of ExistsParameterList, so that list must not
-            ' be empty.
-            OLEDBCommand.CommandText = StringLookup.GetString2(-871697687) & ExistsParameterList(0) & StringLookup.GetString2(-871697787) & dataParameter & StringLookup.GetString2(-871701264)
-        Else
-            OLEDBCommand.CommandText = StringLookup.GetString2(-871697687) & ExistsParameterList(0) & StringLookup.GetString2(-871697787) & dataParameter & StringLookup.GetString2(-871696708)
-        End If
-        ' ExecuteScalar returns an Object, which late binding converts to Integer.
-        IntbDataCount = OLEDBCommand.ExecuteScalar
-        ' DataCount is the running total across every file and sheet since the last Reset, and
-        ' each line writes it. For example, counts of 5 then 3 give totals of 5 then 8.
-        DataCount += IntbDataCount
-        ' The file is opened in append mode so the header written by StartExport stays in place.
-        ' It is reopened for every line.
-        Stream = New StreamWriter(_outputPath, True, AppUtils.GetTextEncoding)
-        ' Zero rows with a single entry of that name gives a placeholder line with ten fields.
-        If (IntbDataCount = 0 And ExistsParameterList.Count = 1) And ExistsParameterList(0) = StringLookup.GetString2(-871697772) Then
-            paraStr = RowNumber & _separator & Path.GetFileName(dataTable) & _separator & dataTable & _separator & welltitle & _separator & _
-                                StringLookup.GetString2(-871697763) & _separator & DataCount & _separator & StringLookup.GetString2(-871697763) & _separator & StringLookup.GetString2(-871697763) & _separator & StringLookup.GetString2(-871697763) & _separator & StringLookup.GetString2(-871697763)
-        Else
-            If _outputMode = AppUtils.DataSpec.CSV Then
-                paraStr = RowNumber & _separator & Path.GetFileName(dataTable) & _separator & dataTable & _separator & welltitle & _separator & _
-                                    IntbDataCount & _separator & DataCount & _separator & IIf(_outputMode = AppUtils.DataSpec.CSV, StringLookup.GetString2(-871700071), StringLookup.GetString2(-871700063)) & _separator & ExistsParameterList.Count & _separator & ParameterListStr.Length & _separator & StringLookup.GetString2(-871701432) & ParameterListStr & StringLookup.GetString2(-871701432)
+        Try
+            OLEDBConnection.Open()
+            If OLEDBCommand Is Nothing Then OLEDBCommand = New OleDbCommand
+            OLEDBCommand.Connection = OLEDBConnection
+            If dataParameter.EndsWith(StringLookup.GetString2(-871702208)) Or dataParameter.EndsWith(StringLookup.GetString2(-871696725)) Then
+                ' The count query uses the first entry of ExistsParameterList, so that list must not
+                ' be empty.
+                OLEDBCommand.CommandText = StringLookup.GetString2(-871697687) & ExistsParameterList(0) & StringLookup.GetString2(-871697787) & dataParameter & StringLookup.GetString2(-871701264)
             Else
-                paraStr = RowNumber & _separator & Path.GetFileName(dataTable) & _separator & dataTable & _separator & welltitle & _separator & _
-                                    IntbDataCount & _separator & DataCount & _separator & IIf(_outputMode = AppUtils.DataSpec.CSV, StringLookup.GetString2(-871700071), StringLookup.GetString2(-871700063))
+                OLEDBCommand.CommandText = StringLookup.GetString2(-871697687) & ExistsParameterList(0) & StringLookup.GetString2(-871697787) & dataParameter & StringLookup.GetString2(-871696708)
             End If
-        End If
+            ' ExecuteScalar returns an Object, which late binding converts to Integer.
+            IntbDataCount = OLEDBCommand.ExecuteScalar
+            ' DataCount is the running total across every file and sheet since the last Reset, and
+            ' each line writes it. For example, counts of 5 then 3 give totals of 5 then 8.
+            DataCount += IntbDataCount
+            ' The file is opened in append mode so the header written by StartExport stays in place.
+            ' It is reopened for every line.
+            Stream = New StreamWriter(_outputPath, True, AppUtils.GetTextEncoding)
+            ' Zero rows with a single entry of that name gives a placeholder line with ten fields.
+            If (IntbDataCount = 0 And ExistsParameterList.Count = 1) And ExistsParameterList(0) = StringLookup.GetString2(-871697772) Then
+                paraStr = RowNumber & _separator & Path.GetFileName(dataTable) & _separator & dataTable & _separator & welltitle & _separator & _
+                                    StringLookup.GetString2(-871697763) & _separator & DataCount & _separator & StringLookup.GetString2(-871697763) & _separator & StringLookup.GetString2(-871697763) & _separator & StringLookup.GetString2(-871697763) & _separator & StringLookup.GetString2(-871697763)
+            Else
+                If _outputMode = AppUtils.DataSpec.CSV Then
+                    paraStr = RowNumber & _separator & Path.GetFileName(dataTable) & _separator & dataTable & _separator & welltitle & _separator & _
+                                        IntbDataCount & _separator & DataCount & _separator & IIf(_outputMode = AppUtils.DataSpec.CSV, StringLookup.GetString2(-871700071), StringLookup.GetString2(-871700063)) & _separator & ExistsParameterList.Count & _separator & ParameterListStr.Length & _separator & StringLookup.GetString2(-871701432) & ParameterListStr & StringLookup.GetString2(-871701432)
+                Else
+                    paraStr = RowNumber & _separator & Path.GetFileName(dataTable) & _separator & dataTable & _separator & welltitle & _separator & _
+                                        IntbDataCount & _separator & DataCount & _separator & IIf(_outputMode = AppUtils.DataSpec.CSV, StringLookup.GetString2(-871700071), StringLookup.GetString2(-871700063))
+                End If
+            End If
 
-        ' Each record is preceded by the same string that StartExport passed last to
-        ' CreateNewFile.
-        Stream.Write(StringLookup.GetString2(-871701487))
-        Stream.Write(paraStr)
-        Stream.Close()
-        Stream.Dispose()
-        Return AppUtils.ResultCode.Success
+            ' Each record is preceded by the same string that StartExport passed last to
+            ' CreateNewFile.
+            Stream.Write(StringLookup.GetString2(-871701487))
+            Stream.Write(paraStr)
+            Stream.Close()
+            Stream.Dispose()
+            Return AppUtils.ResultCode.Success
+        Catch ex As Exception
+            ' A workbook that is locked, damaged or lacks the sheet fails here; the caller logs it
+            ' as a failed sheet.
+            Return AppUtils.ResultCode.UnexpectedError
+        Finally
+            ' The connection and the command serve this sheet only.
+            If OLEDBCommand IsNot Nothing Then OLEDBCommand.Dispose()
+            OLEDBConnection.Close()
+            OLEDBConnection.Dispose()
+        End Try
     End Function
 
     Public Function GetLineEnding() As String

@@ -151,7 +151,7 @@ Partial Public Class frmMain
 			For Each row In dgvC5Files.SelectedRows
 				dgvC5Files.Rows.Remove(row)
 			Next
-			If dgvC5Files.SelectedRows.Count > 0 Then
+			If dgvC5Files.Rows.Count > 0 Then
 				dgvC5Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
 			Else
 				dgvC5Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
@@ -433,7 +433,7 @@ Partial Public Class frmMain
 				If chkF1Subfolders.Checked Then
 					For Each fileRow As DataGridViewRow In dgvF1Files.Rows
 						fileName = fileRow.Cells(0).Value.ToString.ToLower
-						If Path.GetDirectoryName(fileName).StartsWith(folderPath) Then
+						If (Path.GetDirectoryName(fileName) & Path.DirectorySeparatorChar).StartsWith(folderPath.TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar) Then
 							removedFiles.Add(fileName)
 						End If
 					Next
@@ -457,13 +457,13 @@ Partial Public Class frmMain
 				Next
 				dgvF1Folders.Rows.Remove(row)
 			Next
-			If dgvF1Files.SelectedRows.Count > 0 Then
+			If dgvF1Files.Rows.Count > 0 Then
 				dgvF1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
 			Else
 				dgvF1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
 			End If
 			UpdateSheetCountHeader()
-			If dgvF1Folders.SelectedRows.Count > 0 Then
+			If dgvF1Folders.Rows.Count > 0 Then
 				dgvF1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
 			Else
 				dgvF1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
@@ -498,7 +498,7 @@ Partial Public Class frmMain
 			For Each row In dgvF1Files.SelectedRows
 				dgvF1Files.Rows.Remove(row)
 			Next
-			If dgvF1Files.SelectedRows.Count > 0 Then
+			If dgvF1Files.Rows.Count > 0 Then
 				dgvF1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
 			Else
 				dgvF1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None

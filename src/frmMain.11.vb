@@ -18,7 +18,7 @@ Partial Public Class frmMain
             ' Hides every value input. The order list keeps whatever items it last had.
             Case 0
                 lblF1ConditionNote.Visible = False
-                lblF1ConditionNote.Visible = False
+                chkF1CaseSensitive.Checked = False
                 cboF1Condition2.Visible = False
                 txtF1Value.Visible = False
                 chkF1CaseSensitive.Visible = False
@@ -180,7 +180,7 @@ Partial Public Class frmMain
             If strPath = String.Empty Then
                 Exit Sub
             End If
-            If System.IO.Directory.Exists(txtF1OutputFolder.Text) Then
+            If System.IO.Directory.Exists(strPath) Then
                 psi = New System.Diagnostics.ProcessStartInfo
                 With psi
                     ' Process.Start uses the shell by default here, so a folder path opens a

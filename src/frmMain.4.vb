@@ -43,7 +43,7 @@ Partial Public Class frmMain
                 Dim strB(AppUtils._copyDataBuffer._cbData - 1) As Byte
                 myPtr = AppUtils._copyDataBuffer._lpData
                 ' Marshal the data from the unmanaged memory block to the managed memory block. 
-                Marshal.Copy(myPtr, strB, 0, AppUtils._copyDataBuffer._cbData)
+                If AppUtils._copyDataBuffer._cbData > 0 Then Marshal.Copy(myPtr, strB, 0, AppUtils._copyDataBuffer._cbData)
                 ' The helper must send UTF-8 bytes; any other encoding decodes wrongly here.
                 Dim strData As String = System.Text.Encoding.UTF8.GetString(strB)
                 ' The event is signalled before acting on the code, so a waiting sender is

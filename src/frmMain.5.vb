@@ -82,6 +82,7 @@ Partial Public Class frmMain
             End If
             lstE1AllSheets.Items.Clear()
             lstE1TargetCommonSheets.Items.Clear()
+            _delimiterNames.Clear()
 
             For Each data As String In alSheetname
                 szSheetName = data
@@ -90,8 +91,8 @@ Partial Public Class frmMain
                     lstE1AllSheets.Items.Add(szSheetName)
                     ' The key is the name as shown in the list and the value is the entry as the
                     ' reader returned it. The Contains check above keeps duplicates out of the
-                    ' list, and the dictionary was cleared before this call, so Add does not meet
-                    ' a key twice.
+                    ' list, and the dictionary was cleared with the lists, so Add does not meet a
+                    ' key twice.
                     _delimiterNames.Add(szSheetName, data)
                 End If
             Next
@@ -118,6 +119,7 @@ Partial Public Class frmMain
             End If
             lstE2AllSheets.Items.Clear()
             lstE2TargetCommonSheets.Items.Clear()
+            _encodingNames.Clear()
             For Each data As String In alSheetname
                 szSheetName = data
                 AppUtils.TrimQuotes(szSheetName)
@@ -152,6 +154,7 @@ Partial Public Class frmMain
             End If
             lstE3AllSheets.Items.Clear()
             lstE3TargetCommonSheets.Items.Clear()
+            PathLookup.Clear()
 
             For Each data As String In alSheetname
                 szSheetName = data
@@ -299,9 +302,9 @@ Partial Public Class frmMain
             For Each row In dgvE1Files.SelectedRows
                 dgvE1Files.Rows.Remove(row)
             Next
-            ' This checks what remains selected after removal. Column 0 auto-sizes only while some
-            ' selection is left.
-            If dgvE1Files.SelectedRows.Count > 0 Then
+            ' This checks what remains after removal. Column 0 auto-sizes only while some row is
+            ' left.
+            If dgvE1Files.Rows.Count > 0 Then
                 dgvE1Files.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
             Else
                 dgvE1Files.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
@@ -338,11 +341,12 @@ Partial Public Class frmMain
         Dim result As AppUtils.ResultCode = AppUtils._appOptions.GetTableNames(CStr(oExcelFilePath), alSheetname)
         ' The lookup is reset before the UI fill, which adds entries to it, so names from the
         ' previously loaded file never remain. The reset happens even when the read fails or is
-        ' cancelled.
+        ' cancelled, and on the UI thread, as the fill clears it again, so that two loaders never
+        ' change it at once.
         If _delimiterNames Is Nothing Then
             _delimiterNames = New Dictionary(Of String, String)
         Else
-            _delimiterNames.Clear()
+            Me.Invoke(New MethodInvoker(AddressOf _delimiterNames.Clear))
         End If
         Select Case result
             Case AppUtils.ResultCode.Success
@@ -365,7 +369,7 @@ Partial Public Class frmMain
         If _encodingNames Is Nothing Then
             _encodingNames = New Dictionary(Of String, String)
         Else
-            _encodingNames.Clear()
+            Me.Invoke(New MethodInvoker(AddressOf _encodingNames.Clear))
         End If
         Select Case result
             Case AppUtils.ResultCode.Success
@@ -386,7 +390,7 @@ Partial Public Class frmMain
         If PathLookup Is Nothing Then
             PathLookup = New Dictionary(Of String, String)
         Else
-            PathLookup.Clear()
+            Me.Invoke(New MethodInvoker(AddressOf PathLookup.Clear))
         End If
         Select Case result
             Case AppUtils.ResultCode.Success

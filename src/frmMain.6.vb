@@ -72,8 +72,9 @@ Partial Public Class frmMain
     Private Sub CollectFilteredSourceFiles(ByVal folderPath As String, ByVal incSub As Boolean, ByRef FoundFiles As ArrayList)
         Dim ext As String
         ' Directory.GetFiles lists only this folder; subfolders are handled below. It throws if a
-        ' folder can't be read. The exception leaves this method, the folder row added above
-        ' stays, and no collected files are passed on.
+        ' folder can't be read. For the chosen folder the exception leaves this method, the folder
+        ' row added above stays, and no collected files are passed on; a subfolder that can't be
+        ' read is skipped below and the scan goes on.
         For Each strFile As String In Directory.GetFiles(folderPath)
             ' GetExtension keeps the dot and only the last part, and ToLower makes the match
             ' case-insensitive. For example, "notes.v2.TXT" gives ".txt".
@@ -101,7 +102,10 @@ Partial Public Class frmMain
                 ' FoundFiles is shared by every level of the recursion. A folder's own files come
                 ' before those of its subfolders, depth first. Passing True keeps the scan going
                 ' to every depth.
-                CollectFilteredSourceFiles(strFolder, True, FoundFiles)
+                Try
+                    CollectFilteredSourceFiles(strFolder, True, FoundFiles)
+                Catch ex As UnauthorizedAccessException
+                End Try
             Next
         End If
     End Sub
@@ -117,7 +121,10 @@ Partial Public Class frmMain
 
         If incSub = True Then
             For Each strFolder As String In Directory.GetDirectories(folderPath)
-                CollectAllTargetFiles(strFolder, True, FoundFiles)
+                Try
+                    CollectAllTargetFiles(strFolder, True, FoundFiles)
+                Catch ex As UnauthorizedAccessException
+                End Try
             Next
         End If
     End Sub
@@ -285,7 +292,10 @@ Partial Public Class frmMain
 
         If incSub = True Then
             For Each strFolder As String In Directory.GetDirectories(folderPath)
-                CollectFilteredCatalogFiles(strFolder, True, FoundFiles)
+                Try
+                    CollectFilteredCatalogFiles(strFolder, True, FoundFiles)
+                Catch ex As UnauthorizedAccessException
+                End Try
             Next
         End If
     End Sub
@@ -313,7 +323,10 @@ Partial Public Class frmMain
 
         If incSub = True Then
             For Each strFolder As String In Directory.GetDirectories(folderPath)
-                CollectFilteredAlternateFiles(strFolder, True, FoundFiles)
+                Try
+                    CollectFilteredAlternateFiles(strFolder, True, FoundFiles)
+                Catch ex As UnauthorizedAccessException
+                End Try
             Next
         End If
     End Sub
@@ -400,7 +413,10 @@ Partial Public Class frmMain
 
         If incSub = True Then
             For Each strFolder As String In Directory.GetDirectories(folderPath)
-                CollectExtensionFiles(strFolder, True, FoundFiles)
+                Try
+                    CollectExtensionFiles(strFolder, True, FoundFiles)
+                Catch ex As UnauthorizedAccessException
+                End Try
             Next
         End If
     End Sub
@@ -485,7 +501,10 @@ Partial Public Class frmMain
 
         If incSub = True Then
             For Each strFolder As String In Directory.GetDirectories(folderPath)
-                CollectTypedFiles(strFolder, True, FoundFiles)
+                Try
+                    CollectTypedFiles(strFolder, True, FoundFiles)
+                Catch ex As UnauthorizedAccessException
+                End Try
             Next
         End If
     End Sub
@@ -505,7 +524,7 @@ Partial Public Class frmMain
                     'mark any sub-files for removal
                     For Each SubRow As DataGridViewRow In dgvE1Files.Rows
                         SubFile = SubRow.Cells(0).Value.ToString.ToLower
-                        If Path.GetDirectoryName(SubFile).StartsWith(ChkFile) Then
+                        If (Path.GetDirectoryName(SubFile) & Path.DirectorySeparatorChar).StartsWith(ChkFile.TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar) Then
                             ChkFiles.Add(SubFile)
                         End If
                     Next
@@ -538,13 +557,13 @@ Partial Public Class frmMain
             Next
 
             'determine autosize mode for datagridviews
-            If dgvE1Files.SelectedRows.Count > 0 Then : dgvE1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            If dgvE1Files.Rows.Count > 0 Then : dgvE1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else : dgvE1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
             ' Refreshes the file count after the removals, before the folder grid header is
             ' updated.
             UpdateFileCountHeader()
-            If dgvE1Folders.SelectedRows.Count > 0 Then : dgvE1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
+            If dgvE1Folders.Rows.Count > 0 Then : dgvE1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else : dgvE1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
 
@@ -573,7 +592,7 @@ Partial Public Class frmMain
             For Each row As DataGridViewRow In dgvE2Files.SelectedRows
                 dgvE2Files.Rows.Remove(row)
             Next
-            If dgvE2Files.SelectedRows.Count > 0 Then
+            If dgvE2Files.Rows.Count > 0 Then
                 dgvE2Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else
                 dgvE2Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
@@ -606,7 +625,7 @@ Partial Public Class frmMain
             For Each row As DataGridViewRow In dgvC1Files.SelectedRows
                 dgvC1Files.Rows.Remove(row)
             Next
-            If dgvC1Files.SelectedRows.Count > 0 Then
+            If dgvC1Files.Rows.Count > 0 Then
                 dgvC1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else
                 dgvC1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None

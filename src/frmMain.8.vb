@@ -79,7 +79,10 @@ Partial Public Class frmMain
             For i As Integer = 0 To subFolders.Length - 1
                 subFolder = subFolders(i)
                 ' Depth-first walk. Every level adds into the same list passed by reference.
-                Call CollectFiles(subFolder, True, files)
+                Try
+                    Call CollectFiles(subFolder, True, files)
+                Catch ex As UnauthorizedAccessException
+                End Try
             Next
         End If
 
@@ -129,7 +132,7 @@ Partial Public Class frmMain
             For Each row As DataGridViewRow In dgvC4Files.SelectedRows
                 dgvC4Files.Rows.Remove(row)
             Next
-            If dgvC4Files.SelectedRows.Count > 0 Then
+            If dgvC4Files.Rows.Count > 0 Then
                 dgvC4Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else
                 dgvC4Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
@@ -159,7 +162,7 @@ Partial Public Class frmMain
                         parent = IO.Path.GetDirectoryName(path)
                         ' Prefix match on the parent folder, so files in nested subfolders of the
                         ' selected folder are removed too.
-                        If parent.StartsWith(folder) Then
+                        If (parent & IO.Path.DirectorySeparatorChar).StartsWith(folder.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar) Then
                             paths.Add(path)
                         End If
                     Next
@@ -190,7 +193,7 @@ Partial Public Class frmMain
                 dgvC4Folders.Rows.Remove(folderRow)
             Next
 
-            If dgvC4Files.SelectedRows.Count > 0 Then
+            If dgvC4Files.Rows.Count > 0 Then
                 dgvC4Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else
                 dgvC4Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
@@ -198,7 +201,7 @@ Partial Public Class frmMain
 
             Call UpdateSheetCountHeaderWithModeFourth()
 
-            If dgvC4Folders.SelectedRows.Count > 0 Then
+            If dgvC4Folders.Rows.Count > 0 Then
                 dgvC4Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else
                 dgvC4Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
@@ -250,9 +253,8 @@ Partial Public Class frmMain
                 Exit Sub
             End If
 
-            ' The existence check uses the untrimmed text, while the trimmed text is what gets
-            ' opened.
-            If IO.Directory.Exists(txtC4OutputFolderPath.Text) Then
+            ' The existence check and the opening both use the trimmed text.
+            If IO.Directory.Exists(txtC4OutputFolderPath.Text.Trim(" "c, ControlChars.Cr, ControlChars.Lf)) Then
                 Dim startInfo As New ProcessStartInfo
 
                 startInfo.FileName = txtC4OutputFolderPath.Text.Trim(" "c, ControlChars.Cr, ControlChars.Lf)

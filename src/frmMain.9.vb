@@ -505,7 +505,10 @@ Partial Public Class frmMain
             For index As Integer = 0 To FolderPaths.Length - 1
                 FileItem = FolderPaths(index)
                 ' Once recursion starts, every level below is also searched.
-                CollectMatchingFiles(FileItem, True, alFilePaths)
+                Try
+                    CollectMatchingFiles(FileItem, True, alFilePaths)
+                Catch ex As UnauthorizedAccessException
+                End Try
             Next
         End If
     End Sub
@@ -582,10 +585,10 @@ Partial Public Class frmMain
                     For Each itemRow As DataGridViewRow In Me.dgvC5Files.Rows
                         FoundFile = itemRow.Cells(0).Value.ToString.ToLower
                         Dim foundFolder As String = System.IO.Path.GetDirectoryName(FoundFile)
-                        ' Appending a backslash means a folder only matches its own subfolders,
+                        ' Appending the separator means a folder only matches its own subfolders,
                         ' e.g. "c:\data" matches "c:\data\a" but not "c:\data2". Both sides are
                         ' lowercased first.
-                        If foundFolder = selectFile OrElse foundFolder.StartsWith(selectFile.TrimEnd("\"c) & "\") Then
+                        If foundFolder = selectFile OrElse foundFolder.StartsWith(selectFile.TrimEnd(System.IO.Path.DirectorySeparatorChar) & System.IO.Path.DirectorySeparatorChar) Then
                             alCompareRemoveFiles.Add(FoundFile)
                         End If
                     Next
@@ -616,14 +619,14 @@ Partial Public Class frmMain
                 Me.dgvC5Folders.Rows.Remove(drSelect)
             Next
 
-            If Me.dgvC5Files.SelectedRows.Count > 0 Then
+            If Me.dgvC5Files.Rows.Count > 0 Then
                 Me.dgvC5Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else
                 Me.dgvC5Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
             UpdateHeaderCount()
 
-            If Me.dgvC5Folders.SelectedRows.Count > 0 Then
+            If Me.dgvC5Folders.Rows.Count > 0 Then
                 Me.dgvC5Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else
                 Me.dgvC5Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None

@@ -219,10 +219,10 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Column 0 of grid auto-sizes only while some row is selected.
+    ''' Column 0 of grid auto-sizes only while it has rows.
     ''' </summary>
     Private Sub SizeFirstColumn(ByVal grid As DataGridView)
-        If grid.SelectedRows.Count > 0 Then
+        If grid.Rows.Count > 0 Then
             grid.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
         Else
             grid.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
@@ -250,7 +250,7 @@ Partial Public Class frmMain
                 Dim folder As String = folderRow.Cells(0).Value.ToString.ToLower
                 For Each row As DataGridViewRow In files.Rows
                     Dim parent As String = Path.GetDirectoryName(row.Cells(0).Value.ToString.ToLower)
-                    If parent = folder OrElse (includeSubFolders AndAlso parent.StartsWith(folder)) Then
+                    If parent = folder OrElse (includeSubFolders AndAlso parent.StartsWith(folder.TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar)) Then
                         paths.Add(row.Cells(0).Value.ToString.ToLower)
                     End If
                 Next
@@ -351,7 +351,7 @@ Partial Public Class frmMain
         Try
             If typedPath.Trim(" "c, ControlChars.Cr, ControlChars.Lf) = String.Empty Then Exit Sub
             Dim folder As String = If(ofFile, Path.GetDirectoryName(typedPath), typedPath)
-            If Directory.Exists(folder) Then
+            If Directory.Exists(folder.Trim(" "c, ControlChars.Cr, ControlChars.Lf)) Then
                 Dim startInfo As New ProcessStartInfo
                 startInfo.FileName = folder.Trim(" "c, ControlChars.Cr, ControlChars.Lf)
                 startInfo.WindowStyle = ProcessWindowStyle.Normal

@@ -18,9 +18,9 @@ Partial Public Class frmMain
         txtConsoleDisplay.Top = 1
         ' The text box is 98 high when pnlConsole is 100, with a 1 pixel margin above and below.
         txtConsoleDisplay.Height = pnlConsole.Height - 2
-        ' Leaves 110 pixels at the right for the two buttons. Example: pnlConsole 800 wide gives
-        ' a text box 690 wide, and the buttons start 5 pixels past its right edge.
-        txtConsoleDisplay.Width = pnlConsole.Width - 110
+        ' Leaves 120 pixels at the right for the two buttons. Example: pnlConsole 800 wide gives
+        ' a text box 680 wide, and the 115 pixel buttons start 5 pixels past its right edge.
+        txtConsoleDisplay.Width = pnlConsole.Width - 120
         cmdConsoleRun.Left = txtConsoleDisplay.Right + 5
         cmdConsoleRun.Width = 115
         ' Only the import button's Top is set. The export button keeps its designer Top, and the
