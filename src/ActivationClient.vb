@@ -24,7 +24,7 @@ Public NotInheritable Class ActivationClient
         Dim body As String = String.Empty
         Dim url As String = "?" & Now & "+" & key
         Dim errorText As String = String.Empty
-        requester.lb(url, body, status, False, header, System.Text.Encoding.UTF8, True, -1, False, errorText, String.Empty)
+        requester.SendRequest(url, body, status, False, header, System.Text.Encoding.UTF8, True, -1, False, errorText, String.Empty)
         If status = AppUtils.HttpStatus.OK Then
             _response = body
             Return AppUtils.ResultCode.Success

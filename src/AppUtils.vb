@@ -562,7 +562,7 @@ Partial Public Module AppUtils
 
         'GMT
         Dim url As String = "http://www.time.gov/actualtime.cgi"
-        Call requester.lb(url, response, status)
+        Call requester.SendRequest(url, response, status)
         ' The first source that returns OK wins. The body is parsed with en-US rules, and a body
         ' that is not a date throws FormatException to the caller.
         If status = HttpStatus.OK Then
@@ -572,7 +572,7 @@ Partial Public Module AppUtils
 
         'Direct Home
         url = "http://www.direct.gov.uk/en/UKGovernment/AboutDirectGov/DG_4000221"
-        Call requester.lb(url, response, status)
+        Call requester.SendRequest(url, response, status)
         If status = HttpStatus.OK Then
             serverTime = DateTime.Parse(response, culture)
             Return ResultCode.Success

@@ -408,7 +408,7 @@ Public NotInheritable Class LicenseManager
         Dim cHeaders As String = String.Empty
         Dim cResponse As String = String.Empty
         With objRequest
-            .lb(StringLookup.GetString2(-871695716) & CStr(Now), cResponse, iStatus, False, cHeaders, System.Text.Encoding.UTF8, True, -1, False, String.Empty, String.Empty)
+            .SendRequest(StringLookup.GetString2(-871695716) & CStr(Now), cResponse, iStatus, False, cHeaders, System.Text.Encoding.UTF8, True, -1, False, String.Empty, String.Empty)
         End With
         If iStatus = AppUtils.HttpStatus.OK Then
             Return CheckRevocationList(cCode, cResponse)

@@ -2,8 +2,8 @@ Imports System.IO
 Imports System.Net
 
 ''' <summary>
-''' Plain HTTP requests for the licence and update checks. lb never throws: a request that
-''' cannot be made or answered leaves status 0 and the reason in errorText.
+''' Plain HTTP requests for the licence and update checks. SendRequest never throws: a request
+''' that cannot be made or answered leaves status 0 and the reason in errorText.
 ''' </summary>
 Friend NotInheritable Class WebRequester
 
@@ -13,7 +13,7 @@ Friend NotInheritable Class WebRequester
     ''' text, also for error answers. A timeout of -1 waits without limit. useProxy False sends
     ''' the request directly.
     ''' </summary>
-    Public Sub lb(ByVal url As String, ByRef response As String, ByRef status As AppUtils.HttpStatus, _
+    Public Sub SendRequest(ByVal url As String, ByRef response As String, ByRef status As AppUtils.HttpStatus, _
                   Optional ByVal usePost As Boolean = False, Optional ByRef headers As String = "", _
                   Optional ByVal encoding As System.Text.Encoding = Nothing, Optional ByVal allowRedirect As Boolean = True, _
                   Optional ByVal timeout As Integer = 10000, Optional ByVal useProxy As Boolean = False, _
