@@ -41,7 +41,7 @@ Friend Module ImageResources
         resourceCulture = value
     End Sub
 
-    Friend Function GetBitmap1() As System.Drawing.Bitmap
+    Friend Function GetNoMachine() As System.Drawing.Bitmap
         ' Keys must match the resource names exactly; a missing key yields Nothing, which the cast
         ' passes through unchanged.
         Dim obj As Object = GetResourceManager().GetObject("no-Machine", resourceCulture)
@@ -49,27 +49,27 @@ Friend Module ImageResources
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetBitmap2() As System.Drawing.Bitmap
+    Friend Function GetStepRight() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("StepRight", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetBitmap3() As System.Drawing.Bitmap
+    Friend Function GetStepProcess() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("Step-Process", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetBitmap4() As System.Drawing.Bitmap
+    Friend Function GetMachine() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("machine", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetBitmap5() As System.Drawing.Bitmap
+    Friend Function GetLeftStep() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("Left-Step", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
 
-    Friend Function GetBitmap6() As System.Drawing.Bitmap
+    Friend Function GetBar3() As System.Drawing.Bitmap
         Dim obj As Object = GetResourceManager().GetObject("BAR - 3", resourceCulture)
         Return CType(obj, System.Drawing.Bitmap)
     End Function
