@@ -11,10 +11,10 @@ Partial Public Module AppUtils
     ''' is passed by address as the lParam of a WM_COPYDATA message.
     ''' </summary>
     Public Declare Function SendMessage Lib "User32.dll" Alias "SendMessageA" ( _
-                  ByVal p0 As Integer, _
-                  ByVal p1 As Integer, _
-                  ByVal p2 As Integer, _
-                  ByRef p3 As CopyDataStruct) As Integer
+                  ByVal hWnd As Integer, _
+                  ByVal msg As Integer, _
+                  ByVal wParam As Integer, _
+                  ByRef lParam As CopyDataStruct) As Integer
 
     ''' <summary>
     ''' Cấu trúc chứa thông tin dùng để truyền và nhận dữ liệu ServerTrans
@@ -383,10 +383,9 @@ Partial Public Module AppUtils
     ''' </summary>
     Private Function GetResourceStream(ByVal resourceName As String) As IO.Stream
         '               Lấy nội dung của file có kiểu “Embedded Resource” trong bộ nhớ
-        Dim stream As IO.Stream = System.Reflection.Assembly.GetExecutingAssembly() _
+        Return System.Reflection.Assembly.GetExecutingAssembly() _
                                                        .GetManifestResourceStream( _
                                                         System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".Data." & resourceName)
-        Return stream
     End Function
 
 
@@ -696,8 +695,8 @@ Partial Public Module AppUtils
     ''' Strips at most one leading "/", one trailing "/" and then one trailing "\": "/a/b/" gives
     ''' "a/b" and "//a" gives "/a".
     ''' </summary>
-    Public Sub TrimQuotes(ByRef path As String)
-        Dim result As String = path
+    Public Sub TrimSlashes(ByRef name As String)
+        Dim result As String = name
         If result.StartsWith("/") Then
             result = result.Substring(1, result.Length - 1)
         End If
@@ -707,7 +706,7 @@ Partial Public Module AppUtils
         If result.EndsWith("\") Then
             result = result.Substring(0, result.Length - 1)
         End If
-        path = result
+        name = result
     End Sub
 
     ''' <summary>

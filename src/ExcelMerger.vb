@@ -138,7 +138,7 @@ Public NotInheritable Class ExcelMerger
                 Try
                     sheetLabel = sheet
                     columns.Clear()
-                    AppUtils.TrimQuotes(sheetLabel)
+                    AppUtils.TrimSlashes(sheetLabel)
                     If workbookSheets.IndexOf(sheet) < 0 Then
                         AppUtils.SendCommand(AppUtils.MessageKind.Log, StringLookup.GetString2(-871697086) & sheet & StringLookup.GetString2(-871698151) & Path.GetFileName(sourceFile) & StringLookup.GetString2(-871701264))
                         Continue For

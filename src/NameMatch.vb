@@ -253,7 +253,7 @@ Public NotInheritable Class SpreadsheetToCsvExporter
                 Try
                     sheetLabel = sheet
                     columns.Clear()
-                    AppUtils.TrimQuotes(sheetLabel)
+                    AppUtils.TrimSlashes(sheetLabel)
 
                     If workbookSheets.IndexOf(sheet) >= 0 Then
                         AppUtils.SendCommand(AppUtils.MessageKind.Log, StringLookup.GetString2(-871698059) & sheetLabel & StringLookup.GetString2(-871698161) & Path.GetFileName(target) & StringLookup.GetString2(-871701264))

@@ -142,7 +142,7 @@ Public NotInheritable Class ReportExporter
                 ' The raw name tc goes into the query, and the trimmed copy goes to the log and
                 ' the output line.
                 oldtfC = tc
-                AppUtils.TrimQuotes(oldtfC)
+                AppUtils.TrimSlashes(oldtfC)
                 AppUtils.SendCommand(AppUtils.MessageKind.Section, StringLookup.GetString2(-871697880) & oldtfC & StringLookup.GetString2(-871701264))
                 result = produceExcelForStatistics(Index, onetf, tc, oldtfC)
                 onetfC = Path.GetFileNameWithoutExtension(onetf)

@@ -86,7 +86,7 @@ Partial Public Class frmMain
 
             For Each data As String In alSheetname
                 szSheetName = data
-                AppUtils.TrimQuotes(szSheetName)
+                AppUtils.TrimSlashes(szSheetName)
                 If Not lstE1AllSheets.Items.Contains(szSheetName) Then
                     lstE1AllSheets.Items.Add(szSheetName)
                     ' The key is the name as shown in the list and the value is the entry as the
@@ -122,7 +122,7 @@ Partial Public Class frmMain
             _encodingNames.Clear()
             For Each data As String In alSheetname
                 szSheetName = data
-                AppUtils.TrimQuotes(szSheetName)
+                AppUtils.TrimSlashes(szSheetName)
                 If Not lstE2AllSheets.Items.Contains(szSheetName) Then
                     lstE2AllSheets.Items.Add(szSheetName)
                     _encodingNames.Add(szSheetName, data)
@@ -158,7 +158,7 @@ Partial Public Class frmMain
 
             For Each data As String In alSheetname
                 szSheetName = data
-                AppUtils.TrimQuotes(szSheetName)
+                AppUtils.TrimSlashes(szSheetName)
                 If Not lstE3AllSheets.Items.Contains(szSheetName) Then
                     lstE3AllSheets.Items.Add(szSheetName)
                     PathLookup.Add(szSheetName, data)
