@@ -16,15 +16,15 @@ Public NotInheritable Class AnalysisJob
     Public OwnerForm As JigWork.frmMain
     Public FileList As New ArrayList
     Public OutputPath As String = String.Empty
-    Public Spec As AppUtils.DataSpec = AppUtils.DataSpec.Manual
-    Public Filter As AppUtils.FilterKind = AppUtils.FilterKind.None
-    Public FilterText As String = String.Empty
-    Public Filter2 As AppUtils.FilterKind2 = AppUtils.FilterKind2.Comma
-    Public Filter2Text As String = String.Empty
-    Public Scope As AppUtils.ScopeKind = AppUtils.ScopeKind.DoubleQuote
-    Public Grouping As AppUtils.GroupKind = AppUtils.GroupKind.DoubleQualifier
-    Public Edition As AppUtils.EditionKind = AppUtils.EditionKind.None
-    Public EditionText As String = String.Empty
+    Public HeaderMode As AppUtils.DataSpec = AppUtils.DataSpec.Manual
+    Public CommentChoice As AppUtils.FilterKind = AppUtils.FilterKind.None
+    Public CommentText As String = String.Empty
+    Public DelimiterChoice As AppUtils.FilterKind2 = AppUtils.FilterKind2.Comma
+    Public DelimiterText As String = String.Empty
+    Public QualifierChoice As AppUtils.ScopeKind = AppUtils.ScopeKind.DoubleQuote
+    Public EscapeChoice As AppUtils.GroupKind = AppUtils.GroupKind.DoubleQualifier
+    Public LineBreakChoice As AppUtils.EditionKind = AppUtils.EditionKind.None
+    Public LineBreakText As String = String.Empty
     Public Source As SourceKind = SourceKind.UseDefault
     Public Format As AppUtils.OutputFormat = AppUtils.OutputFormat.CSV
 
@@ -43,15 +43,15 @@ Public NotInheritable Class AnalysisJob
     Public Sub Reset()
         FileList.Clear()
         OutputPath = String.Empty
-        Spec = AppUtils.DataSpec.Manual
-        Filter = AppUtils.FilterKind.None
-        FilterText = String.Empty
-        Filter2 = AppUtils.FilterKind2.Comma
-        Filter2Text = String.Empty
-        Scope = AppUtils.ScopeKind.DoubleQuote
-        Grouping = AppUtils.GroupKind.DoubleQualifier
-        Edition = AppUtils.EditionKind.None
-        EditionText = String.Empty
+        HeaderMode = AppUtils.DataSpec.Manual
+        CommentChoice = AppUtils.FilterKind.None
+        CommentText = String.Empty
+        DelimiterChoice = AppUtils.FilterKind2.Comma
+        DelimiterText = String.Empty
+        QualifierChoice = AppUtils.ScopeKind.DoubleQuote
+        EscapeChoice = AppUtils.GroupKind.DoubleQualifier
+        LineBreakChoice = AppUtils.EditionKind.None
+        LineBreakText = String.Empty
         Source = SourceKind.UseDefault
         Format = AppUtils.OutputFormat.CSV
     End Sub
@@ -61,11 +61,11 @@ Public NotInheritable Class AnalysisJob
     ''' the job logs why and sends Finished itself, so the form is enabled again.
     ''' </summary>
     Public Function Start() As AppUtils.ResultCode
-        _delimiter = CsvSubtractor.DelimiterOf(Filter2, Filter2Text)
-        _qualifier = CsvSubtractor.QualifierOf(Scope)
-        _escape = CsvSubtractor.EscapeOf(Grouping, _qualifier)
-        _comment = CsvSubtractor.MarkerOf(Filter, FilterText)
-        _lineBreak = CsvSubtractor.LineBreakOf(Edition, EditionText)
+        _delimiter = CsvSubtractor.DelimiterOf(DelimiterChoice, DelimiterText)
+        _qualifier = CsvSubtractor.QualifierOf(QualifierChoice)
+        _escape = CsvSubtractor.EscapeOf(EscapeChoice, _qualifier)
+        _comment = CsvSubtractor.MarkerOf(CommentChoice, CommentText)
+        _lineBreak = CsvSubtractor.LineBreakOf(LineBreakChoice, LineBreakText)
 
         Try
             If File.Exists(OutputPath) Then File.Delete(OutputPath)
@@ -120,7 +120,7 @@ Public NotInheritable Class AnalysisJob
             ' Empty records and comment records are passed over.
             Do While CsvSubtractor.NextRecord(_delimiter, _qualifier, _escape, _lineBreak, _comment, record)
                 fields = CsvSubtractor.SplitRecord(record, _delimiter, _qualifier, _escape)
-                If Spec = AppUtils.DataSpec.Automatic AndAlso names Is Nothing Then
+                If HeaderMode = AppUtils.DataSpec.Automatic AndAlso names Is Nothing Then
                     names = fields
                 Else
                     rows += 1

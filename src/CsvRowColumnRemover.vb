@@ -35,9 +35,9 @@ Public NotInheritable Class CsvRowColumnRemover
     Public Qualifier As String = """"
     Public Escape As String = """"
     Public Marker As String = String.Empty
-    Public Criteria As AppUtils.EditionKind = AppUtils.EditionKind.None
-    Public CriteriaText As String = String.Empty
-    Public DataOption As AppUtils.DataSpec = AppUtils.DataSpec.None
+    Public LineBreakChoice As AppUtils.EditionKind = AppUtils.EditionKind.None
+    Public LineBreakText As String = String.Empty
+    Public HeaderMode As AppUtils.DataSpec = AppUtils.DataSpec.None
     Public Target As TargetKind = TargetKind.Rows
     Public RowAction As RowKind = RowKind.RemoveFirst
     Public RowCount As Integer = 1
@@ -68,20 +68,20 @@ Public NotInheritable Class CsvRowColumnRemover
     ''' </summary>
     Friend Function FieldNames(ByVal path As String) As ArrayList
         Dim header As String = String.Empty
-        Dim names As ArrayList = CsvSubtractor.OpenFile(path, Delimiter, Qualifier, Escape, CsvSubtractor.LineBreakOf(Criteria, CriteriaText, path), Marker, DataOption <> AppUtils.DataSpec.None, StringLookup.GetString2(-871721395), header)
+        Dim names As ArrayList = CsvSubtractor.OpenFile(path, Delimiter, Qualifier, Escape, CsvSubtractor.LineBreakOf(LineBreakChoice, LineBreakText, path), Marker, HeaderMode <> AppUtils.DataSpec.None, StringLookup.GetString2(-871721395), header)
         AppUtils.ExportWriter.HandleFile()
         Return names
     End Function
 
     Private Sub RemoveFromFile(ByVal sourceFile As String)
-        Dim lineBreak As String = CsvSubtractor.LineBreakOf(Criteria, CriteriaText, sourceFile)
+        Dim lineBreak As String = CsvSubtractor.LineBreakOf(LineBreakChoice, LineBreakText, sourceFile)
         Dim header As String = String.Empty
         Dim record As String = String.Empty
         Dim records As New List(Of String)
         Dim positions As New List(Of Integer)
         Dim written As Integer = 0
 
-        Dim names As ArrayList = CsvSubtractor.OpenFile(sourceFile, Delimiter, Qualifier, Escape, lineBreak, Marker, DataOption <> AppUtils.DataSpec.None, StringLookup.GetString2(-871721395), header)
+        Dim names As ArrayList = CsvSubtractor.OpenFile(sourceFile, Delimiter, Qualifier, Escape, lineBreak, Marker, HeaderMode <> AppUtils.DataSpec.None, StringLookup.GetString2(-871721395), header)
         If names Is Nothing Then
             AppUtils.SendCommand(AppUtils.MessageKind.Log, "No records in " & sourceFile & ".")
             Return
@@ -101,7 +101,7 @@ Public NotInheritable Class CsvRowColumnRemover
 
         Dim targetPath As String = CsvSubtractor.CreateTarget(OutputFolder, sourceFile)
         Using writer As New StreamWriter(targetPath, True, AppUtils.GetTextEncoding())
-            If DataOption = AppUtils.DataSpec.Primary Then writer.Write(Cut(header, positions) & lineBreak)
+            If HeaderMode = AppUtils.DataSpec.Primary Then writer.Write(Cut(header, positions) & lineBreak)
             For row As Integer = 1 To records.Count
                 AppUtils.SendCommand(AppUtils.MessageKind.Progress, Path.GetFileName(sourceFile) & ": row " & CStr(row))
                 If Target = TargetKind.Columns OrElse Keeps(row, records.Count, records(row - 1)) Then

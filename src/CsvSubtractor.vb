@@ -24,19 +24,19 @@ Public NotInheritable Class CsvSubtractor
 
     Public InputFiles As New ArrayList
     Public SourcePath As String = String.Empty
-    Public Criteria As AppUtils.EditionKind = AppUtils.EditionKind.CrLf
-    Public CriteriaText As String = String.Empty
-    Public DataOption As AppUtils.DataSpec = AppUtils.DataSpec.None
-    Public ExtensionOption As AppUtils.FilterKind2 = AppUtils.FilterKind2.Comma
-    Public ExtensionText As String = String.Empty
-    Public Scope As AppUtils.ScopeKind = AppUtils.ScopeKind.DoubleQuote
-    Public Grouping As AppUtils.GroupKind = AppUtils.GroupKind.DoubleQualifier
+    Public LineBreakChoice As AppUtils.EditionKind = AppUtils.EditionKind.CrLf
+    Public LineBreakText As String = String.Empty
+    Public HeaderMode As AppUtils.DataSpec = AppUtils.DataSpec.None
+    Public DelimiterChoice As AppUtils.FilterKind2 = AppUtils.FilterKind2.Comma
+    Public DelimiterText As String = String.Empty
+    Public QualifierChoice As AppUtils.ScopeKind = AppUtils.ScopeKind.DoubleQuote
+    Public EscapeChoice As AppUtils.GroupKind = AppUtils.GroupKind.DoubleQualifier
     ''' <summary>
     ''' The escape of a qualifier inside a field, used as handed in.
     ''' </summary>
-    Public Separator As String = String.Empty
-    Public MatchKind As AppUtils.FilterKind = AppUtils.FilterKind.None
-    Public MatchText As String = String.Empty
+    Public Escape As String = String.Empty
+    Public CommentChoice As AppUtils.FilterKind = AppUtils.FilterKind.None
+    Public CommentText As String = String.Empty
     Public FilterMode As ListMode = ListMode.All
     Public FilterItems As New ArrayList
     Public OutputFolder As String = String.Empty
@@ -55,9 +55,9 @@ Public NotInheritable Class CsvSubtractor
     ''' messages, ending with Finished.
     ''' </summary>
     Public Sub Run()
-        _delimiter = DelimiterOf(ExtensionOption, ExtensionText)
-        _qualifier = QualifierOf(Scope)
-        _marker = MarkerOf(MatchKind, MatchText)
+        _delimiter = DelimiterOf(DelimiterChoice, DelimiterText)
+        _qualifier = QualifierOf(QualifierChoice)
+        _marker = MarkerOf(CommentChoice, CommentText)
         Dim worker As New Thread(AddressOf SubtractAll)
         worker.IsBackground = True
         worker.Start()
@@ -69,16 +69,16 @@ Public NotInheritable Class CsvSubtractor
     Public Sub ClearResults()
         InputFiles.Clear()
         SourcePath = String.Empty
-        Criteria = AppUtils.EditionKind.CrLf
-        CriteriaText = String.Empty
-        DataOption = AppUtils.DataSpec.None
-        ExtensionOption = AppUtils.FilterKind2.Comma
-        ExtensionText = String.Empty
-        Scope = AppUtils.ScopeKind.DoubleQuote
-        Grouping = AppUtils.GroupKind.DoubleQualifier
-        Separator = String.Empty
-        MatchKind = AppUtils.FilterKind.None
-        MatchText = String.Empty
+        LineBreakChoice = AppUtils.EditionKind.CrLf
+        LineBreakText = String.Empty
+        HeaderMode = AppUtils.DataSpec.None
+        DelimiterChoice = AppUtils.FilterKind2.Comma
+        DelimiterText = String.Empty
+        QualifierChoice = AppUtils.ScopeKind.DoubleQuote
+        EscapeChoice = AppUtils.GroupKind.DoubleQualifier
+        Escape = String.Empty
+        CommentChoice = AppUtils.FilterKind.None
+        CommentText = String.Empty
         FilterMode = ListMode.All
         FilterItems.Clear()
         OutputFolder = String.Empty
@@ -94,9 +94,9 @@ Public NotInheritable Class CsvSubtractor
     ''' no record or lacks a key field.
     ''' </summary>
     Private Function ReadKeys() As Boolean
-        Dim lineBreak As String = LineBreakOf(Criteria, CriteriaText, SourcePath)
+        Dim lineBreak As String = LineBreakOf(LineBreakChoice, LineBreakText, SourcePath)
         Dim record As String = String.Empty
-        Dim names As ArrayList = OpenFile(SourcePath, _delimiter, _qualifier, Separator, lineBreak, _marker, DataOption <> AppUtils.DataSpec.None, StringLookup.GetString2(-871701505), record)
+        Dim names As ArrayList = OpenFile(SourcePath, _delimiter, _qualifier, Escape, lineBreak, _marker, HeaderMode <> AppUtils.DataSpec.None, StringLookup.GetString2(-871701505), record)
         If names Is Nothing Then
             AppUtils.SendCommand(AppUtils.MessageKind.Log, "No records to remove were read from " & SourcePath & ".")
             Return False
@@ -105,7 +105,7 @@ Public NotInheritable Class CsvSubtractor
         ' With no header line and no selected fields, the key is the whole record.
         If FilterMode = ListMode.Selected Then
             _keyNames = FilterItems
-        ElseIf DataOption = AppUtils.DataSpec.None Then
+        ElseIf HeaderMode = AppUtils.DataSpec.None Then
             _keyNames = New ArrayList
         Else
             _keyNames = names
@@ -113,8 +113,8 @@ Public NotInheritable Class CsvSubtractor
 
         Dim positions As List(Of Integer) = PositionsOf(_keyNames, names, SourcePath)
         If positions Is Nothing Then Return False
-        Do While NextRecord(_delimiter, _qualifier, Separator, lineBreak, _marker, record)
-            _keys.Add(KeyOf(SplitRecord(record, _delimiter, _qualifier, Separator), positions))
+        Do While NextRecord(_delimiter, _qualifier, Escape, lineBreak, _marker, record)
+            _keys.Add(KeyOf(SplitRecord(record, _delimiter, _qualifier, Escape), positions))
         Loop
         Return True
     End Function
@@ -122,16 +122,16 @@ Public NotInheritable Class CsvSubtractor
     ''' <summary>
     ''' Copies sourceFile to its target, record by record as written, leaving out the records whose
     ''' key was read from SourcePath, the empty lines and the comment lines. The header line is
-    ''' copied only when DataOption is Primary.
+    ''' copied only when HeaderMode is Primary.
     ''' </summary>
     Private Sub SubtractFile(ByVal sourceFile As String)
-        Dim lineBreak As String = LineBreakOf(Criteria, CriteriaText, sourceFile)
+        Dim lineBreak As String = LineBreakOf(LineBreakChoice, LineBreakText, sourceFile)
         Dim header As String = String.Empty
         Dim record As String = String.Empty
         Dim rows As Integer = 0
         Dim removed As Integer = 0
 
-        Dim names As ArrayList = OpenFile(sourceFile, _delimiter, _qualifier, Separator, lineBreak, _marker, DataOption <> AppUtils.DataSpec.None, StringLookup.GetString2(-871701505), header)
+        Dim names As ArrayList = OpenFile(sourceFile, _delimiter, _qualifier, Escape, lineBreak, _marker, HeaderMode <> AppUtils.DataSpec.None, StringLookup.GetString2(-871701505), header)
         If names Is Nothing Then
             AppUtils.SendCommand(AppUtils.MessageKind.Log, "No records in " & sourceFile & ".")
             Return
@@ -141,11 +141,11 @@ Public NotInheritable Class CsvSubtractor
 
         Dim target As String = CreateTarget(OutputFolder, sourceFile)
         Using writer As New StreamWriter(target, True, AppUtils.GetTextEncoding())
-            If DataOption = AppUtils.DataSpec.Primary Then writer.Write(header & lineBreak)
-            Do While NextRecord(_delimiter, _qualifier, Separator, lineBreak, _marker, record)
+            If HeaderMode = AppUtils.DataSpec.Primary Then writer.Write(header & lineBreak)
+            Do While NextRecord(_delimiter, _qualifier, Escape, lineBreak, _marker, record)
                 rows += 1
                 AppUtils.SendCommand(AppUtils.MessageKind.Progress, Path.GetFileName(sourceFile) & ": record " & CStr(rows))
-                If _keys.Contains(KeyOf(SplitRecord(record, _delimiter, _qualifier, Separator), positions)) Then
+                If _keys.Contains(KeyOf(SplitRecord(record, _delimiter, _qualifier, Escape), positions)) Then
                     removed += 1
                 Else
                     writer.Write(record & lineBreak)

@@ -99,10 +99,10 @@ Partial Public Class frmMain
         remover.Qualifier = CsvSubtractor.QualifierOf(CType(cboC4FieldEnclosureChar.SelectedIndex, AppUtils.ScopeKind))
         remover.Escape = CsvSubtractor.EscapeOf(CType(cboC4EscapeEnclosureChar.SelectedIndex, AppUtils.GroupKind), remover.Qualifier)
         remover.Marker = CsvSubtractor.MarkerOf(CType(cboC4CommentChars.SelectedIndex, AppUtils.FilterKind), txtC4CommentChars.Text)
-        remover.Criteria = CType(cboC4Linefeed.SelectedIndex, AppUtils.EditionKind)
-        remover.CriteriaText = txtC4CustomLinefeed.Text
+        remover.LineBreakChoice = CType(cboC4Linefeed.SelectedIndex, AppUtils.EditionKind)
+        remover.LineBreakText = txtC4CustomLinefeed.Text
         ' Header index 0 writes the header line (Primary), index 1 only reads its names (Secondary).
-        remover.DataOption = HeaderModeOf(chkC4Header, cboC4Header)
+        remover.HeaderMode = HeaderModeOf(chkC4Header, cboC4Header)
         Return remover
     End Function
 

@@ -302,37 +302,37 @@ Partial Public Class frmMain
 		Next
 		_analysis.OutputPath = txtC5ReportFilePath.Text.Trim(New Char() {" "c, ControlChars.Cr, ControlChars.Lf, ControlChars.Tab})
 		If chkC5Header.Checked Then
-			_analysis.Spec = AppUtils.DataSpec.Automatic
+			_analysis.HeaderMode = AppUtils.DataSpec.Automatic
 		Else
-			_analysis.Spec = AppUtils.DataSpec.Manual
+			_analysis.HeaderMode = AppUtils.DataSpec.Manual
 		End If
 
 		' Index 0 means no filter. Other indexes are cast straight to FilterKind, so the combo
 		' item order must match the enum values.
 		If cboC5CommentChars.SelectedIndex = 0 Then
-			_analysis.Filter = AppUtils.FilterKind.None
+			_analysis.CommentChoice = AppUtils.FilterKind.None
 		Else
-			_analysis.Filter = CType(cboC5CommentChars.SelectedIndex, AppUtils.FilterKind)
+			_analysis.CommentChoice = CType(cboC5CommentChars.SelectedIndex, AppUtils.FilterKind)
 
-			If _analysis.Filter = AppUtils.FilterKind.Custom Then
-				_analysis.FilterText = txtC5CommentChars.Text
+			If _analysis.CommentChoice = AppUtils.FilterKind.Custom Then
+				_analysis.CommentText = txtC5CommentChars.Text
 			Else
-				_analysis.FilterText = String.Empty
+				_analysis.CommentText = String.Empty
 			End If
 		End If
 
 		' The combo indexes are cast directly to enum values here and below. Reordering combo
 		' items changes which kind is sent to the job.
-		_analysis.Filter2 = CType(cboC5DelimitChar.SelectedIndex, AppUtils.FilterKind2)
-		If _analysis.Filter2 = AppUtils.FilterKind2.Custom Then
-			_analysis.Filter2Text = txtC5CustomDelimitChar.Text
+		_analysis.DelimiterChoice = CType(cboC5DelimitChar.SelectedIndex, AppUtils.FilterKind2)
+		If _analysis.DelimiterChoice = AppUtils.FilterKind2.Custom Then
+			_analysis.DelimiterText = txtC5CustomDelimitChar.Text
 		End If
-		_analysis.Scope = CType(cboC5FieldEnclosureChar.SelectedIndex, AppUtils.ScopeKind)
-		_analysis.Grouping = CType(cboC5EscapeEnclosureChar.SelectedIndex, AppUtils.GroupKind)
+		_analysis.QualifierChoice = CType(cboC5FieldEnclosureChar.SelectedIndex, AppUtils.ScopeKind)
+		_analysis.EscapeChoice = CType(cboC5EscapeEnclosureChar.SelectedIndex, AppUtils.GroupKind)
 
-		_analysis.Edition = CType(cboC5Linefeed.SelectedIndex, AppUtils.EditionKind)
-		If _analysis.Edition = AppUtils.EditionKind.Custom Then
-			_analysis.EditionText = txtC5CustomLinefeed.Text
+		_analysis.LineBreakChoice = CType(cboC5Linefeed.SelectedIndex, AppUtils.EditionKind)
+		If _analysis.LineBreakChoice = AppUtils.EditionKind.Custom Then
+			_analysis.LineBreakText = txtC5CustomLinefeed.Text
 		End If
 
 

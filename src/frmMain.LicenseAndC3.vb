@@ -30,7 +30,7 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        ' CriteriaText is copied below only for the Specified criteria, so an empty box is
+        ' LineBreakText is copied below only for the Specified line break, so an empty box is
         ' rejected up front.
         If cboC3Linefeed.SelectedIndex = 4 Then
             If txtC3CustomLinefeed.Text = String.Empty Then
@@ -126,59 +126,59 @@ Partial Public Class frmMain
         Next
 
         _csvSubtractor.SourcePath = txtC3SubtractCsvFilePath.Text.Trim(" "c, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf, Microsoft.VisualBasic.vbTab)
-        _csvSubtractor.Criteria = CType(cboC3Linefeed.SelectedIndex, AppUtils.EditionKind)
+        _csvSubtractor.LineBreakChoice = CType(cboC3Linefeed.SelectedIndex, AppUtils.EditionKind)
 
-        If _csvSubtractor.Criteria = AppUtils.EditionKind.Specified Then
-            _csvSubtractor.CriteriaText = txtC3CustomLinefeed.Text
+        If _csvSubtractor.LineBreakChoice = AppUtils.EditionKind.Specified Then
+            _csvSubtractor.LineBreakText = txtC3CustomLinefeed.Text
         End If
 
         If chkC3Header.Checked = True Then
             If cboC3Header.SelectedIndex = 0 Then
-                _csvSubtractor.DataOption = AppUtils.DataSpec.Primary
+                _csvSubtractor.HeaderMode = AppUtils.DataSpec.Primary
             Else
-                _csvSubtractor.DataOption = AppUtils.DataSpec.Secondary
+                _csvSubtractor.HeaderMode = AppUtils.DataSpec.Secondary
             End If
         Else
-            _csvSubtractor.DataOption = AppUtils.DataSpec.None
+            _csvSubtractor.HeaderMode = AppUtils.DataSpec.None
         End If
 
-        _csvSubtractor.ExtensionOption = CType(cboC3DelimitChar.SelectedIndex, AppUtils.FilterKind2)
+        _csvSubtractor.DelimiterChoice = CType(cboC3DelimitChar.SelectedIndex, AppUtils.FilterKind2)
 
-        If _csvSubtractor.ExtensionOption = AppUtils.FilterKind2.CustomText Then
-            _csvSubtractor.ExtensionText = txtC3CustomDelimitChar.Text
+        If _csvSubtractor.DelimiterChoice = AppUtils.FilterKind2.CustomText Then
+            _csvSubtractor.DelimiterText = txtC3CustomDelimitChar.Text
         End If
 
-        _csvSubtractor.Scope = CType(cboC3FieldEnclosureChar.SelectedIndex, AppUtils.ScopeKind)
-        _csvSubtractor.Grouping = CType(cboC3EscapeEnclosureChar.SelectedIndex, AppUtils.GroupKind)
+        _csvSubtractor.QualifierChoice = CType(cboC3FieldEnclosureChar.SelectedIndex, AppUtils.ScopeKind)
+        _csvSubtractor.EscapeChoice = CType(cboC3EscapeEnclosureChar.SelectedIndex, AppUtils.GroupKind)
 
         ' The separator depends on grouping and scope only when grouping is at index 0. Any other
         ' grouping uses the other lookup string.
         If cboC3EscapeEnclosureChar.SelectedIndex = 0 Then
-            If _csvSubtractor.Scope = AppUtils.ScopeKind.First Then
-                _csvSubtractor.Separator = StringLookup.GetString2(-871701432)
+            If _csvSubtractor.QualifierChoice = AppUtils.ScopeKind.First Then
+                _csvSubtractor.Escape = StringLookup.GetString2(-871701432)
             Else
-                _csvSubtractor.Separator = StringLookup.GetString2(-871701416)
+                _csvSubtractor.Escape = StringLookup.GetString2(-871701416)
             End If
         Else
-            _csvSubtractor.Separator = StringLookup.GetString2(-871701495)
+            _csvSubtractor.Escape = StringLookup.GetString2(-871701495)
         End If
 
-        ' Matching off clears MatchText. For kinds other than Custom, MatchText keeps whatever the
-        ' new instance holds.
+        ' Comment removal off clears CommentText. For kinds other than Custom, CommentText keeps
+        ' whatever the new instance holds.
         If cboC3RemoveCommentLines.SelectedIndex = 0 Then
-            _csvSubtractor.MatchKind = AppUtils.FilterKind.None
-            _csvSubtractor.MatchText = String.Empty
+            _csvSubtractor.CommentChoice = AppUtils.FilterKind.None
+            _csvSubtractor.CommentText = String.Empty
         Else
-            _csvSubtractor.MatchKind = CType(cboC3CommentChars.SelectedIndex, AppUtils.FilterKind)
-            If _csvSubtractor.MatchKind = AppUtils.FilterKind.Custom Then
-                _csvSubtractor.MatchText = txtC3CommentChars.Text
+            _csvSubtractor.CommentChoice = CType(cboC3CommentChars.SelectedIndex, AppUtils.FilterKind)
+            If _csvSubtractor.CommentChoice = AppUtils.FilterKind.Custom Then
+                _csvSubtractor.CommentText = txtC3CommentChars.Text
             End If
         End If
 
         ' With a Primary or Secondary data option, list items are copied unchanged. Otherwise each
         ' item has the replacement below applied first. Both paths clear FilterItems before
         ' filling it.
-        If _csvSubtractor.DataOption = AppUtils.DataSpec.Secondary Or _csvSubtractor.DataOption = AppUtils.DataSpec.Primary Then
+        If _csvSubtractor.HeaderMode = AppUtils.DataSpec.Secondary Or _csvSubtractor.HeaderMode = AppUtils.DataSpec.Primary Then
             If cboC3RemoveRecords.SelectedIndex = 0 Then
                 _csvSubtractor.FilterMode = CsvSubtractor.ListMode.All
                 _csvSubtractor.FilterItems.Clear()
