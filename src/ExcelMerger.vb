@@ -12,12 +12,12 @@ Public NotInheritable Class ExcelMerger
 
     Public Files As New ArrayList
     Public ScanSources As Boolean = True
-    Public CachedColumns As New ArrayList
+    Public SelectedSheets As New ArrayList
     Public OutputFolder As String = String.Empty
     Public FormatMode As AppUtils.DataSpec = AppUtils.DataSpec.Positional
     Public DelimiterChoice As AppUtils.FilterKind2 = AppUtils.FilterKind2.Comma
     Public Delimiter As String = ","
-    Public HeaderPolicy As AppUtils.EditionKind = AppUtils.EditionKind.CrLf
+    Public LineBreakChoice As AppUtils.EditionKind = AppUtils.EditionKind.CrLf
     Public QuoteMode As AppUtils.QuoteKind = AppUtils.QuoteKind.Always
     Public QualifierChoice As AppUtils.ScopeKind = AppUtils.ScopeKind.DoubleQuote
     Public EscapeChoice As AppUtils.GroupKind = AppUtils.GroupKind.DoubleQualifier
@@ -32,12 +32,12 @@ Public NotInheritable Class ExcelMerger
     Public Sub Reset()
         Files.Clear()
         ScanSources = True
-        CachedColumns.Clear()
+        SelectedSheets.Clear()
         OutputFolder = String.Empty
         FormatMode = AppUtils.DataSpec.Positional
         DelimiterChoice = AppUtils.FilterKind2.Comma
         Delimiter = ","
-        HeaderPolicy = AppUtils.EditionKind.CrLf
+        LineBreakChoice = AppUtils.EditionKind.CrLf
         QuoteMode = AppUtils.QuoteKind.Always
         QualifierChoice = AppUtils.ScopeKind.DoubleQuote
         EscapeChoice = AppUtils.GroupKind.DoubleQualifier
@@ -50,7 +50,7 @@ Public NotInheritable Class ExcelMerger
     ''' </summary>
     Public Function StartExport() As AppUtils.ResultCode
         Delimiter = CsvSubtractor.DelimiterOf(DelimiterChoice, Delimiter)
-        _lineBreak = CsvSubtractor.LineBreakOf(HeaderPolicy, String.Empty)
+        _lineBreak = CsvSubtractor.LineBreakOf(LineBreakChoice, String.Empty)
         _extension = If(OutputFormat = AppUtils.OutputFormat.CSV, "csv", "txt")
         _qualifier = CsvSubtractor.QualifierOf(QualifierChoice)
         _escape = CsvSubtractor.EscapeOf(EscapeChoice, _qualifier)
@@ -83,7 +83,7 @@ Public NotInheritable Class ExcelMerger
                     Continue For
                 End If
             Else
-                sheets = CachedColumns
+                sheets = SelectedSheets
             End If
             MergeFile(sourceFile, sheets, target, writer)
         Next
@@ -225,7 +225,7 @@ Public NotInheritable Class ExcelMerger
     ''' NamedColumns modes; in WithHeader a break also follows the header line.
     ''' </summary>
     Private Sub WriteLineBreak(writer As StreamWriter)
-        If HeaderPolicy = AppUtils.EditionKind.None Then Exit Sub
+        If LineBreakChoice = AppUtils.EditionKind.None Then Exit Sub
         If _wroteRecord OrElse FormatMode = AppUtils.DataSpec.WithHeader Then writer.Write(_lineBreak)
     End Sub
 

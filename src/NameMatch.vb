@@ -11,12 +11,12 @@ Public NotInheritable Class SpreadsheetToCsvExporter
 
     Public Files As New ArrayList
     Public ScanSources As Boolean = True
-    Public CachedColumns As New ArrayList
+    Public SelectedSheets As New ArrayList
     Public OutputFolder As String = String.Empty
     Public FormatMode As AppUtils.DataSpec = AppUtils.DataSpec.Positional
     Public DelimiterChoice As AppUtils.FilterKind2 = AppUtils.FilterKind2.Comma
     Public Delimiter As String = StringLookup.GetString2(-871701440)
-    Public HeaderPolicy As AppUtils.EditionKind = AppUtils.EditionKind.CrLf
+    Public LineBreakChoice As AppUtils.EditionKind = AppUtils.EditionKind.CrLf
     Private _lineBreak As String = StringLookup.GetString2(-871701487)
     Public QuoteMode As AppUtils.QuoteKind = AppUtils.QuoteKind.Always
     Public QualifierChoice As AppUtils.ScopeKind = AppUtils.ScopeKind.DoubleQuote
@@ -32,12 +32,12 @@ Public NotInheritable Class SpreadsheetToCsvExporter
     Public Sub Reset()
         Files.Clear()
         ScanSources = True
-        CachedColumns.Clear()
+        SelectedSheets.Clear()
         OutputFolder = String.Empty
         FormatMode = AppUtils.DataSpec.Positional
         DelimiterChoice = AppUtils.FilterKind2.Comma
         Delimiter = StringLookup.GetString2(-871701440)
-        HeaderPolicy = AppUtils.EditionKind.None
+        LineBreakChoice = AppUtils.EditionKind.None
         _lineBreak = String.Empty
         QuoteMode = AppUtils.QuoteKind.Always
         QualifierChoice = AppUtils.ScopeKind.DoubleQuote
@@ -70,7 +70,7 @@ Public NotInheritable Class SpreadsheetToCsvExporter
 
         ' No case exists for None, so _lineBreak keeps its previous value. WriteLineBreak is not
         ' called when the choice is None.
-        Select Case HeaderPolicy
+        Select Case LineBreakChoice
             Case AppUtils.EditionKind.CrLf
                 _lineBreak = StringLookup.GetString2(-871701487)
             Case AppUtils.EditionKind.Lf
@@ -151,8 +151,8 @@ Public NotInheritable Class SpreadsheetToCsvExporter
                     Continue For
                 End If
             Else
-                ' Every file is exported with the same list object, CachedColumns.
-                sheets = CachedColumns
+                ' Every file is exported with the same list object, SelectedSheets.
+                sheets = SelectedSheets
             End If
 
             suffix = 0
@@ -357,7 +357,7 @@ Public NotInheritable Class SpreadsheetToCsvExporter
 
                                 ' The break is written before each record, not after it, so the
                                 ' file does not end with an extra break.
-                                If HeaderPolicy <> AppUtils.EditionKind.None Then
+                                If LineBreakChoice <> AppUtils.EditionKind.None Then
                                     WriteLineBreak(writer, _lineBreak)
                                 End If
                                 writer.Write(line)

@@ -12,8 +12,8 @@ Public NotInheritable Class ReportExporter
     '從JigWork取得
     Public MainForm As JigWork.frmMain
     Public _sourceFiles As New ArrayList         '儲存資料檔清單 (包含完整路徑)
-    Public _scanFileColumns As Boolean = True
-    Public _selectedColumns As New ArrayList
+    Public _scanFileSheets As Boolean = True
+    Public _selectedSheets As New ArrayList
     Public _outputPath As String = String.Empty '用於儲存匯出資料檔的完整路徑
     Public _outputMode As AppUtils.DataSpec = AppUtils.DataSpec.True_xls
     Public _separator As String = StringLookup.GetString2(-871701440)
@@ -41,8 +41,8 @@ Public NotInheritable Class ReportExporter
 
     Private Sub GetDataThreadClearLists()
         _sourceFiles.Clear()
-        _scanFileColumns = True
-        _selectedColumns.Clear()
+        _scanFileSheets = True
+        _selectedSheets.Clear()
         _outputPath = String.Empty
         _outputMode = AppUtils.DataSpec.True_xls
         _separator = StringLookup.GetString2(-871701440)
@@ -119,7 +119,7 @@ Public NotInheritable Class ReportExporter
             Index += 1
             '步驟1
             AppUtils.SendCommand(AppUtils.MessageKind.Section, StringLookup.GetString2(-871701096) & Index & StringLookup.GetString2(-871701065) & onetf & StringLookup.GetString2(-871701264))
-            If _scanFileColumns Then
+            If _scanFileSheets Then
                 '刪去上一個集合
                 If tfC Is Nothing Then '第一次
                     tfC = New ArrayList
@@ -134,8 +134,8 @@ Public NotInheritable Class ReportExporter
                     Continue For
                 End If
             Else
-                ' tfC now refers to the same list as _selectedColumns rather than a copy.
-                tfC = _selectedColumns
+                ' tfC now refers to the same list as _selectedSheets rather than a copy.
+                tfC = _selectedSheets
             End If
             '步驟2
             For Each tc As String In tfC

@@ -32,13 +32,13 @@ Partial Public Class frmMain
         AddListedFiles(dgvE1Files, _excelConverter.Files)
         _excelConverter.ScanSources = (cboE1ConvertSheets.SelectedIndex = 0)
         For Each item As String In lstE1TargetCommonSheets.Items
-            _excelConverter.CachedColumns.Add(_delimiterNames(item))
+            _excelConverter.SelectedSheets.Add(_delimiterNames(item))
         Next
         _excelConverter.OutputFolder = outFolder
         _excelConverter.FormatMode = HeaderModeOf(chkE1Header, cboE1Header)
         _excelConverter.DelimiterChoice = CType(cboE1DelimitChar.SelectedIndex, AppUtils.FilterKind2)
         If _excelConverter.DelimiterChoice = AppUtils.FilterKind2.Custom Then _excelConverter.Delimiter = txtE1CustomDelimitChar.Text
-        _excelConverter.HeaderPolicy = CType(cboE1Linefeed.SelectedIndex + 1, AppUtils.EditionKind)
+        _excelConverter.LineBreakChoice = CType(cboE1Linefeed.SelectedIndex + 1, AppUtils.EditionKind)
         _excelConverter.QuoteMode = CType(cboE1FieldEnclosure.SelectedIndex, AppUtils.QuoteKind)
         _excelConverter.QualifierChoice = CType(cboE1FieldEnclosureChar.SelectedIndex, AppUtils.ScopeKind)
         _excelConverter.EscapeChoice = CType(cboE1EscapeEnclosureChar.SelectedIndex, AppUtils.GroupKind)

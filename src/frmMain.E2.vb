@@ -58,13 +58,13 @@ Partial Public Class frmMain
         AddListedFiles(dgvE2Files, _excelMerger.Files)
         _excelMerger.ScanSources = (cboE2MergeSheets.SelectedIndex = 0)
         For Each item As String In lstE2TargetCommonSheets.Items
-            _excelMerger.CachedColumns.Add(_encodingNames(item))
+            _excelMerger.SelectedSheets.Add(_encodingNames(item))
         Next
         _excelMerger.OutputFolder = outFolder
         _excelMerger.FormatMode = HeaderModeOf(chkE2Header, cboE2Header)
         _excelMerger.DelimiterChoice = CType(cboE2DelimitChar.SelectedIndex, AppUtils.FilterKind2)
         If _excelMerger.DelimiterChoice = AppUtils.FilterKind2.Custom Then _excelMerger.Delimiter = txtE2CustomDelimitChar.Text
-        _excelMerger.HeaderPolicy = CType(cboE2Linefeed.SelectedIndex + 1, AppUtils.EditionKind)
+        _excelMerger.LineBreakChoice = CType(cboE2Linefeed.SelectedIndex + 1, AppUtils.EditionKind)
         _excelMerger.QuoteMode = CType(cboE2FieldEnclosure.SelectedIndex, AppUtils.QuoteKind)
         _excelMerger.QualifierChoice = CType(cboE2FieldEnclosureChar.SelectedIndex, AppUtils.ScopeKind)
         _excelMerger.EscapeChoice = CType(cboE2EscapeEnclosureChar.SelectedIndex, AppUtils.GroupKind)

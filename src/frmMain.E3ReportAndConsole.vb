@@ -108,12 +108,12 @@ Partial Public Class frmMain
             mys = CType(Item, String)
             ' Every entry in the source list must be a key in PathLookup. A missing key makes the
             ' dictionary throw KeyNotFoundException.
-            _csvConverter._selectedColumns.Add(PathLookup.Item(mys))
+            _csvConverter._selectedSheets.Add(PathLookup.Item(mys))
         Next
 
         ' Preset 0 scans the columns from the files themselves, which is why the column check
         ' above skips that preset.
-        _csvConverter._scanFileColumns = IIf(Me.cboE3AnalyseSheets.SelectedIndex = 0, True, False)
+        _csvConverter._scanFileSheets = IIf(Me.cboE3AnalyseSheets.SelectedIndex = 0, True, False)
 
         If Me.chkE3Header.Checked Then
             _csvConverter._outputMode = AppUtils.DataSpec.Whole

@@ -68,7 +68,7 @@ Public Class ExcelPanelTests
         Assert.Equal(AppUtils.DataSpec.NamedColumns, x.FormatMode)
         Assert.Equal(AppUtils.FilterKind2.Custom, x.DelimiterChoice)
         Assert.Equal("#", x.Delimiter)
-        Assert.Equal(AppUtils.EditionKind.Lf, x.HeaderPolicy)
+        Assert.Equal(AppUtils.EditionKind.Lf, x.LineBreakChoice)
         Assert.Equal(AppUtils.QuoteKind.AsNeeded, x.QuoteMode)
         Assert.Equal(AppUtils.ScopeKind.SingleQuote, x.QualifierChoice)
         Assert.Equal(AppUtils.GroupKind.Backslash, x.EscapeChoice)
@@ -146,7 +146,7 @@ Public Class ExcelPanelTests
 
         Dim x As ReportExporter = CType(Engine("_csvConverter"), ReportExporter)
         Assert.Equal(New Object() {book}, x._sourceFiles.ToArray())
-        Assert.True(x._scanFileColumns)
+        Assert.True(x._scanFileSheets)
         Assert.Equal(AppUtils.DataSpec.Whole, x._outputMode)
         Assert.Equal(ReportExporter.ReportAction.ByFileName, x._postAction)
         Assert.Equal(report, x._outputPath)
