@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Data.OleDb
 
 ''' <summary>
-''' One connection and one command are kept in fields for RunStatement, ExecuteInsert and
+''' One connection and one command are kept in fields for CreateTable, ExecuteInsert and
 ''' UpdateRows, so Open must succeed before any of them runs. The schema methods do not use these
 ''' fields; each opens and closes its own connection.
 ''' </summary>
@@ -83,7 +83,7 @@ Public NotInheritable Class DatabaseHelper
 #End Region
 
 #Region "Commands"
-    Public Function RunStatement(ByVal strSQL As String, ByVal spec As AppUtils.DataSpec, ByVal arrValueList As ArrayList) As AppUtils.ResultCode
+    Public Function CreateTable(ByVal strTableName As String, ByVal spec As AppUtils.DataSpec, ByVal arrValueList As ArrayList) As AppUtils.ResultCode
         ' Not having called Open, an empty list, a Nothing list and a failed statement all return
         ' NoInitFileCode. A caller cannot tell these cases apart.
         If (adoCon Is Nothing) Or (adoCmd Is Nothing) Then
@@ -95,7 +95,7 @@ Public NotInheritable Class DatabaseHelper
             If arrValueList.Count <= 0 Then
                 Return AppUtils.ResultCode.NoInitFileCode
             End If
-            strExecSQL = StringLookup.GetString2(-871695249) + strSQL + StringLookup.GetString2(-871701971)
+            strExecSQL = StringLookup.GetString2(-871695249) + strTableName + StringLookup.GetString2(-871701971)
             For i = 0 To arrValueList.Count - 1
                 ' The last value gets a different closing piece from the others, so the separators
                 ' only come out right when the list is built in order.
@@ -115,7 +115,7 @@ Public NotInheritable Class DatabaseHelper
         End Try
     End Function
 
-    Public Function ExecuteInsert(ByVal strSQL As String, ByVal arrValueList As ArrayList) As AppUtils.ResultCode
+    Public Function ExecuteInsert(ByVal strTableName As String, ByVal arrValueList As ArrayList) As AppUtils.ResultCode
         ' Not having called Open and a failed statement both return GetNoneDataesultCode.
         If (adoCon Is Nothing) Or (adoCmd Is Nothing) Then
             Return AppUtils.ResultCode.GetNoneDataesultCode
@@ -123,9 +123,9 @@ Public NotInheritable Class DatabaseHelper
         Dim strExecSQL As String
         Dim i As Integer
         Try
-            strExecSQL = StringLookup.GetString2(-871695336) + strSQL + StringLookup.GetString2(-871695308)
+            strExecSQL = StringLookup.GetString2(-871695336) + strTableName + StringLookup.GetString2(-871695308)
             ' A Nothing or empty list is allowed here. The statement is then sent with only the
-            ' pieces built around strSQL.
+            ' pieces built around strTableName.
             If (Not arrValueList Is Nothing) AndAlso (arrValueList.Count > 0) Then
                 For i = 0 To arrValueList.Count - 1
                     If i < arrValueList.Count - 1 Then
@@ -144,7 +144,7 @@ Public NotInheritable Class DatabaseHelper
 
     End Function
 
-    Public Function UpdateRows(ByVal strSQL As String, ByVal arrColumn As ArrayList, _
+    Public Function UpdateRows(ByVal strTableName As String, ByVal arrColumn As ArrayList, _
                         ByVal arrValueList As ArrayList, ByVal blnLimit As Boolean) As AppUtils.ResultCode
         If (adoCon Is Nothing) Or (adoCmd Is Nothing) Then
             Return AppUtils.ResultCode.GetNoneDataesultCode
@@ -187,7 +187,7 @@ Public NotInheritable Class DatabaseHelper
                     strColumnList += StringLookup.GetString2(-871699035)
                 End If
             Next k
-            strExecSQL = StringLookup.GetString2(-871695227) + strSQL + strValueList + strColumnList
+            strExecSQL = StringLookup.GetString2(-871695227) + strTableName + strValueList + strColumnList
 
             adoCmd.CommandText = strExecSQL
             adoCmd.ExecuteNonQuery()
@@ -222,11 +222,10 @@ Public NotInheritable Class DatabaseHelper
 
 #Region "Lock file"
     ''' <summary>
-    ''' Despite its name, this method also extracts the lock entry from the archive named by
-    ''' strFileName into that file's folder. Any leftover copy is removed first, so the later read
-    ''' sees the archived content.
+    ''' Extracts the lock entry from the archive named by strFileName into that file's folder. Any
+    ''' leftover copy is removed first, so the later read sees the archived content.
     ''' </summary>
-    Private Function DeleteFile(ByVal strFileName As String) As AppUtils.ResultCode
+    Private Function ExtractLockFile(ByVal strFileName As String) As AppUtils.ResultCode
         Try
             Dim strPath As String = Path.GetDirectoryName(strFileName) + StringLookup.GetString2(-871695033)
             Dim strFileLock As String = strPath + StringLookup.GetString2(-871695031)
@@ -258,14 +257,14 @@ Public NotInheritable Class DatabaseHelper
 
     End Function
 
-    Public Function HasLockFile(ByVal strFileName As String) As Boolean
+    Public Function IsReadOnly(ByVal strFileName As String) As Boolean
         Dim strPath As String = Path.GetDirectoryName(strFileName) + StringLookup.GetString2(-871695033)
         Dim strFileLock As String = strPath + StringLookup.GetString2(-871695031)
         Dim strTmp As String = String.Empty
         Dim blnReadOnly As Boolean = False
         ' When extraction fails, no Return is reached, so the function yields the Boolean default,
         ' False.
-        If DeleteFile(strFileName) = AppUtils.ResultCode.SuccessCode Then
+        If ExtractLockFile(strFileName) = AppUtils.ResultCode.SuccessCode Then
             If File.Exists(strFileLock) Then
                 strTmp = File.ReadAllText(strFileLock)
                 ' Either of two markers in the lock text counts as read-only.
@@ -297,12 +296,12 @@ Public NotInheritable Class DatabaseHelper
         End If
     End Function
 
-    Public Sub SetDatabaseFormat(ByVal strFileName As String, ByVal blnReadOnly As Boolean)
+    Public Sub SetReadOnly(ByVal strFileName As String, ByVal blnReadOnly As Boolean)
         Dim strPath As String = Path.GetDirectoryName(strFileName) + StringLookup.GetString2(-871695033)
         Dim strFileLock As String = strPath + StringLookup.GetString2(-871695031)
         Dim strTmp As String = String.Empty
         Dim blnReadOnlyTmp As Boolean = False
-        If DeleteFile(strFileName) = AppUtils.ResultCode.SuccessCode Then
+        If ExtractLockFile(strFileName) = AppUtils.ResultCode.SuccessCode Then
             If File.Exists(strFileLock) Then
                 strTmp = File.ReadAllText(strFileLock)
                 ' Three text forms are checked in order, and the first match decides which marker
@@ -418,14 +417,14 @@ Public NotInheritable Class DatabaseHelper
     End Function
 
 
-    Public Function TableExists(ByVal strFileName As String, ByVal strTalbe As String) As AppUtils.ResultCode
+    Public Function TableExists(ByVal strFileName As String, ByVal strTable As String) As AppUtils.ResultCode
         Dim arrlist As New ArrayList
         If GetTableNames(strFileName, arrlist) = AppUtils.ResultCode.SuccessCode Then
             For Each tmp As String In arrlist
                 ' Matching ignores case and accepts the bare name or the name plus the first
                 ' suffix only.
-                If (tmp.ToLower = strTalbe.ToLower) _
-                    Or tmp.ToLower = strTalbe.ToLower + StringLookup.GetString2(-871702208) Then
+                If (tmp.ToLower = strTable.ToLower) _
+                    Or tmp.ToLower = strTable.ToLower + StringLookup.GetString2(-871702208) Then
                     Return AppUtils.ResultCode.SuccessCode
                 End If
             Next
@@ -486,7 +485,6 @@ Public NotInheritable Class DatabaseHelper
                                ByVal strTableName As String, ByRef arrColumn As ArrayList) As AppUtils.ResultCode
         Dim adoCon As OleDbConnection = Nothing
         Dim adoTbl As DataTable
-        Dim strConString As String
         Dim adoRows As DataRow()
         Dim i As Integer
         Try
@@ -495,7 +493,6 @@ Public NotInheritable Class DatabaseHelper
                 ' methods use FileNotFindCode.
                 Return AppUtils.ResultCode.NoFindFileCode
             End If
-            strConString = String.Empty
 
             Select Case Path.GetExtension(strFileName).ToLower()
                 Case StringLookup.GetString2(-871696947)

@@ -179,7 +179,7 @@ Public NotInheritable Class ScanJob
                     _db.Close()
                     Continue For
                 End If
-                If _db.RunStatement(sheet, HeaderMode, names) <> AppUtils.ResultCode.SuccessCode Then
+                If _db.CreateTable(sheet, HeaderMode, names) <> AppUtils.ResultCode.SuccessCode Then
                     AppUtils.SendCommand(AppUtils.MessageKind.Log, "Cannot create sheet " & sheet & " in " & Path.GetFileName(workbook) & ".")
                     _db.Close()
                     Continue For
