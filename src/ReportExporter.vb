@@ -36,10 +36,10 @@ Public NotInheritable Class ReportExporter
     ''' collection thread.
     ''' </summary>
     Public Sub Reset()
-        GetDataThreadClearLists()
+        ClearSettings()
     End Sub
 
-    Private Sub GetDataThreadClearLists()
+    Private Sub ClearSettings()
         _sourceFiles.Clear()
         _scanFileSheets = True
         _selectedSheets.Clear()
@@ -96,7 +96,7 @@ Public NotInheritable Class ReportExporter
         If AppUtils.ExportWriter.CreateNewFile(_outputPath, AppUtils._useByteOrderMark, AppUtils.DataSpec.CSV, String.Empty, AL, String.Empty, _separator, StringLookup.GetString2(-871701487)) <> AppUtils.ResultCode.Success Then Return AppUtils.ResultCode.FileNotFound
         '------------------------準備產生新檔案end-----------------------------------
         '開始收集資料
-        GetDataThread = New Thread(AddressOf collectAndProduceData)
+        GetDataThread = New Thread(AddressOf CollectCounts)
         ' As a background thread it does not keep the process alive when the application exits.
         GetDataThread.IsBackground = True
         GetDataThread.Start()
@@ -106,54 +106,54 @@ Public NotInheritable Class ReportExporter
     End Function
 
     '匯出csv/xls檔案
-    Private Sub collectAndProduceData()
+    Private Sub CollectCounts()
         Dim Index As Integer
-        Dim tfC As ArrayList = Nothing
+        Dim sheets As ArrayList = Nothing
         Dim result As AppUtils.ResultCode
-        Dim oldtfC As String = String.Empty
-        Dim onetfC As String = String.Empty
-        For Each onetf As String In _sourceFiles
+        Dim sheetLabel As String = String.Empty
+        Dim baseName As String = String.Empty
+        For Each sourceFile As String In _sourceFiles
             ' Unregistered use stops after ten files. Index also counts files skipped for a sheet
             ' read error, so skipped files use up the limit.
             If AppUtils._registration.Edition = AppUtils.LicenseStatus.Unregistered AndAlso Index >= 10 Then Exit For
             Index += 1
             '步驟1
-            AppUtils.SendCommand(AppUtils.MessageKind.Section, StringLookup.GetString2(-871701096) & Index & StringLookup.GetString2(-871701065) & onetf & StringLookup.GetString2(-871701264))
+            AppUtils.SendCommand(AppUtils.MessageKind.Section, StringLookup.GetString2(-871701096) & Index & StringLookup.GetString2(-871701065) & sourceFile & StringLookup.GetString2(-871701264))
             If _scanFileSheets Then
                 '刪去上一個集合
-                If tfC Is Nothing Then '第一次
-                    tfC = New ArrayList
+                If sheets Is Nothing Then '第一次
+                    sheets = New ArrayList
                 Else '第二次開始
-                    tfC.Clear()
+                    sheets.Clear()
                 End If
                 '取得下一個集合
-                result = AppUtils._appOptions.GetTableNames(onetf, tfC)
-                ' Only GetTitleError skips the file. Other results go on with whatever tfC holds.
+                result = AppUtils._appOptions.GetTableNames(sourceFile, sheets)
+                ' Only GetTitleError skips the file. Other results go on with whatever sheets holds.
                 If result = AppUtils.ResultCode.GetTitleError Then
                     AppUtils.SendCommand(AppUtils.MessageKind.Section, StringLookup.GetString2(-871699529))
                     Continue For
                 End If
             Else
-                ' tfC now refers to the same list as _selectedSheets rather than a copy.
-                tfC = _selectedSheets
+                ' sheets now refers to the same list as _selectedSheets rather than a copy.
+                sheets = _selectedSheets
             End If
             '步驟2
-            For Each tc As String In tfC
-                ' The raw name tc goes into the query, and the trimmed copy goes to the log and
+            For Each sheet As String In sheets
+                ' The raw name sheet goes into the query, and the trimmed copy goes to the log and
                 ' the output line.
-                oldtfC = tc
-                AppUtils.TrimSlashes(oldtfC)
-                AppUtils.SendCommand(AppUtils.MessageKind.Section, StringLookup.GetString2(-871697880) & oldtfC & StringLookup.GetString2(-871701264))
-                result = produceExcelForStatistics(Index, onetf, tc, oldtfC)
-                onetfC = Path.GetFileNameWithoutExtension(onetf)
+                sheetLabel = sheet
+                AppUtils.TrimSlashes(sheetLabel)
+                AppUtils.SendCommand(AppUtils.MessageKind.Section, StringLookup.GetString2(-871697880) & sheetLabel & StringLookup.GetString2(-871701264))
+                result = WriteSheetCount(Index, sourceFile, sheet, sheetLabel)
+                baseName = Path.GetFileNameWithoutExtension(sourceFile)
                 Select Case result
                     Case AppUtils.ResultCode.Success
                     Case AppUtils.ResultCode.GetTitleError
                         AppUtils.SendCommand(AppUtils.MessageKind.Section, StringLookup.GetString2(-871697268))
                     Case AppUtils.ResultCode.GetTestNumber
-                        AppUtils.SendCommand(AppUtils.MessageKind.Section, StringLookup.GetString2(-871697086) & oldtfC & StringLookup.GetString2(-871697052) & onetfC & StringLookup.GetString2(-871701264))
+                        AppUtils.SendCommand(AppUtils.MessageKind.Section, StringLookup.GetString2(-871697086) & sheetLabel & StringLookup.GetString2(-871697052) & baseName & StringLookup.GetString2(-871701264))
                     Case Else
-                        AppUtils.SendCommand(AppUtils.MessageKind.Section, StringLookup.GetString2(-871697118) & onetfC & StringLookup.GetString2(-871701503) & oldtfC & StringLookup.GetString2(-871701264))
+                        AppUtils.SendCommand(AppUtils.MessageKind.Section, StringLookup.GetString2(-871697118) & baseName & StringLookup.GetString2(-871701503) & sheetLabel & StringLookup.GetString2(-871701264))
                 End Select
             Next
         Next
@@ -168,38 +168,38 @@ Public NotInheritable Class ReportExporter
     End Sub
 
     '匯出測試資料/記錄/參數檔
-    Private Function produceExcelForStatistics(ByVal RowNumber As Integer, ByVal dataTable As String, ByVal dataParameter As String, ByVal welltitle As String) As AppUtils.ResultCode
+    Private Function WriteSheetCount(ByVal RowNumber As Integer, ByVal sourceFile As String, ByVal sheet As String, ByVal sheetLabel As String) As AppUtils.ResultCode
         Dim OLEDBConnection As OleDbConnection = Nothing 'Excel檔連線
         Dim OLEDBCommand As OleDbCommand = Nothing 'Excel檔執行參數
-        Dim ExistsParameterList As New ArrayList 'SourceData檔中所有的參數
+        Dim ColumnList As New ArrayList 'SourceData檔中所有的參數
         Dim out As AppUtils.ResultCode
         Dim Stream As StreamWriter = Nothing
-        Dim paraStr As String = String.Empty
+        Dim lineStr As String = String.Empty
         Dim IntbDataCount As Integer = 0        '本資料表各有幾筆
         Dim LineCount As Integer
-        Dim SheetCount As Integer
-        Dim ParameterListStr As String = String.Empty
+        Dim ColumnCount As Integer
+        Dim ColumnListStr As String = String.Empty
 
         If _outputMode = AppUtils.DataSpec.CSV Or _outputMode = AppUtils.DataSpec.OLEDB Then
-            out = AppUtils._appOptions.GetColumnNames(dataTable, dataParameter, ExistsParameterList)
+            out = AppUtils._appOptions.GetColumnNames(sourceFile, sheet, ColumnList)
             If out = AppUtils.ResultCode.Success Then
-                For LineCount = 0 To ExistsParameterList.Count - 1
-                    If ParameterListStr = String.Empty Then
-                        ParameterListStr = ExistsParameterList(LineCount)
+                For LineCount = 0 To ColumnList.Count - 1
+                    If ColumnListStr = String.Empty Then
+                        ColumnListStr = ColumnList(LineCount)
                     Else
-                        ParameterListStr = ParameterListStr & _separator & ExistsParameterList(LineCount)
+                        ColumnListStr = ColumnListStr & _separator & ColumnList(LineCount)
                     End If
                 Next
             Else
                 Return out
             End If
         Else
-            out = AppUtils._appOptions.GetColumnCount(dataTable, dataParameter, SheetCount)
+            out = AppUtils._appOptions.GetColumnCount(sourceFile, sheet, ColumnCount)
             If out = AppUtils.ResultCode.Success Then
                 ' In non-CSV modes the entries are synthetic names numbered from 1 up to
-                ' SheetCount.
-                For index As Integer = 1 To SheetCount
-                    ExistsParameterList.Add(StringLookup.GetString2(-871701505) & index)
+                ' ColumnCount.
+                For index As Integer = 1 To ColumnCount
+                    ColumnList.Add(StringLookup.GetString2(-871701505) & index)
                 Next
             Else
                 Return out
@@ -208,18 +208,18 @@ Public NotInheritable Class ReportExporter
 
         ' The extension is lowercased before it is compared. Any other type returns
         ' ExcelFileTypeNotSupport before a connection is opened.
-        Dim fileTypeString As String = IO.Path.GetExtension(dataTable).ToLower
+        Dim fileTypeString As String = IO.Path.GetExtension(sourceFile).ToLower
         If fileTypeString = StringLookup.GetString2(-871696947) Then
             If _outputMode = AppUtils.DataSpec.OLEDB Or _outputMode = AppUtils.DataSpec.CSV Then
-                OLEDBConnection = New OleDbConnection(StringLookup.GetString2(-871696943) & dataTable & StringLookup.GetString2(-871697010))
+                OLEDBConnection = New OleDbConnection(StringLookup.GetString2(-871696943) & sourceFile & StringLookup.GetString2(-871697010))
             Else
-                OLEDBConnection = New OleDbConnection(StringLookup.GetString2(-871696943) & dataTable & StringLookup.GetString2(-871696822))
+                OLEDBConnection = New OleDbConnection(StringLookup.GetString2(-871696943) & sourceFile & StringLookup.GetString2(-871696822))
             End If
         ElseIf fileTypeString = StringLookup.GetString2(-871696875) Then
             If _outputMode = AppUtils.DataSpec.OLEDB Or _outputMode = AppUtils.DataSpec.CSV Then
-                OLEDBConnection = New OleDbConnection(StringLookup.GetString2(-871696872) & dataTable & StringLookup.GetString2(-871696684))
+                OLEDBConnection = New OleDbConnection(StringLookup.GetString2(-871696872) & sourceFile & StringLookup.GetString2(-871696684))
             Else
-                OLEDBConnection = New OleDbConnection(StringLookup.GetString2(-871696872) & dataTable & StringLookup.GetString2(-871696764))
+                OLEDBConnection = New OleDbConnection(StringLookup.GetString2(-871696872) & sourceFile & StringLookup.GetString2(-871696764))
             End If
         Else
             Return AppUtils.ResultCode.ExcelFileTypeNotSupport
@@ -228,12 +228,12 @@ Public NotInheritable Class ReportExporter
             OLEDBConnection.Open()
             If OLEDBCommand Is Nothing Then OLEDBCommand = New OleDbCommand
             OLEDBCommand.Connection = OLEDBConnection
-            If dataParameter.EndsWith(StringLookup.GetString2(-871702208)) Or dataParameter.EndsWith(StringLookup.GetString2(-871696725)) Then
-                ' The count query uses the first entry of ExistsParameterList, so that list must not
+            If sheet.EndsWith(StringLookup.GetString2(-871702208)) Or sheet.EndsWith(StringLookup.GetString2(-871696725)) Then
+                ' The count query uses the first entry of ColumnList, so that list must not
                 ' be empty.
-                OLEDBCommand.CommandText = StringLookup.GetString2(-871697687) & ExistsParameterList(0) & StringLookup.GetString2(-871697787) & dataParameter & StringLookup.GetString2(-871701264)
+                OLEDBCommand.CommandText = StringLookup.GetString2(-871697687) & ColumnList(0) & StringLookup.GetString2(-871697787) & sheet & StringLookup.GetString2(-871701264)
             Else
-                OLEDBCommand.CommandText = StringLookup.GetString2(-871697687) & ExistsParameterList(0) & StringLookup.GetString2(-871697787) & dataParameter & StringLookup.GetString2(-871696708)
+                OLEDBCommand.CommandText = StringLookup.GetString2(-871697687) & ColumnList(0) & StringLookup.GetString2(-871697787) & sheet & StringLookup.GetString2(-871696708)
             End If
             ' ExecuteScalar returns an Object, which late binding converts to Integer.
             IntbDataCount = OLEDBCommand.ExecuteScalar
@@ -244,15 +244,15 @@ Public NotInheritable Class ReportExporter
             ' It is reopened for every line.
             Stream = New StreamWriter(_outputPath, True, AppUtils.GetTextEncoding)
             ' Zero rows with a single entry of that name gives a placeholder line with ten fields.
-            If (IntbDataCount = 0 And ExistsParameterList.Count = 1) And ExistsParameterList(0) = StringLookup.GetString2(-871697772) Then
-                paraStr = RowNumber & _separator & Path.GetFileName(dataTable) & _separator & dataTable & _separator & welltitle & _separator & _
+            If (IntbDataCount = 0 And ColumnList.Count = 1) And ColumnList(0) = StringLookup.GetString2(-871697772) Then
+                lineStr = RowNumber & _separator & Path.GetFileName(sourceFile) & _separator & sourceFile & _separator & sheetLabel & _separator & _
                                     StringLookup.GetString2(-871697763) & _separator & DataCount & _separator & StringLookup.GetString2(-871697763) & _separator & StringLookup.GetString2(-871697763) & _separator & StringLookup.GetString2(-871697763) & _separator & StringLookup.GetString2(-871697763)
             Else
                 If _outputMode = AppUtils.DataSpec.CSV Then
-                    paraStr = RowNumber & _separator & Path.GetFileName(dataTable) & _separator & dataTable & _separator & welltitle & _separator & _
-                                        IntbDataCount & _separator & DataCount & _separator & IIf(_outputMode = AppUtils.DataSpec.CSV, StringLookup.GetString2(-871700071), StringLookup.GetString2(-871700063)) & _separator & ExistsParameterList.Count & _separator & ParameterListStr.Length & _separator & StringLookup.GetString2(-871701432) & ParameterListStr & StringLookup.GetString2(-871701432)
+                    lineStr = RowNumber & _separator & Path.GetFileName(sourceFile) & _separator & sourceFile & _separator & sheetLabel & _separator & _
+                                        IntbDataCount & _separator & DataCount & _separator & IIf(_outputMode = AppUtils.DataSpec.CSV, StringLookup.GetString2(-871700071), StringLookup.GetString2(-871700063)) & _separator & ColumnList.Count & _separator & ColumnListStr.Length & _separator & StringLookup.GetString2(-871701432) & ColumnListStr & StringLookup.GetString2(-871701432)
                 Else
-                    paraStr = RowNumber & _separator & Path.GetFileName(dataTable) & _separator & dataTable & _separator & welltitle & _separator & _
+                    lineStr = RowNumber & _separator & Path.GetFileName(sourceFile) & _separator & sourceFile & _separator & sheetLabel & _separator & _
                                         IntbDataCount & _separator & DataCount & _separator & IIf(_outputMode = AppUtils.DataSpec.CSV, StringLookup.GetString2(-871700071), StringLookup.GetString2(-871700063))
                 End If
             End If
@@ -260,7 +260,7 @@ Public NotInheritable Class ReportExporter
             ' Each record is preceded by the same string that StartExport passed last to
             ' CreateNewFile.
             Stream.Write(StringLookup.GetString2(-871701487))
-            Stream.Write(paraStr)
+            Stream.Write(lineStr)
             Stream.Close()
             Stream.Dispose()
             Return AppUtils.ResultCode.Success
