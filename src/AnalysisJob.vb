@@ -110,7 +110,7 @@ Public NotInheritable Class AnalysisJob
             index += 1
             AppUtils.SendCommand(AppUtils.MessageKind.Log, StringLookup.GetString2(-871701096) & index & StringLookup.GetString2(-871701065) & sourceFile & StringLookup.GetString2(-871701264))
 
-            If AppUtils.ExportWriter.HandleFile(sourceFile) <> AppUtils.ResultCode.Success Then
+            If AppUtils.ExportWriter.OpenFile(sourceFile) <> AppUtils.ResultCode.Success Then
                 AppUtils.SendCommand(AppUtils.MessageKind.Log, "The file is missing or cannot be opened.")
                 Continue For
             End If
@@ -127,7 +127,7 @@ Public NotInheritable Class AnalysisJob
                     maxFields = Math.Max(maxFields, fields.Count)
                 End If
             Loop
-            AppUtils.ExportWriter.HandleFile()
+            AppUtils.ExportWriter.CloseFile()
 
             If names Is Nothing Then names = CsvSubtractor.NumberedNames(StringLookup.GetString2(-871701505), maxFields)
             total += rows

@@ -4,8 +4,8 @@ Imports System.Text
 Partial Public Module AppUtils
 
     ''' <summary>
-    ''' Creates delimited text files and reads them back record by record. HandleFile(path) opens
-    ''' one shared reader that the other HandleFile overloads use until HandleFile() closes it.
+    ''' Creates delimited text files and reads them back record by record. OpenFile(path) opens
+    ''' one shared reader that SkipToData and ReadNextRecord use until CloseFile() closes it.
     ''' An empty delimiter, qualifier or escape turns that feature off; an empty line break or
     ''' vbCrLf accepts CRLF, LF and CR alike.
     ''' </summary>
@@ -89,10 +89,10 @@ Partial Public Module AppUtils
         ''' Looks at the start of path and closes it again. Skips reserved when the text starts
         ''' with it, then empty lines. headerLine is the next line without its break, firstLine all
         ''' text from the start up to the end of headerLine, lineBreakKind the first break found.
-        ''' fileId is the number of lines read. EndOfData when the file has no non-empty line.
+        ''' lineCount is the number of lines read. EndOfData when the file has no non-empty line.
         ''' asWritten as for OpenReader.
         ''' </summary>
-        Public Shared Function HandleFile(ByVal path As String, ByVal reserved As String, ByRef fileId As Integer, ByRef delimiter As String, ByRef headerLine As String, ByRef firstLine As String, ByRef lineBreakKind As EditionKind, Optional ByVal asWritten As Boolean = False) As ResultCode
+        Public Shared Function ProbeFile(ByVal path As String, ByVal reserved As String, ByRef lineCount As Integer, ByRef delimiter As String, ByRef headerLine As String, ByRef firstLine As String, ByRef lineBreakKind As EditionKind, Optional ByVal asWritten As Boolean = False) As ResultCode
             If Not File.Exists(path) Then Return ResultCode.FileNotFound
 
             Dim cursor As TextCursor
@@ -132,7 +132,7 @@ Partial Public Module AppUtils
                 headerLine = line.ToString()
                 firstLine = block.ToString() & headerLine
                 lineBreakKind = kind
-                fileId = lines
+                lineCount = lines
                 If headerLine.Contains(",") Then
                     delimiter = ","
                 ElseIf headerLine.Contains(vbTab) Then
@@ -154,7 +154,7 @@ Partial Public Module AppUtils
         ''' Closes any reader still open and opens path for sequential reading, asWritten as for
         ''' OpenReader.
         ''' </summary>
-        Public Shared Function HandleFile(ByVal path As String, Optional ByVal asWritten As Boolean = False) As ResultCode
+        Public Shared Function OpenFile(ByVal path As String, Optional ByVal asWritten As Boolean = False) As ResultCode
             CloseReader()
             If Not File.Exists(path) Then Return ResultCode.FileNotFound
             Try
@@ -167,10 +167,10 @@ Partial Public Module AppUtils
 
         ''' <summary>
         ''' Moves the open reader to the first data record. Unless mode is Positional, the header
-        ''' text firstLine (from the 7-argument overload) and its break are skipped when the text
-        ''' starts with it. Then startRow more lines are skipped.
+        ''' text firstLine (from ProbeFile) and its break are skipped when the text starts with it.
+        ''' Then startRow more lines are skipped.
         ''' </summary>
-        Public Shared Function HandleFile(ByVal startRow As Integer, ByVal firstLine As String, ByRef mode As DataSpec, ByVal delimiter As String, ByVal lineBreak As String) As ResultCode
+        Public Shared Function SkipToData(ByVal startRow As Integer, ByVal firstLine As String, ByRef mode As DataSpec, ByVal delimiter As String, ByVal lineBreak As String) As ResultCode
             If _cursor Is Nothing Then Return ResultCode.OpenFailed
             Try
                 Dim breaks() As String = BreakSet(lineBreak)
@@ -205,7 +205,7 @@ Partial Public Module AppUtils
         ''' written, without its break. Only Success or EndOfData comes back: EndOfData always with
         ''' an empty record, once nothing is left.
         ''' </summary>
-        Public Shared Function HandleFile(ByRef mode As DataSpec, ByVal delimiter As String, ByVal qualifier As String, ByVal escape As String, ByVal lineBreak As String, ByVal skipEmpty As Boolean, ByRef record As String) As ResultCode
+        Public Shared Function ReadNextRecord(ByRef mode As DataSpec, ByVal delimiter As String, ByVal qualifier As String, ByVal escape As String, ByVal lineBreak As String, ByVal skipEmpty As Boolean, ByRef record As String) As ResultCode
             record = String.Empty
             If _cursor Is Nothing Then Return ResultCode.EndOfData
             Try
@@ -232,7 +232,7 @@ Partial Public Module AppUtils
         ''' their qualifiers removed and escaped qualifiers turned back into one. An unclosed
         ''' qualifier takes the rest of the record. An empty record gives one empty field.
         ''' </summary>
-        Public Shared Function HandleFile(ByVal record As String, ByVal delimiter As String, ByVal qualifier As String, ByVal escape As String, ByRef fields As ArrayList) As ResultCode
+        Public Shared Function SplitRecord(ByVal record As String, ByVal delimiter As String, ByVal qualifier As String, ByVal escape As String, ByRef fields As ArrayList) As ResultCode
             Try
                 If fields Is Nothing Then fields = New ArrayList
                 Using cursor As New TextCursor(record)
@@ -244,7 +244,7 @@ Partial Public Module AppUtils
             End Try
         End Function
 
-        Public Shared Function HandleFile() As ResultCode
+        Public Shared Function CloseFile() As ResultCode
             CloseReader()
             Return ResultCode.Success
         End Function

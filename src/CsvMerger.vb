@@ -103,7 +103,7 @@ Public NotInheritable Class CsvMerger
                     AppUtils.SendCommand(AppUtils.MessageKind.Log, "Skipped: it is the output file.")
                     Continue For
                 End If
-                If AppUtils.ExportWriter.HandleFile(sourceFile) <> AppUtils.ResultCode.Success Then
+                If AppUtils.ExportWriter.OpenFile(sourceFile) <> AppUtils.ResultCode.Success Then
                     AppUtils.SendCommand(AppUtils.MessageKind.Log, "Skipped: the file cannot be read.")
                     Continue For
                 End If
@@ -111,7 +111,7 @@ Public NotInheritable Class CsvMerger
                 rows = 0
                 isFirst = True
                 Do
-                    If AppUtils.ExportWriter.HandleFile(AppUtils.DataSpec.Whole, Delimiter, _qualifier, _escape, _lineBreak, RemoveEmptyLines, record) = AppUtils.ResultCode.EndOfData Then
+                    If AppUtils.ExportWriter.ReadNextRecord(AppUtils.DataSpec.Whole, Delimiter, _qualifier, _escape, _lineBreak, RemoveEmptyLines, record) = AppUtils.ResultCode.EndOfData Then
                         Exit Do
                     End If
                     If CsvSubtractor.IsComment(record, _comment) Then
@@ -137,14 +137,14 @@ Public NotInheritable Class CsvMerger
                         Exit Do
                     End If
                 Loop
-                AppUtils.ExportWriter.HandleFile()
+                AppUtils.ExportWriter.CloseFile()
 
                 AppUtils.SendCommand(AppUtils.MessageKind.Log, CStr(rows) & " records of " & Path.GetFileName(sourceFile) & " written to " & Path.GetFileName(OutputPath) & " (" & CStr(total) & " in all).")
             Next
         Catch ex As Exception
             AppUtils.SendCommand(AppUtils.MessageKind.Log, "The merge stopped: " & ex.Message)
         Finally
-            AppUtils.ExportWriter.HandleFile()
+            AppUtils.ExportWriter.CloseFile()
             If writer IsNot Nothing Then
                 writer.Close()
                 writer.Dispose()

@@ -69,7 +69,7 @@ Public NotInheritable Class CsvRowColumnRemover
     Friend Function FieldNames(ByVal path As String) As ArrayList
         Dim header As String = String.Empty
         Dim names As ArrayList = CsvSubtractor.OpenFile(path, Delimiter, Qualifier, Escape, CsvSubtractor.LineBreakOf(LineBreakChoice, LineBreakText, path), Marker, HeaderMode <> AppUtils.DataSpec.None, StringLookup.GetString2(-871721395), header)
-        AppUtils.ExportWriter.HandleFile()
+        AppUtils.ExportWriter.CloseFile()
         Return names
     End Function
 
@@ -92,7 +92,7 @@ Public NotInheritable Class CsvRowColumnRemover
         End If
 
         ' Every row is read first, as the last rows are counted from the end.
-        Do While AppUtils.ExportWriter.HandleFile(AppUtils.DataSpec.None, Delimiter, Qualifier, Escape, lineBreak, False, record) = AppUtils.ResultCode.Success
+        Do While AppUtils.ExportWriter.ReadNextRecord(AppUtils.DataSpec.None, Delimiter, Qualifier, Escape, lineBreak, False, record) = AppUtils.ResultCode.Success
             records.Add(record)
             If AppUtils._registration.Edition = AppUtils.LicenseStatus.Unlicensed AndAlso records.Count >= 100 Then
                 Exit Do

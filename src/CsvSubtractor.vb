@@ -190,7 +190,7 @@ Public NotInheritable Class CsvSubtractor
                 AppUtils.SendCommand(AppUtils.MessageKind.Log, "Could not process " & sourceFile & ": " & ex.Message)
             End Try
         Next
-        AppUtils.ExportWriter.HandleFile()
+        AppUtils.ExportWriter.CloseFile()
         AppUtils.SendCommand(AppUtils.MessageKind.Log, "Done.")
         AppUtils.SendCommand(AppUtils.MessageKind.Finished, String.Empty)
     End Sub
@@ -272,7 +272,7 @@ Public NotInheritable Class CsvSubtractor
     ''' </summary>
     Friend Shared Function LineBreakOf(ByVal kind As AppUtils.EditionKind, ByVal text As String, ByVal path As String) As String
         If kind = AppUtils.EditionKind.None Then
-            AppUtils.ExportWriter.HandleFile(path, String.Empty, 0, String.Empty, String.Empty, String.Empty, kind)
+            AppUtils.ExportWriter.ProbeFile(path, String.Empty, 0, String.Empty, String.Empty, String.Empty, kind)
         End If
         If kind = AppUtils.EditionKind.None Then Return vbCrLf
         Return LineBreakOf(kind, text)
@@ -288,7 +288,7 @@ Public NotInheritable Class CsvSubtractor
     ''' </summary>
     Friend Shared Function NextRecord(ByVal delimiter As String, ByVal qualifier As String, ByVal escape As String, ByVal lineBreak As String, ByVal marker As String, ByRef record As String) As Boolean
         Do
-            If AppUtils.ExportWriter.HandleFile(AppUtils.DataSpec.None, delimiter, qualifier, escape, lineBreak, True, record) <> AppUtils.ResultCode.Success Then
+            If AppUtils.ExportWriter.ReadNextRecord(AppUtils.DataSpec.None, delimiter, qualifier, escape, lineBreak, True, record) <> AppUtils.ResultCode.Success Then
                 Return False
             End If
         Loop While IsComment(record, marker)
@@ -297,7 +297,7 @@ Public NotInheritable Class CsvSubtractor
 
     Friend Shared Function SplitRecord(ByVal record As String, ByVal delimiter As String, ByVal qualifier As String, ByVal escape As String) As ArrayList
         Dim fields As New ArrayList
-        AppUtils.ExportWriter.HandleFile(record, delimiter, qualifier, escape, fields)
+        AppUtils.ExportWriter.SplitRecord(record, delimiter, qualifier, escape, fields)
         Return fields
     End Function
 
@@ -309,7 +309,7 @@ Public NotInheritable Class CsvSubtractor
     ''' </summary>
     Friend Shared Function OpenFile(ByVal path As String, ByVal delimiter As String, ByVal qualifier As String, ByVal escape As String, ByVal lineBreak As String, ByVal marker As String, ByVal hasHeader As Boolean, ByVal prefix As String, ByRef header As String) As ArrayList
         header = String.Empty
-        If AppUtils.ExportWriter.HandleFile(path) <> AppUtils.ResultCode.Success OrElse Not NextRecord(delimiter, qualifier, escape, lineBreak, marker, header) Then
+        If AppUtils.ExportWriter.OpenFile(path) <> AppUtils.ResultCode.Success OrElse Not NextRecord(delimiter, qualifier, escape, lineBreak, marker, header) Then
             Return Nothing
         End If
         Dim names As ArrayList = SplitRecord(header, delimiter, qualifier, escape)
@@ -317,7 +317,7 @@ Public NotInheritable Class CsvSubtractor
 
         names = NumberedNames(prefix, names.Count)
         header = String.Empty
-        AppUtils.ExportWriter.HandleFile(path)
+        AppUtils.ExportWriter.OpenFile(path)
         Return names
     End Function
 

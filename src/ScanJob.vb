@@ -92,13 +92,13 @@ Public NotInheritable Class ScanJob
     Friend Function ReadRows(ByVal sourceFile As String) As ArrayList
         Dim rows As New ArrayList
         Dim record As String = String.Empty
-        If AppUtils.ExportWriter.HandleFile(sourceFile) <> AppUtils.ResultCode.Success Then
+        If AppUtils.ExportWriter.OpenFile(sourceFile) <> AppUtils.ResultCode.Success Then
             Return rows
         End If
-        Do While AppUtils.ExportWriter.HandleFile(AppUtils.DataSpec.Whole, Delimiter, _qualifier, _escape, _lineBreak, False, record) = AppUtils.ResultCode.Success
+        Do While AppUtils.ExportWriter.ReadNextRecord(AppUtils.DataSpec.Whole, Delimiter, _qualifier, _escape, _lineBreak, False, record) = AppUtils.ResultCode.Success
             If Not CsvSubtractor.IsComment(record, _comment) Then rows.Add(CsvSubtractor.SplitRecord(record, Delimiter, _qualifier, _escape))
         Loop
-        AppUtils.ExportWriter.HandleFile()
+        AppUtils.ExportWriter.CloseFile()
         Return rows
     End Function
 

@@ -38,7 +38,7 @@ Partial Public Class frmMain
                 qualifier, escape, _
                 CsvSubtractor.LineBreakOf(CType(cboC3Linefeed.SelectedIndex, AppUtils.EditionKind), txtC3CustomLinefeed.Text, filePath), _
                 marker, chkC3Header.Checked, StringLookup.GetString2(-871721395), header)
-            AppUtils.ExportWriter.HandleFile()
+            AppUtils.ExportWriter.CloseFile()
         End If
         FillFieldList(names, lstC3AllFields, lstC3SelectedFields)
     End Sub

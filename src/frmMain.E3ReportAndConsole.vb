@@ -247,7 +247,7 @@ Partial Public Class frmMain
 
             Dim DateTimeString As String = String.Empty
             If File.Exists(szReportPath) Then
-                If AppUtils.ExportWriter.HandleFile(szReportPath, String.Empty, tempFileID, SaveDlgCommaTabChar, SecondRowData, sFirstRowData, enDataFileType, True) = AppUtils.ResultCode.Success Then
+                If AppUtils.ExportWriter.ProbeFile(szReportPath, String.Empty, tempFileID, SaveDlgCommaTabChar, SecondRowData, sFirstRowData, enDataFileType, True) = AppUtils.ResultCode.Success Then
                     '1. set the column header information
                     HeadTitle = Split(SecondRowData, CommaTabChar)
                     fTableForm.dgvTable.ReadOnly = True
@@ -262,15 +262,15 @@ Partial Public Class frmMain
                         fTableForm.dgvTable.Columns("Column" & CStr(i)).SortMode = DataGridViewColumnSortMode.NotSortable
                     Next
 
-                    If AppUtils.ExportWriter.HandleFile(szReportPath, True) = AppUtils.ResultCode.Success Then 'no error for loading the data file
-                        Status = AppUtils.ExportWriter.HandleFile(0, sFirstRowData, readpos, SaveDlgCommaTabChar, rcrdsep)
+                    If AppUtils.ExportWriter.OpenFile(szReportPath, True) = AppUtils.ResultCode.Success Then 'no error for loading the data file
+                        Status = AppUtils.ExportWriter.SkipToData(0, sFirstRowData, readpos, SaveDlgCommaTabChar, rcrdsep)
 
                         Do
                             sReportData = String.Empty
                             aReportData.Clear()
 
                             'read a row data from the report file
-                            Status = AppUtils.ExportWriter.HandleFile(readpos, CommaTabChar, fieldsep, fieldsep, rcrdsep, True, sReportData)
+                            Status = AppUtils.ExportWriter.ReadNextRecord(readpos, CommaTabChar, fieldsep, fieldsep, rcrdsep, True, sReportData)
                             If Status = AppUtils.ResultCode.Success Or Status = AppUtils.ResultCode.EndOfData Then
                                 ' EndOfData can come back together with a last row. That row is
                                 ' still added, and the loop stops only when EndOfData arrives with
@@ -279,14 +279,14 @@ Partial Public Class frmMain
                                     Exit Do
                                 Else
                                     'parse a row data with speparater
-                                    If AppUtils.ExportWriter.HandleFile(sReportData, CommaTabChar, fieldsep, fieldsep, aReportData) = AppUtils.ResultCode.Success Then
+                                    If AppUtils.ExportWriter.SplitRecord(sReportData, CommaTabChar, fieldsep, fieldsep, aReportData) = AppUtils.ResultCode.Success Then
                                         'update the row data
                                         fTableForm.dgvTable.Rows.Add(aReportData.ToArray)
                                     End If
                                 End If
                             End If
                         Loop While Status <> AppUtils.ResultCode.EndOfData
-                        AppUtils.ExportWriter.HandleFile()
+                        AppUtils.ExportWriter.CloseFile()
                         fTableForm.dgvTable.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
 
                         If bSaveToFile Then

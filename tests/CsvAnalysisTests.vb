@@ -27,7 +27,7 @@ Public Class CsvAnalysisTests
         Dim lines As New List(Of String())
         For Each line As String In File.ReadAllLines(reportPath, AppUtils.GetTextEncoding()).Skip(1)
             Dim fields As New ArrayList
-            AppUtils.ExportWriter.HandleFile(line, ",", """", """", fields)
+            AppUtils.ExportWriter.SplitRecord(line, ",", """", """", fields)
             lines.Add(CType(fields.ToArray(GetType(String)), String()))
         Next
         Return lines

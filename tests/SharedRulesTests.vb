@@ -7,12 +7,12 @@ Public Class SharedRulesTests
         IO.File.WriteAllText(path, "x,""" & AppUtils.ExportWriter.EscapeField(field, """", """", 0) & """" & vbCrLf & "y,z")
         Dim record As String = Nothing
         Dim fields As New ArrayList
-        Assert.Equal(AppUtils.ResultCode.Success, AppUtils.ExportWriter.HandleFile(path))
+        Assert.Equal(AppUtils.ResultCode.Success, AppUtils.ExportWriter.OpenFile(path))
         Try
-            Assert.Equal(AppUtils.ResultCode.Success, AppUtils.ExportWriter.HandleFile(AppUtils.DataSpec.Positional, ",", """", """", vbCrLf, True, record))
-            AppUtils.ExportWriter.HandleFile(record, ",", """", """", fields)
+            Assert.Equal(AppUtils.ResultCode.Success, AppUtils.ExportWriter.ReadNextRecord(AppUtils.DataSpec.Positional, ",", """", """", vbCrLf, True, record))
+            AppUtils.ExportWriter.SplitRecord(record, ",", """", """", fields)
         Finally
-            AppUtils.ExportWriter.HandleFile()
+            AppUtils.ExportWriter.CloseFile()
         End Try
         Assert.Equal(New Object() {"x", field}, fields.ToArray())
     End Sub
