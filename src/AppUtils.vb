@@ -89,7 +89,7 @@ Partial Public Module AppUtils
     Public _productName As String
 
     Public _runTracker As RunTracker = New RunTracker
-    Public _appOptions As DatabaseHelper = New DatabaseHelper
+    Public _database As DatabaseHelper = New DatabaseHelper
 
     ''' <summary>
     ''' Trạng thái lưu trữ dữ liệu DataProtocol trong Log

@@ -78,7 +78,7 @@ Public NotInheritable Class ExcelMerger
             AppUtils.SendCommand(AppUtils.MessageKind.Log, StringLookup.GetString2(-871701096) & CStr(fileCount) & StringLookup.GetString2(-871701065) & sourceFile & StringLookup.GetString2(-871701264))
             If ScanSources Then
                 sheets = New ArrayList
-                If AppUtils._appOptions.GetTableNames(sourceFile, sheets) = AppUtils.ResultCode.DriverMissing Then
+                If AppUtils._database.GetTableNames(sourceFile, sheets) = AppUtils.ResultCode.DriverMissing Then
                     AppUtils.SendCommand(AppUtils.MessageKind.Log, StringLookup.GetString2(-871698319))
                     Continue For
                 End If
@@ -114,7 +114,7 @@ Public NotInheritable Class ExcelMerger
 
         Try
             If Not File.Exists(sourceFile.Trim()) Then Exit Sub
-            status = AppUtils._appOptions.GetTableNames(sourceFile, workbookSheets)
+            status = AppUtils._database.GetTableNames(sourceFile, workbookSheets)
             If status = AppUtils.ResultCode.DriverMissing Then
                 AppUtils.SendCommand(AppUtils.MessageKind.Log, StringLookup.GetString2(-871698319))
                 Exit Sub
@@ -146,9 +146,9 @@ Public NotInheritable Class ExcelMerger
                     AppUtils.SendCommand(AppUtils.MessageKind.Log, StringLookup.GetString2(-871698059) & sheetLabel & StringLookup.GetString2(-871698161) & Path.GetFileName(target) & StringLookup.GetString2(-871701264))
 
                     If withNames Then
-                        status = AppUtils._appOptions.GetColumnNames(sourceFile, sheet, columns)
+                        status = AppUtils._database.GetColumnNames(sourceFile, sheet, columns)
                     Else
-                        status = AppUtils._appOptions.GetColumnCount(sourceFile, sheet, columnCount)
+                        status = AppUtils._database.GetColumnCount(sourceFile, sheet, columnCount)
                         columns.AddRange(CsvSubtractor.NumberedNames(StringLookup.GetString2(-871701505), columnCount))
                     End If
                     If status <> AppUtils.ResultCode.Success Then

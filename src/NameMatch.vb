@@ -143,7 +143,7 @@ Public NotInheritable Class SpreadsheetToCsvExporter
                 Else
                     sheets.Clear()
                 End If
-                result = AppUtils._appOptions.GetTableNames(sourceFile, sheets)
+                result = AppUtils._database.GetTableNames(sourceFile, sheets)
                 ' A file is skipped when the driver is missing. Other failures fall through with
                 ' whatever sheet names were read.
                 If result = AppUtils.ResultCode.DriverMissing Then
@@ -219,7 +219,7 @@ Public NotInheritable Class SpreadsheetToCsvExporter
             workbookSheets.Clear()
             ' The sheets actually present are read again here. A requested sheet that is not in
             ' this workbook is logged and skipped.
-            status = AppUtils._appOptions.GetTableNames(sourceFile, workbookSheets)
+            status = AppUtils._database.GetTableNames(sourceFile, workbookSheets)
             If status = AppUtils.ResultCode.DriverMissing Then
                 AppUtils.SendCommand(AppUtils.MessageKind.Log, StringLookup.GetString2(-871698319))
                 Return status
@@ -263,7 +263,7 @@ Public NotInheritable Class SpreadsheetToCsvExporter
                     End If
 
                     If FormatMode = AppUtils.DataSpec.WithHeader Or FormatMode = AppUtils.DataSpec.NamedColumns Then
-                        status = AppUtils._appOptions.GetColumnNames(sourceFile, sheet, columns)
+                        status = AppUtils._database.GetColumnNames(sourceFile, sheet, columns)
                         Select Case status
                             Case AppUtils.ResultCode.Success
                             Case AppUtils.ResultCode.DriverMissing
@@ -276,7 +276,7 @@ Public NotInheritable Class SpreadsheetToCsvExporter
                         ' Positional mode builds the column names from a prefix plus 1 to
                         ' columnCount. For example, a count of 3 gives three names ending in 1, 2
                         ' and 3.
-                        status = AppUtils._appOptions.GetColumnCount(sourceFile, sheet, columnCount)
+                        status = AppUtils._database.GetColumnCount(sourceFile, sheet, columnCount)
                         If status = AppUtils.ResultCode.Success Then
                             For position = 1 To columnCount
                                 columns.Add(StringLookup.GetString2(-871701505) & CStr(position))

@@ -127,7 +127,7 @@ Public NotInheritable Class ReportExporter
                     sheets.Clear()
                 End If
                 '取得下一個集合
-                result = AppUtils._appOptions.GetTableNames(sourceFile, sheets)
+                result = AppUtils._database.GetTableNames(sourceFile, sheets)
                 ' Only GetTitleError skips the file. Other results go on with whatever sheets holds.
                 If result = AppUtils.ResultCode.GetTitleError Then
                     AppUtils.SendCommand(AppUtils.MessageKind.Section, StringLookup.GetString2(-871699529))
@@ -181,7 +181,7 @@ Public NotInheritable Class ReportExporter
         Dim ColumnListStr As String = String.Empty
 
         If _outputMode = AppUtils.DataSpec.CSV Or _outputMode = AppUtils.DataSpec.OLEDB Then
-            out = AppUtils._appOptions.GetColumnNames(sourceFile, sheet, ColumnList)
+            out = AppUtils._database.GetColumnNames(sourceFile, sheet, ColumnList)
             If out = AppUtils.ResultCode.Success Then
                 For LineCount = 0 To ColumnList.Count - 1
                     If ColumnListStr = String.Empty Then
@@ -194,7 +194,7 @@ Public NotInheritable Class ReportExporter
                 Return out
             End If
         Else
-            out = AppUtils._appOptions.GetColumnCount(sourceFile, sheet, ColumnCount)
+            out = AppUtils._database.GetColumnCount(sourceFile, sheet, ColumnCount)
             If out = AppUtils.ResultCode.Success Then
                 ' In non-CSV modes the entries are synthetic names numbered from 1 up to
                 ' ColumnCount.

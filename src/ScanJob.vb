@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Threading
 
 ''' <summary>
-''' Writes each CSV file in Files into a worksheet through AppUtils._appOptions on a background
+''' Writes each CSV file in Files into a worksheet through AppUtils._database on a background
 ''' thread: one workbook per file in OutputFolder (PerFile) or one workbook for all (OneFile). The
 ''' derived characters are set from the public choices in Start.
 ''' </summary>
@@ -34,7 +34,7 @@ Public NotInheritable Class ScanJob
     Private _lineBreak As String = String.Empty
     Private _comment As String = String.Empty
     Private _extension As String = StringLookup.GetString2(-871696947)
-    Private _db As DatabaseHelper = AppUtils._appOptions
+    Private _db As DatabaseHelper = AppUtils._database
     Private _worker As Thread
 
     Public Sub Reset()

@@ -338,7 +338,7 @@ Partial Public Class frmMain
     Private Sub LoadSheetsForFile1(ByVal oExcelFilePath As Object)
         Dim alSheetname As New ArrayList
         DoMainDisplay(0, StringLookup.GetString2(-871726729) & Path.GetFileName(CStr(oExcelFilePath)) & StringLookup.GetString2(-871726795), Color.Black, True, True)
-        Dim result As AppUtils.ResultCode = AppUtils._appOptions.GetTableNames(CStr(oExcelFilePath), alSheetname)
+        Dim result As AppUtils.ResultCode = AppUtils._database.GetTableNames(CStr(oExcelFilePath), alSheetname)
         ' The lookup is reset before the UI fill, which adds entries to it, so names from the
         ' previously loaded file never remain. The reset happens even when the read fails or is
         ' cancelled, and on the UI thread, as the fill clears it again, so that two loaders never
@@ -364,7 +364,7 @@ Partial Public Class frmMain
     Private Sub LoadSheetsForFile2(ByVal oExcelFilePath As Object)
         Dim alSheetname As New ArrayList
         DoMainDisplay(0, StringLookup.GetString2(-871726729) & Path.GetFileName(CStr(oExcelFilePath)) & StringLookup.GetString2(-871726795), Color.Black, True, True)
-        Dim result As AppUtils.ResultCode = AppUtils._appOptions.GetTableNames(CStr(oExcelFilePath), alSheetname)
+        Dim result As AppUtils.ResultCode = AppUtils._database.GetTableNames(CStr(oExcelFilePath), alSheetname)
         ' Same reset rule as the first loader, applied to the second list's lookup.
         If _encodingNames Is Nothing Then
             _encodingNames = New Dictionary(Of String, String)
@@ -385,7 +385,7 @@ Partial Public Class frmMain
     Private Sub LoadSheetsForFile3(ByVal oExcelFilePath As Object)
         Dim alSheetname As New ArrayList
         DoMainDisplay(0, StringLookup.GetString2(-871726729) & Path.GetFileName(CStr(oExcelFilePath)) & StringLookup.GetString2(-871726795), Color.Black, True, True)
-        Dim result As AppUtils.ResultCode = AppUtils._appOptions.GetTableNames(CStr(oExcelFilePath), alSheetname)
+        Dim result As AppUtils.ResultCode = AppUtils._database.GetTableNames(CStr(oExcelFilePath), alSheetname)
         ' Same reset rule as the first loader, applied to PathLookup.
         If PathLookup Is Nothing Then
             PathLookup = New Dictionary(Of String, String)
