@@ -55,7 +55,7 @@ Public NotInheritable Class ReportExporter
     '匯出data/log報表
     Public Function StartExport() As AppUtils.ResultCode
         '決定目的資料檔格式,如果已存在先刪除掉
-        Dim AL As New ArrayList
+        Dim titles As New ArrayList
         If GetDataThread IsNot Nothing Then
             ' A previous collection thread that still exists is aborted, which raises
             ' ThreadAbortException in it, and then it is replaced. This comes first, so that it
@@ -73,27 +73,27 @@ Public NotInheritable Class ReportExporter
         ' The CSV header has ten columns to match the ten fields of a CSV line. Other modes have
         ' seven, matching the shorter line.
         If _outputMode = AppUtils.DataSpec.CSV Then
-            AL.Add(StringLookup.GetString2(-871697797))
-            AL.Add(StringLookup.GetString2(-871700155))
-            AL.Add(StringLookup.GetString2(-871700139))
-            AL.Add(StringLookup.GetString2(-871697901))
-            AL.Add(StringLookup.GetString2(-871700123))
-            AL.Add(StringLookup.GetString2(-871700112))
-            AL.Add(StringLookup.GetString2(-871700204))
-            AL.Add(StringLookup.GetString2(-871700185))
-            AL.Add(StringLookup.GetString2(-871700168))
-            AL.Add(StringLookup.GetString2(-871700015))
+            titles.Add(StringLookup.GetString2(-871697797))
+            titles.Add(StringLookup.GetString2(-871700155))
+            titles.Add(StringLookup.GetString2(-871700139))
+            titles.Add(StringLookup.GetString2(-871697901))
+            titles.Add(StringLookup.GetString2(-871700123))
+            titles.Add(StringLookup.GetString2(-871700112))
+            titles.Add(StringLookup.GetString2(-871700204))
+            titles.Add(StringLookup.GetString2(-871700185))
+            titles.Add(StringLookup.GetString2(-871700168))
+            titles.Add(StringLookup.GetString2(-871700015))
         Else
-            AL.Add(StringLookup.GetString2(-871697797))
-            AL.Add(StringLookup.GetString2(-871700155))
-            AL.Add(StringLookup.GetString2(-871700139))
-            AL.Add(StringLookup.GetString2(-871697901))
-            AL.Add(StringLookup.GetString2(-871700123))
-            AL.Add(StringLookup.GetString2(-871700112))
-            AL.Add(StringLookup.GetString2(-871700204))
+            titles.Add(StringLookup.GetString2(-871697797))
+            titles.Add(StringLookup.GetString2(-871700155))
+            titles.Add(StringLookup.GetString2(-871700139))
+            titles.Add(StringLookup.GetString2(-871697901))
+            titles.Add(StringLookup.GetString2(-871700123))
+            titles.Add(StringLookup.GetString2(-871700112))
+            titles.Add(StringLookup.GetString2(-871700204))
         End If
         ' Any failure to create the file is reported as FileNotFound.
-        If AppUtils.ExportWriter.CreateNewFile(_outputPath, AppUtils._useByteOrderMark, AppUtils.DataSpec.CSV, String.Empty, AL, String.Empty, _separator, StringLookup.GetString2(-871701487)) <> AppUtils.ResultCode.Success Then Return AppUtils.ResultCode.FileNotFound
+        If AppUtils.ExportWriter.CreateNewFile(_outputPath, AppUtils._useByteOrderMark, AppUtils.DataSpec.CSV, String.Empty, titles, String.Empty, _separator, StringLookup.GetString2(-871701487)) <> AppUtils.ResultCode.Success Then Return AppUtils.ResultCode.FileNotFound
         '------------------------準備產生新檔案end-----------------------------------
         '開始收集資料
         GetDataThread = New Thread(AddressOf CollectCounts)
