@@ -5,7 +5,7 @@ Partial Public Class frmMain
 #Region "C1 Merge CSV files"
 
     Private Sub AddFilesAndRefreshView(ByVal files As String())
-        AddFilesToGrid(files, dgvC1Files, AddressOf UpdateSheetCountHeaderWithMode)
+        AddFilesToGrid(files, dgvC1Files, AddressOf UpdateFileHeaderC1)
     End Sub
 
     Private Sub BrowseMergeFiles(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC1SelectFiles.Click
@@ -14,13 +14,13 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub RemoveMergeFolders(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC1DeleteFolderItem.Click
-        RemoveFolderRows(dgvC1Folders, dgvC1Files, chkC1SubFolders.Checked, AddressOf UpdateSheetCountHeaderWithMode, AddressOf UpdateFourthGridHeader)
+        RemoveFolderRows(dgvC1Folders, dgvC1Files, chkC1SubFolders.Checked, AddressOf UpdateFileHeaderC1, AddressOf UpdateFolderHeaderC1)
     End Sub
 
     Private Sub ClearMergeLists(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC1ClearAll.Click
         ClearGrids(dgvC1Files, dgvC1Folders)
-        UpdateSheetCountHeaderWithMode()
-        UpdateFourthGridHeader()
+        UpdateFileHeaderC1()
+        UpdateFolderHeaderC1()
     End Sub
 
     Private Sub BrowseMergeOutputFile(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC1OutputFilePath.Click
@@ -45,7 +45,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ApplyMergeFileType(ByVal sender As Object, ByVal e As EventArgs) Handles cboC1TargetFileType.SelectedIndexChanged
-        UpdateSheetCountHeaderWithMode()
+        UpdateFileHeaderC1()
     End Sub
 
     Private Sub RunImport()

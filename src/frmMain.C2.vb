@@ -5,7 +5,7 @@ Partial Public Class frmMain
 #Region "C2 CSV to Excel"
 
     Private Sub AddFilesAndRefreshSummary(ByVal files As String())
-        AddFilesToGrid(files, dgvC2Files, AddressOf UpdateSheetCountHeaderWithModeSecond)
+        AddFilesToGrid(files, dgvC2Files, AddressOf UpdateFileHeaderC2)
     End Sub
 
     Private Sub BrowseScanFiles(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC2SelectFiles.Click
@@ -15,17 +15,17 @@ Partial Public Class frmMain
 
     Private Sub RemoveScanFiles(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC2DeleteFileItem.Click
         RemoveFileRows(dgvC2Files)
-        UpdateSheetCountHeaderWithModeSecond()
+        UpdateFileHeaderC2()
     End Sub
 
     Private Sub RemoveScanFolders(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC2DeleteFolderItem.Click
-        RemoveFolderRows(dgvC2Folders, dgvC2Files, chkC2SubFolders.Checked, AddressOf UpdateSheetCountHeaderWithModeSecond, AddressOf UpdateSixthGridHeader)
+        RemoveFolderRows(dgvC2Folders, dgvC2Files, chkC2SubFolders.Checked, AddressOf UpdateFileHeaderC2, AddressOf UpdateFolderHeaderC2)
     End Sub
 
     Private Sub ClearScanLists(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC2ClearAll.Click
         ClearGrids(dgvC2Files, dgvC2Folders)
-        UpdateSheetCountHeaderWithModeSecond()
-        UpdateSixthGridHeader()
+        UpdateFileHeaderC2()
+        UpdateFolderHeaderC2()
     End Sub
 
     Private Sub ToggleScanDelimiterBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC2DelimitChar.SelectedIndexChanged
@@ -50,7 +50,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ApplyScanFileType(ByVal sender As Object, ByVal e As EventArgs) Handles cboC2TargetFileType.SelectedIndexChanged
-        UpdateSheetCountHeaderWithModeSecond()
+        UpdateFileHeaderC2()
     End Sub
 
     Private Sub BrowseScanOutputFolder(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC2SelectOutputFolderPath.Click

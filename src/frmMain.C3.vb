@@ -8,8 +8,8 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub SelectAllItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC3ClearAll.Click
         ClearGrids(dgvC3Files, dgvC3Folders)
-        UpdateSheetCountHeaderWithModeThird()
-        UpdateSeventhGridHeader()
+        UpdateFileHeaderC3()
+        UpdateFolderHeaderC3()
         cboC3RemoveRecords.SelectedIndex = 0
         lstC3AllFields.Items.Clear()
         lstC3SelectedFields.Items.Clear()
@@ -137,14 +137,14 @@ Partial Public Class frmMain
             .Where(Function(filePath) Path.GetExtension(filePath).ToLower() = extension).ToArray()
         If files.Length > 0 Then AddFilePaths(files)
 
-        UpdateSeventhGridHeader()
+        UpdateFolderHeaderC3()
         AppUtils._workFolder = folder
         RefreshExtensionOptions(sender, e)
     End Sub
 
     Private Sub RemoveC3Files(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC3DeleteFileItem.Click
         RemoveFileRows(dgvC3Files)
-        UpdateSheetCountHeaderWithModeThird()
+        UpdateFileHeaderC3()
         RefreshExtensionOptions(sender, e)
     End Sub
 
@@ -163,8 +163,8 @@ Partial Public Class frmMain
             Next
             dgvC3Folders.Rows.Remove(folderRow)
         Next
-        UpdateSheetCountHeaderWithModeThird()
-        UpdateSeventhGridHeader()
+        UpdateFileHeaderC3()
+        UpdateFolderHeaderC3()
         RefreshExtensionOptions(sender, e)
     End Sub
 

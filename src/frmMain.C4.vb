@@ -190,7 +190,7 @@ Partial Public Class frmMain
             End If
         Next
 
-        UpdateSheetCountHeaderWithModeFourth()
+        UpdateFileHeaderC4()
         LoadC4Fields(sender, e)
     End Sub
 

@@ -37,7 +37,7 @@ Partial Public Class frmMain
             Call AddFilesToGrid2(CType(files.ToArray(GetType(String)), String()))
         End If
 
-        Call UpdateEighthGridHeader()
+        Call UpdateFolderHeaderC4()
 
         AppUtils._workFolder = folderPath
 
@@ -114,7 +114,7 @@ Partial Public Class frmMain
             AppUtils._workFolder = IO.Path.GetDirectoryName(filePaths(0))
             dgvC4Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
 
-            Call UpdateSheetCountHeaderWithModeFourth()
+            Call UpdateFileHeaderC4()
 
         Catch ex As Exception
 
@@ -139,7 +139,7 @@ Partial Public Class frmMain
             End If
         End If
 
-        Call UpdateSheetCountHeaderWithModeFourth()
+        Call UpdateFileHeaderC4()
 
     End Sub
 
@@ -199,14 +199,14 @@ Partial Public Class frmMain
                 dgvC4Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
 
-            Call UpdateSheetCountHeaderWithModeFourth()
+            Call UpdateFileHeaderC4()
 
             If dgvC4Folders.Rows.Count > 0 Then
                 dgvC4Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else
                 dgvC4Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
-            Call UpdateEighthGridHeader()
+            Call UpdateFolderHeaderC4()
 
         End If
 
@@ -220,8 +220,8 @@ Partial Public Class frmMain
         dgvC4Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
         dgvC4Folders.Rows.Clear()
 
-        Call UpdateSheetCountHeaderWithModeFourth()
-        Call UpdateEighthGridHeader()
+        Call UpdateFileHeaderC4()
+        Call UpdateFolderHeaderC4()
 
     End Sub
 

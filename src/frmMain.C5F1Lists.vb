@@ -166,7 +166,7 @@ Partial Public Class frmMain
 		dgvC5Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
 		dgvC5Folders.Rows.Clear()
 		UpdateHeaderCount()
-		Me.UpdateNinthGridHeader()
+		Me.UpdateFolderHeaderC5()
 	End Sub
 
 	Private Sub UpdateExtraBoxVisibility(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5DelimitChar.SelectedIndexChanged
@@ -462,13 +462,13 @@ Partial Public Class frmMain
 			Else
 				dgvF1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
 			End If
-			UpdateSheetCountHeader()
+			UpdateFileHeaderF1()
 			If dgvF1Folders.Rows.Count > 0 Then
 				dgvF1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
 			Else
 				dgvF1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
 			End If
-			UpdateFifthGridHeader()
+			UpdateFolderHeaderF1()
 		End If
 	End Sub
 
@@ -504,7 +504,7 @@ Partial Public Class frmMain
 				dgvF1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
 			End If
 		End If
-		UpdateSheetCountHeader()
+		UpdateFileHeaderF1()
 	End Sub
 
 	Private Sub ClearBothLists(ByVal sender As Object, ByVal e As EventArgs) Handles cmdF1ClearAll.Click
@@ -512,8 +512,8 @@ Partial Public Class frmMain
 		dgvF1Files.Rows.Clear()
 		dgvF1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
 		dgvF1Folders.Rows.Clear()
-		UpdateSheetCountHeader()
-		UpdateFifthGridHeader()
+		UpdateFileHeaderF1()
+		UpdateFolderHeaderF1()
 	End Sub
 
 #End Region

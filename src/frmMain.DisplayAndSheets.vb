@@ -273,8 +273,8 @@ Partial Public Class frmMain
         dgvE1Files.Rows.Clear()
         dgvE1Folders.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
         dgvE1Folders.Rows.Clear()
-        UpdateFileCountHeader()
-        UpdateFileGridHeader()
+        UpdateFileHeaderE1()
+        UpdateFolderHeaderE1()
         ' Resetting to index 0 needs the combo to hold at least one item. Otherwise the assignment
         ' throws.
         cboE1ConvertSheets.SelectedIndex = 0
@@ -288,8 +288,8 @@ Partial Public Class frmMain
         dgvE2Files.Rows.Clear()
         dgvE2Folders.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
         dgvE2Folders.Rows.Clear()
-        UpdateFileCountHeaderSecond()
-        UpdateSecondGridHeader()
+        UpdateFileHeaderE2()
+        UpdateFolderHeaderE2()
         cboE2MergeSheets.SelectedIndex = 0
         lstE2AllSheets.Items.Clear()
         lstE2TargetCommonSheets.Items.Clear()
@@ -310,7 +310,7 @@ Partial Public Class frmMain
                 dgvE1Files.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
             End If
         End If
-        UpdateFileCountHeader()
+        UpdateFileHeaderE1()
         If dgvE1Files.Rows.Count > 0 Then
             ' Sheet names for the first remaining file are re-read on a background thread so the
             ' form stays responsive. IsBackground keeps this thread from holding the process open
@@ -432,7 +432,7 @@ Partial Public Class frmMain
             ' not added.
             AppUtils._workFolder = Path.GetDirectoryName(szFiles(0))
             dgvC3Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-            UpdateSheetCountHeaderWithModeThird()
+            UpdateFileHeaderC3()
         Catch ex As Exception
         End Try
     End Sub
@@ -445,7 +445,7 @@ Partial Public Class frmMain
     ''' A count of 0 or 1 takes one suffix and 2 or more takes the other, so the header reads as the
     ''' count followed by the matching text.
     ''' </summary>
-    Private Sub UpdateFileGridHeader()
+    Private Sub UpdateFolderHeaderE1()
         If dgvE1Folders.Rows.Count <= 1 Then
             dgvE1Folders.Columns(0).HeaderText = dgvE1Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -453,7 +453,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateSecondGridHeader()
+    Private Sub UpdateFolderHeaderE2()
         If dgvE2Folders.Rows.Count <= 1 Then
             dgvE2Folders.Columns(0).HeaderText = dgvE2Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -461,7 +461,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateThirdGridHeader()
+    Private Sub UpdateFolderHeaderE3()
         If dgvE3Folders.Rows.Count <= 1 Then
             dgvE3Folders.Columns(0).HeaderText = dgvE3Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -469,7 +469,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateFourthGridHeader()
+    Private Sub UpdateFolderHeaderC1()
         If dgvC1Folders.Rows.Count <= 1 Then
             dgvC1Folders.Columns(0).HeaderText = dgvC1Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -477,7 +477,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateFifthGridHeader()
+    Private Sub UpdateFolderHeaderF1()
         If dgvF1Folders.Rows.Count <= 1 Then
             dgvF1Folders.Columns(0).HeaderText = dgvF1Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -485,7 +485,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateSixthGridHeader()
+    Private Sub UpdateFolderHeaderC2()
         If dgvC2Folders.Rows.Count <= 1 Then
             dgvC2Folders.Columns(0).HeaderText = dgvC2Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -493,7 +493,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateSeventhGridHeader()
+    Private Sub UpdateFolderHeaderC3()
         If dgvC3Folders.Rows.Count <= 1 Then
             dgvC3Folders.Columns(0).HeaderText = dgvC3Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -501,7 +501,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateEighthGridHeader()
+    Private Sub UpdateFolderHeaderC4()
         If dgvC4Folders.Rows.Count <= 1 Then
             dgvC4Folders.Columns(0).HeaderText = dgvC4Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -509,7 +509,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateNinthGridHeader()
+    Private Sub UpdateFolderHeaderC5()
         If dgvC5Folders.Rows.Count <= 1 Then
             dgvC5Folders.Columns(0).HeaderText = dgvC5Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -520,7 +520,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Same singular and plural rule, using the file-count suffixes.
     ''' </summary>
-    Private Sub UpdateFileCountHeader()
+    Private Sub UpdateFileHeaderE1()
         If dgvE1Files.Rows.Count <= 1 Then
             dgvE1Files.Columns(0).HeaderText = dgvE1Files.Rows.Count & StringLookup.GetString2(-871726704)
         Else
@@ -528,7 +528,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateFileCountHeaderSecond()
+    Private Sub UpdateFileHeaderE2()
         If dgvE2Files.Rows.Count <= 1 Then
             dgvE2Files.Columns(0).HeaderText = dgvE2Files.Rows.Count & StringLookup.GetString2(-871726704)
         Else
@@ -536,7 +536,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateFileCountHeaderThird()
+    Private Sub UpdateFileHeaderE3()
         If dgvE3Files.Rows.Count <= 1 Then
             dgvE3Files.Columns(0).HeaderText = dgvE3Files.Rows.Count & StringLookup.GetString2(-871726704)
         Else
@@ -547,7 +547,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Same rule, using the sheet-count suffixes.
     ''' </summary>
-    Private Sub UpdateSheetCountHeader()
+    Private Sub UpdateFileHeaderF1()
         If dgvF1Files.Rows.Count <= 1 Then
             dgvF1Files.Columns(0).HeaderText = dgvF1Files.Rows.Count & StringLookup.GetString2(-871726659)
         Else
@@ -560,7 +560,7 @@ Partial Public Class frmMain
     ''' index, including -1 for no selection, gets the alternative. The initial value equals the
     ''' index-0 wording.
     ''' </summary>
-    Private Sub UpdateSheetCountHeaderWithMode()
+    Private Sub UpdateFileHeaderC1()
         Dim szMode As String = StringLookup.GetString2(-871726506)
         If cboC1TargetFileType.SelectedIndex = 0 Then
             szMode = StringLookup.GetString2(-871726506)
@@ -577,9 +577,9 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Same as UpdateSheetCountHeaderWithMode, driven by cboC2TargetFileType for dgvC2Files.
+    ''' Same as UpdateFileHeaderC1, driven by cboC2TargetFileType for dgvC2Files.
     ''' </summary>
-    Private Sub UpdateSheetCountHeaderWithModeSecond()
+    Private Sub UpdateFileHeaderC2()
         Dim szMode As String = StringLookup.GetString2(-871726506)
         If cboC2TargetFileType.SelectedIndex = 0 Then
             szMode = StringLookup.GetString2(-871726506)
@@ -594,10 +594,10 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Same as UpdateSheetCountHeaderWithMode, driven by cboC3TargetFileType for dgvC3Files, and
+    ''' Same as UpdateFileHeaderC1, driven by cboC3TargetFileType for dgvC3Files, and
     ''' refreshed after paths are added.
     ''' </summary>
-    Private Sub UpdateSheetCountHeaderWithModeThird()
+    Private Sub UpdateFileHeaderC3()
         Dim szMode As String = StringLookup.GetString2(-871726506)
         If cboC3TargetFileType.SelectedIndex = 0 Then
             szMode = StringLookup.GetString2(-871726506)
@@ -612,9 +612,9 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Same as UpdateSheetCountHeaderWithMode, driven by cboC4TargetFileType for dgvC4Files.
+    ''' Same as UpdateFileHeaderC1, driven by cboC4TargetFileType for dgvC4Files.
     ''' </summary>
-    Private Sub UpdateSheetCountHeaderWithModeFourth()
+    Private Sub UpdateFileHeaderC4()
         Dim szMode As String = StringLookup.GetString2(-871726506)
         If cboC4TargetFileType.SelectedIndex = 0 Then
             szMode = StringLookup.GetString2(-871726506)

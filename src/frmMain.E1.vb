@@ -1,7 +1,7 @@
 Partial Public Class frmMain
 
     Private Sub AddFilesAndStartLoader(ByVal files As String())
-        AddWorkbooks(files, dgvE1Files, AddressOf UpdateFileCountHeader, AddressOf LoadSheetsForFile1)
+        AddWorkbooks(files, dgvE1Files, AddressOf UpdateFileHeaderE1, AddressOf LoadSheetsForFile1)
     End Sub
 
     Private Sub SelectExcelFilesE1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE1SelectFiles.Click

@@ -1,7 +1,7 @@
 Partial Public Class frmMain
 
     Private Sub AddFilesAndStartScanner(ByVal files As String())
-        AddWorkbooks(files, dgvE2Files, AddressOf UpdateFileCountHeaderSecond, AddressOf LoadSheetsForFile2)
+        AddWorkbooks(files, dgvE2Files, AddressOf UpdateFileHeaderE2, AddressOf LoadSheetsForFile2)
     End Sub
 
     Private Sub SelectExcelFilesE2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE2SelectFiles.Click
@@ -10,7 +10,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub RemoveSelectedFoldersE2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE2DeleteFolderItem.Click
-        RemoveFolderRows(dgvE2Folders, dgvE2Files, chkE2SubFolders.Checked, AddressOf UpdateFileCountHeaderSecond, AddressOf UpdateSecondGridHeader)
+        RemoveFolderRows(dgvE2Folders, dgvE2Files, chkE2SubFolders.Checked, AddressOf UpdateFileHeaderE2, AddressOf UpdateFolderHeaderE2)
     End Sub
 
     Private Sub AddSelectedSheetE2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE2AddCommonSheet.Click

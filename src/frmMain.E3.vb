@@ -1,13 +1,13 @@
 Partial Public Class frmMain
 
     Private Sub AddFilesAndStartChecker(ByVal files As String())
-        AddWorkbooks(files, dgvE3Files, AddressOf UpdateFileCountHeaderThird, AddressOf LoadSheetsForFile3)
+        AddWorkbooks(files, dgvE3Files, AddressOf UpdateFileHeaderE3, AddressOf LoadSheetsForFile3)
     End Sub
 
     Private Sub ClearLists(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE3ClearAll.Click
         ClearGrids(dgvE3Files, dgvE3Folders)
-        UpdateFileCountHeaderThird()
-        UpdateThirdGridHeader()
+        UpdateFileHeaderE3()
+        UpdateFolderHeaderE3()
         cboE3AnalyseSheets.SelectedIndex = 0
         lstE3AllSheets.Items.Clear()
         lstE3TargetCommonSheets.Items.Clear()
@@ -28,7 +28,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub RemoveSelectedFilesE3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE3DeleteFileItem.Click
         RemoveFileRows(dgvE3Files)
-        UpdateFileCountHeaderThird()
+        UpdateFileHeaderE3()
         If dgvE3Files.Rows.Count > 0 Then
             StartSheetLoader(dgvE3Files, AddressOf LoadSheetsForFile3)
         Else
@@ -39,7 +39,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub RemoveSelectedFoldersE3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE3DeleteFolderItem.Click
-        RemoveFolderRows(dgvE3Folders, dgvE3Files, chkE3Subfolders.Checked, AddressOf UpdateFileCountHeaderThird, AddressOf UpdateThirdGridHeader)
+        RemoveFolderRows(dgvE3Folders, dgvE3Files, chkE3Subfolders.Checked, AddressOf UpdateFileHeaderE3, AddressOf UpdateFolderHeaderE3)
     End Sub
 
     ''' <summary>

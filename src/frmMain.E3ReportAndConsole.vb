@@ -462,7 +462,7 @@ Partial Public Class frmMain
             AddFilePaths2(CType(alFilePaths.ToArray(GetType(String)), String()))
         End If
 
-        UpdateNinthGridHeader()
+        UpdateFolderHeaderC5()
 
         AppUtils._workFolder = FileDirectory
 
@@ -632,7 +632,7 @@ Partial Public Class frmMain
                 Me.dgvC5Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
 
-            UpdateNinthGridHeader()
+            UpdateFolderHeaderC5()
         End If
     End Sub
 

@@ -8,7 +8,7 @@ Partial Public Class frmMain
     ''' Lists the files whatever their extension.
     ''' </summary>
     Private Sub AddFilesAndRefresh(ByVal files As String())
-        AddFilesToGrid(files, dgvF1Files, AddressOf UpdateSheetCountHeader)
+        AddFilesToGrid(files, dgvF1Files, AddressOf UpdateFileHeaderF1)
     End Sub
 
     ''' <summary>
@@ -124,7 +124,7 @@ Partial Public Class frmMain
                     Exit For
                 End If
             Next
-            UpdateSheetCountHeader()
+            UpdateFileHeaderF1()
         End If
     End Sub
 

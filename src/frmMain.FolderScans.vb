@@ -64,7 +64,7 @@ Partial Public Class frmMain
         End If
 
         'Update header
-        UpdateFileGridHeader()
+        UpdateFolderHeaderE1()
 
         'Save current path
         AppUtils._workFolder = folderPath
@@ -181,7 +181,7 @@ Partial Public Class frmMain
         End If
 
         'Update header
-        UpdateSecondGridHeader()
+        UpdateFolderHeaderE2()
 
         'Save current path
         AppUtils._workFolder = folderPath
@@ -222,7 +222,7 @@ Partial Public Class frmMain
         End If
 
         'Update header
-        UpdateThirdGridHeader()
+        UpdateFolderHeaderE3()
 
         'Save current path
         AppUtils._workFolder = folderPath
@@ -263,7 +263,7 @@ Partial Public Class frmMain
         End If
 
         'Update header
-        UpdateFifthGridHeader()
+        UpdateFolderHeaderF1()
 
         'Save current path
         AppUtils._workFolder = folderPath
@@ -388,7 +388,7 @@ Partial Public Class frmMain
         End If
 
         'Update header
-        UpdateFourthGridHeader()
+        UpdateFolderHeaderC1()
 
         'Save current path
         AppUtils._workFolder = folderPath
@@ -477,7 +477,7 @@ Partial Public Class frmMain
         End If
 
         'Update header
-        UpdateSixthGridHeader()
+        UpdateFolderHeaderC2()
 
         'Save current path
         AppUtils._workFolder = folderPath
@@ -562,13 +562,13 @@ Partial Public Class frmMain
             End If
             ' Refreshes the file count after the removals, before the folder grid header is
             ' updated.
-            UpdateFileCountHeader()
+            UpdateFileHeaderE1()
             If dgvE1Folders.Rows.Count > 0 Then : dgvE1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
             Else : dgvE1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
 
             'update header
-            UpdateFileGridHeader()
+            UpdateFolderHeaderE1()
         End If
     End Sub
 
@@ -599,7 +599,7 @@ Partial Public Class frmMain
             End If
         End If
         ' Runs even when nothing was removed, so the count always reflects the current rows.
-        UpdateFileCountHeaderSecond()
+        UpdateFileHeaderE2()
         If dgvE2Files.Rows.Count > 0 Then
             ' Each call starts a new background thread for the first remaining row, even when
             ' nothing was selected for removal. IsBackground lets the process exit without waiting
@@ -631,7 +631,7 @@ Partial Public Class frmMain
                 dgvC1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
             End If
         End If
-        UpdateSheetCountHeaderWithMode()
+        UpdateFileHeaderC1()
     End Sub
 #End Region
 
