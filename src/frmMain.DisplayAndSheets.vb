@@ -59,7 +59,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region " DoE1LoadAllWorksheets"
-    Delegate Sub PopulateListHandler(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
+    Delegate Sub LoadE1WorksheetsHandler(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
 
     ''' <summary>
     ''' Fills the sheet combo for the first file list. Background loaders call it, so it re-enters
@@ -67,7 +67,7 @@ Partial Public Class frmMain
     ''' </summary>
     Sub DoE1LoadAllWorksheets(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
         If lstE1AllSheets.InvokeRequired Then
-            Dim d As New PopulateListHandler(AddressOf DoE1LoadAllWorksheets)
+            Dim d As New LoadE1WorksheetsHandler(AddressOf DoE1LoadAllWorksheets)
             Me.Invoke(d, New Object() {szExcelFilePath, alSheetname})
         Else
             Dim szSheetName As String = String.Empty
@@ -82,7 +82,7 @@ Partial Public Class frmMain
             End If
             lstE1AllSheets.Items.Clear()
             lstE1TargetCommonSheets.Items.Clear()
-            _delimiterNames.Clear()
+            _e1SheetNames.Clear()
 
             For Each data As String In alSheetname
                 szSheetName = data
@@ -93,7 +93,7 @@ Partial Public Class frmMain
                     ' reader returned it. The Contains check above keeps duplicates out of the
                     ' list, and the dictionary was cleared with the lists, so Add does not meet a
                     ' key twice.
-                    _delimiterNames.Add(szSheetName, data)
+                    _e1SheetNames.Add(szSheetName, data)
                 End If
             Next
         End If
@@ -101,13 +101,13 @@ Partial Public Class frmMain
 #End Region
 
 #Region "DoE2LoadAllWorksheets"
-    Delegate Sub RefreshListHandler(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
+    Delegate Sub LoadE2WorksheetsHandler(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
     ''' <summary>
     ''' Same steps as the first list, for the second file list and its own lookup.
     ''' </summary>
     Sub DoE2LoadAllWorksheets(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
         If lstE2AllSheets.InvokeRequired Then
-            Dim d As New RefreshListHandler(AddressOf DoE2LoadAllWorksheets)
+            Dim d As New LoadE2WorksheetsHandler(AddressOf DoE2LoadAllWorksheets)
             Me.Invoke(d, New Object() {szExcelFilePath, alSheetname})
         Else
             Dim szSheetName As String = String.Empty
@@ -119,13 +119,13 @@ Partial Public Class frmMain
             End If
             lstE2AllSheets.Items.Clear()
             lstE2TargetCommonSheets.Items.Clear()
-            _encodingNames.Clear()
+            _e2SheetNames.Clear()
             For Each data As String In alSheetname
                 szSheetName = data
                 AppUtils.TrimQuotes(szSheetName)
                 If Not lstE2AllSheets.Items.Contains(szSheetName) Then
                     lstE2AllSheets.Items.Add(szSheetName)
-                    _encodingNames.Add(szSheetName, data)
+                    _e2SheetNames.Add(szSheetName, data)
                 End If
             Next
         End If
@@ -136,13 +136,13 @@ Partial Public Class frmMain
 
 
 #Region "DoE3LoadAllWorksheets"
-    Delegate Sub ReloadItemsHandler(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
+    Delegate Sub LoadE3WorksheetsHandler(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
     ''' <summary>
-    ''' Same steps as the first list, for the third file list and its PathLookup.
+    ''' Same steps as the first list, for the third file list and its _e3SheetNames.
     ''' </summary>
     Sub DoE3LoadAllWorksheets(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
         If lstE3AllSheets.InvokeRequired Then
-            Dim d As New ReloadItemsHandler(AddressOf DoE3LoadAllWorksheets)
+            Dim d As New LoadE3WorksheetsHandler(AddressOf DoE3LoadAllWorksheets)
             Me.Invoke(d, New Object() {szExcelFilePath, alSheetname})
         Else
             Dim szSheetName As String = String.Empty
@@ -154,14 +154,14 @@ Partial Public Class frmMain
             End If
             lstE3AllSheets.Items.Clear()
             lstE3TargetCommonSheets.Items.Clear()
-            PathLookup.Clear()
+            _e3SheetNames.Clear()
 
             For Each data As String In alSheetname
                 szSheetName = data
                 AppUtils.TrimQuotes(szSheetName)
                 If Not lstE3AllSheets.Items.Contains(szSheetName) Then
                     lstE3AllSheets.Items.Add(szSheetName)
-                    PathLookup.Add(szSheetName, data)
+                    _e3SheetNames.Add(szSheetName, data)
                 End If
             Next
         End If
@@ -171,7 +171,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Main Display"
-    Delegate Sub ShowMessageHandler(ByVal szEncoding As String)
+    Delegate Sub StatusEncodingTextHandler(ByVal szEncoding As String)
 
     ''' <summary>
     ''' Shows text in the second status label, switching to the UI thread first when needed, under
@@ -179,7 +179,7 @@ Partial Public Class frmMain
     ''' </summary>
     Sub DoStatusEncodingText(ByVal szEncoding As String)
         If stsMain.InvokeRequired Then
-            Dim d As New ShowMessageHandler(AddressOf DoStatusEncodingText)
+            Dim d As New StatusEncodingTextHandler(AddressOf DoStatusEncodingText)
             Me.Invoke(d, New Object() {szEncoding})
         Else
             SyncLock _syncRoot
@@ -315,7 +315,7 @@ Partial Public Class frmMain
             ' Sheet names for the first remaining file are re-read on a background thread so the
             ' form stays responsive. IsBackground keeps this thread from holding the process open
             ' on exit.
-            t = New Thread(AddressOf LoadSheetsForFile1)
+            t = New Thread(AddressOf LoadSheetsE1)
             t.IsBackground = True
             t.Start(dgvE1Files.Rows(0).Cells(0).Value)
         Else
@@ -335,7 +335,7 @@ Partial Public Class frmMain
     ''' Runs on a worker thread started with the file path as its argument. The display and
     ''' list-filling calls it makes move themselves onto the UI thread.
     ''' </summary>
-    Private Sub LoadSheetsForFile1(ByVal oExcelFilePath As Object)
+    Private Sub LoadSheetsE1(ByVal oExcelFilePath As Object)
         Dim alSheetname As New ArrayList
         DoMainDisplay(0, StringLookup.GetString2(-871726729) & Path.GetFileName(CStr(oExcelFilePath)) & StringLookup.GetString2(-871726795), Color.Black, True, True)
         Dim result As AppUtils.ResultCode = AppUtils._appOptions.GetTableNames(CStr(oExcelFilePath), alSheetname)
@@ -343,10 +343,10 @@ Partial Public Class frmMain
         ' previously loaded file never remain. The reset happens even when the read fails or is
         ' cancelled, and on the UI thread, as the fill clears it again, so that two loaders never
         ' change it at once.
-        If _delimiterNames Is Nothing Then
-            _delimiterNames = New Dictionary(Of String, String)
+        If _e1SheetNames Is Nothing Then
+            _e1SheetNames = New Dictionary(Of String, String)
         Else
-            Me.Invoke(New MethodInvoker(AddressOf _delimiterNames.Clear))
+            Me.Invoke(New MethodInvoker(AddressOf _e1SheetNames.Clear))
         End If
         Select Case result
             Case AppUtils.ResultCode.Success
@@ -361,15 +361,15 @@ Partial Public Class frmMain
         End Select
     End Sub
 
-    Private Sub LoadSheetsForFile2(ByVal oExcelFilePath As Object)
+    Private Sub LoadSheetsE2(ByVal oExcelFilePath As Object)
         Dim alSheetname As New ArrayList
         DoMainDisplay(0, StringLookup.GetString2(-871726729) & Path.GetFileName(CStr(oExcelFilePath)) & StringLookup.GetString2(-871726795), Color.Black, True, True)
         Dim result As AppUtils.ResultCode = AppUtils._appOptions.GetTableNames(CStr(oExcelFilePath), alSheetname)
         ' Same reset rule as the first loader, applied to the second list's lookup.
-        If _encodingNames Is Nothing Then
-            _encodingNames = New Dictionary(Of String, String)
+        If _e2SheetNames Is Nothing Then
+            _e2SheetNames = New Dictionary(Of String, String)
         Else
-            Me.Invoke(New MethodInvoker(AddressOf _encodingNames.Clear))
+            Me.Invoke(New MethodInvoker(AddressOf _e2SheetNames.Clear))
         End If
         Select Case result
             Case AppUtils.ResultCode.Success
@@ -382,15 +382,15 @@ Partial Public Class frmMain
         End Select
     End Sub
 
-    Private Sub LoadSheetsForFile3(ByVal oExcelFilePath As Object)
+    Private Sub LoadSheetsE3(ByVal oExcelFilePath As Object)
         Dim alSheetname As New ArrayList
         DoMainDisplay(0, StringLookup.GetString2(-871726729) & Path.GetFileName(CStr(oExcelFilePath)) & StringLookup.GetString2(-871726795), Color.Black, True, True)
         Dim result As AppUtils.ResultCode = AppUtils._appOptions.GetTableNames(CStr(oExcelFilePath), alSheetname)
-        ' Same reset rule as the first loader, applied to PathLookup.
-        If PathLookup Is Nothing Then
-            PathLookup = New Dictionary(Of String, String)
+        ' Same reset rule as the first loader, applied to _e3SheetNames.
+        If _e3SheetNames Is Nothing Then
+            _e3SheetNames = New Dictionary(Of String, String)
         Else
-            Me.Invoke(New MethodInvoker(AddressOf PathLookup.Clear))
+            Me.Invoke(New MethodInvoker(AddressOf _e3SheetNames.Clear))
         End If
         Select Case result
             Case AppUtils.ResultCode.Success

@@ -1,7 +1,7 @@
 Partial Public Class frmMain
 
     Private Sub AddFilesAndStartLoader(ByVal files As String())
-        AddWorkbooks(files, dgvE1Files, AddressOf UpdateFileHeaderE1, AddressOf LoadSheetsForFile1)
+        AddWorkbooks(files, dgvE1Files, AddressOf UpdateFileHeaderE1, AddressOf LoadSheetsE1)
     End Sub
 
     Private Sub SelectExcelFilesE1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE1SelectFiles.Click
@@ -32,7 +32,7 @@ Partial Public Class frmMain
         AddListedFiles(dgvE1Files, _excelConverter.Files)
         _excelConverter.ScanSources = (cboE1ConvertSheets.SelectedIndex = 0)
         For Each item As String In lstE1TargetCommonSheets.Items
-            _excelConverter.CachedColumns.Add(_delimiterNames(item))
+            _excelConverter.CachedColumns.Add(_e1SheetNames(item))
         Next
         _excelConverter.OutputFolder = outFolder
         _excelConverter.FormatMode = HeaderModeOf(chkE1Header, cboE1Header)

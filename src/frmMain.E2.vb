@@ -1,7 +1,7 @@
 Partial Public Class frmMain
 
     Private Sub AddFilesAndStartScanner(ByVal files As String())
-        AddWorkbooks(files, dgvE2Files, AddressOf UpdateFileHeaderE2, AddressOf LoadSheetsForFile2)
+        AddWorkbooks(files, dgvE2Files, AddressOf UpdateFileHeaderE2, AddressOf LoadSheetsE2)
     End Sub
 
     Private Sub SelectExcelFilesE2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE2SelectFiles.Click
@@ -58,7 +58,7 @@ Partial Public Class frmMain
         AddListedFiles(dgvE2Files, _excelMerger.Files)
         _excelMerger.ScanSources = (cboE2MergeSheets.SelectedIndex = 0)
         For Each item As String In lstE2TargetCommonSheets.Items
-            _excelMerger.CachedColumns.Add(_encodingNames(item))
+            _excelMerger.CachedColumns.Add(_e2SheetNames(item))
         Next
         _excelMerger.OutputFolder = outFolder
         _excelMerger.FormatMode = HeaderModeOf(chkE2Header, cboE2Header)

@@ -1,7 +1,7 @@
 Partial Public Class frmMain
 
     Private Sub AddFilesAndStartChecker(ByVal files As String())
-        AddWorkbooks(files, dgvE3Files, AddressOf UpdateFileHeaderE3, AddressOf LoadSheetsForFile3)
+        AddWorkbooks(files, dgvE3Files, AddressOf UpdateFileHeaderE3, AddressOf LoadSheetsE3)
     End Sub
 
     Private Sub ClearLists(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE3ClearAll.Click
@@ -24,13 +24,13 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Same steps as RemoveSelectedFiles, for dgvE3Files and LoadSheetsForFile3.
+    ''' Same steps as RemoveSelectedFiles, for dgvE3Files and LoadSheetsE3.
     ''' </summary>
     Private Sub RemoveSelectedFilesE3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE3DeleteFileItem.Click
         RemoveFileRows(dgvE3Files)
         UpdateFileHeaderE3()
         If dgvE3Files.Rows.Count > 0 Then
-            StartSheetLoader(dgvE3Files, AddressOf LoadSheetsForFile3)
+            StartSheetLoader(dgvE3Files, AddressOf LoadSheetsE3)
         Else
             lblE3AllSheets.Text = StringLookup.GetString2(-871706103)
             lstE3AllSheets.Items.Clear()

@@ -106,9 +106,9 @@ Partial Public Class frmMain
         Dim mys As String
         For Each Item In Me.lstE3TargetCommonSheets.Items
             mys = CType(Item, String)
-            ' Every entry in the source list must be a key in PathLookup. A missing key makes the
+            ' Every entry in the source list must be a key in _e3SheetNames. A missing key makes the
             ' dictionary throw KeyNotFoundException.
-            _csvConverter._selectedColumns.Add(PathLookup.Item(mys))
+            _csvConverter._selectedColumns.Add(_e3SheetNames.Item(mys))
         Next
 
         ' Preset 0 scans the columns from the files themselves, which is why the column check

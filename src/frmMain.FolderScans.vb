@@ -604,7 +604,7 @@ Partial Public Class frmMain
             ' Each call starts a new background thread for the first remaining row, even when
             ' nothing was selected for removal. IsBackground lets the process exit without waiting
             ' for it.
-            Dim loader As Thread = New Thread(New ParameterizedThreadStart(AddressOf LoadSheetsForFile2))
+            Dim loader As Thread = New Thread(New ParameterizedThreadStart(AddressOf LoadSheetsE2))
             loader.IsBackground = True
             loader.Start(dgvE2Files.Rows(0).Cells(0).Value)
         Else

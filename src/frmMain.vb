@@ -499,15 +499,15 @@ Partial Public Class frmMain
     ''' a key already present. Lookups of names taken from user choices therefore need ContainsKey
     ''' or TryGetValue.
     ''' </summary>
-    Dim _delimiterNames As Dictionary(Of String, String)
-    Dim _encodingNames As Dictionary(Of String, String)
+    Dim _e1SheetNames As Dictionary(Of String, String)
+    Dim _e2SheetNames As Dictionary(Of String, String)
     ''' <summary>
     ''' This is also private through Dim. Keys compare with whatever comparer the dictionary is
     ''' built with, and the default one is ordinal and case-sensitive. Two spellings of the same
     ''' Windows path that differ only in letter case count as separate keys unless a
     ''' case-insensitive comparer is passed in.
     ''' </summary>
-    Dim PathLookup As Dictionary(Of String, String)
+    Dim _e3SheetNames As Dictionary(Of String, String)
     ''' <summary>
     ''' A Thread object can run only once, and calling Start again after it finishes throws
     ''' ThreadStateException, so each run needs a new Thread. A new Thread is a foreground thread
