@@ -415,7 +415,7 @@ Partial Public Class frmMain
 		If fbdMain.ShowDialog() = Windows.Forms.DialogResult.OK AndAlso Directory.Exists(fbdMain.SelectedPath) Then
 			' The same chkF1Subfolders flag later decides whether removing a folder also removes
 			' files from its subfolders.
-			Me.AddAlternateFolder(fbdMain.SelectedPath, chkF1Subfolders.Checked)
+			Me.AddFolderF1(fbdMain.SelectedPath, chkF1Subfolders.Checked)
 		End If
 	End Sub
 

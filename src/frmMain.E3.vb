@@ -13,9 +13,9 @@ Partial Public Class frmMain
         lstE3TargetCommonSheets.Items.Clear()
     End Sub
 
-    Private Sub OnBrowseCatalogFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE3SelectFolder.Click
+    Private Sub SelectFolderE3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE3SelectFolder.Click
         Dim folder As String = PickFolder(StringLookup.GetString2(-871723976))
-        If folder <> String.Empty Then AddCatalogFolder(folder, chkE3Subfolders.Checked)
+        If folder <> String.Empty Then AddFolderE3(folder, chkE3Subfolders.Checked)
     End Sub
 
     Private Sub SelectExcelFilesE3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE3SelectFiles.Click

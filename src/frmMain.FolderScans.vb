@@ -5,7 +5,7 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
 #Region "WinForm Events"
-    Private Sub OnBrowseSourceFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE1SelectFolder.Click
+    Private Sub SelectFolderE1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE1SelectFolder.Click
         'Browse for folder to import files from
         If IO.Directory.Exists(AppUtils._workFolder) Then
             fbdMain.SelectedPath = AppUtils._workFolder
@@ -24,10 +24,10 @@ Partial Public Class frmMain
         If ReturnBrowseDlg = Windows.Forms.DialogResult.OK AndAlso IO.Directory.Exists(fbdMain.SelectedPath) Then
 
             'Import files
-            AddSourceFolder(fbdMain.SelectedPath, chkE1SubFolders.Checked)
+            AddFolderE1(fbdMain.SelectedPath, chkE1SubFolders.Checked)
         End If
     End Sub
-    Private Sub AddSourceFolder(ByVal folderPath As String, ByVal incSub As Boolean)
+    Private Sub AddFolderE1(ByVal folderPath As String, ByVal incSub As Boolean)
         Dim FileIsDup As Boolean
         Dim dgv As DataGridView = dgvE1Folders
         Dim file As DataGridViewRow
@@ -56,7 +56,7 @@ Partial Public Class frmMain
         Dim FoundFiles As New ArrayList
         ' The scan runs even when the folder row already existed, so picking the same folder again
         ' collects its files again.
-        CollectFilteredSourceFiles(folderPath, incSub, FoundFiles)
+        CollectFilesE1(folderPath, incSub, FoundFiles)
         If FoundFiles.Count > 0 Then
             ' Passes a typed String array. The receiver is only called when at least one file
             ' matched, so an empty or fully filtered folder adds only its folder row.
@@ -69,7 +69,7 @@ Partial Public Class frmMain
         'Save current path
         AppUtils._workFolder = folderPath
     End Sub
-    Private Sub CollectFilteredSourceFiles(ByVal folderPath As String, ByVal incSub As Boolean, ByRef FoundFiles As ArrayList)
+    Private Sub CollectFilesE1(ByVal folderPath As String, ByVal incSub As Boolean, ByRef FoundFiles As ArrayList)
         Dim ext As String
         ' Directory.GetFiles lists only this folder; subfolders are handled below. It throws if a
         ' folder can't be read. For the chosen folder the exception leaves this method, the folder
@@ -103,7 +103,7 @@ Partial Public Class frmMain
                 ' before those of its subfolders, depth first. Passing True keeps the scan going
                 ' to every depth.
                 Try
-                    CollectFilteredSourceFiles(strFolder, True, FoundFiles)
+                    CollectFilesE1(strFolder, True, FoundFiles)
                 Catch ex As UnauthorizedAccessException
                 End Try
             Next
@@ -112,7 +112,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Adds every file whatever its extension, so no combobox affects this list.
     ''' </summary>
-    Private Sub CollectAllTargetFiles(ByVal folderPath As String, ByVal incSub As Boolean, ByRef FoundFiles As ArrayList)
+    Private Sub CollectAllFilesF1(ByVal folderPath As String, ByVal incSub As Boolean, ByRef FoundFiles As ArrayList)
         Dim ext As String
         For Each strFile As String In Directory.GetFiles(folderPath)
             ext = Path.GetExtension(strFile).ToLower
@@ -122,14 +122,14 @@ Partial Public Class frmMain
         If incSub = True Then
             For Each strFolder As String In Directory.GetDirectories(folderPath)
                 Try
-                    CollectAllTargetFiles(strFolder, True, FoundFiles)
+                    CollectAllFilesF1(strFolder, True, FoundFiles)
                 Catch ex As UnauthorizedAccessException
                 End Try
             Next
         End If
     End Sub
 
-    Private Sub OnBrowseTargetFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE2SelectFolder.Click
+    Private Sub SelectFolderE2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE2SelectFolder.Click
         'Browse for folder to import files from
         If IO.Directory.Exists(AppUtils._workFolder) Then
             fbdMain.SelectedPath = AppUtils._workFolder
@@ -144,13 +144,13 @@ Partial Public Class frmMain
         If ReturnBrowseDlg = Windows.Forms.DialogResult.OK AndAlso IO.Directory.Exists(fbdMain.SelectedPath) Then
 
             'Import files
-            AddTargetFolder(fbdMain.SelectedPath, chkE2SubFolders.Checked)
+            AddFolderE2(fbdMain.SelectedPath, chkE2SubFolders.Checked)
         End If
     End Sub
-    Private Sub AddTargetFolder(ByVal folderPath As String, ByVal incSub As Boolean)
+    Private Sub AddFolderE2(ByVal folderPath As String, ByVal incSub As Boolean)
         Dim FileIsDup As Boolean
         ' Target folders are listed in dgvE2Folders, and their files go through
-        ' CollectFilteredCatalogFiles, which cboE2ExcelFileType controls.
+        ' CollectFilesE2, which cboE2ExcelFileType controls.
         Dim dgv As DataGridView = dgvE2Folders
         Dim file As DataGridViewRow
 
@@ -174,7 +174,7 @@ Partial Public Class frmMain
 
         'Loop through sub-folders and import files
         Dim FoundFiles As New ArrayList
-        CollectFilteredCatalogFiles(folderPath, incSub, FoundFiles)
+        CollectFilesE2(folderPath, incSub, FoundFiles)
         If FoundFiles.Count > 0 Then
             ' Called only when the filter matched at least one file.
             AddFilesAndStartScanner(FoundFiles.ToArray(GetType(String)))
@@ -187,10 +187,10 @@ Partial Public Class frmMain
         AppUtils._workFolder = folderPath
     End Sub
     ''' <summary>
-    ''' Same steps as AddSourceFolder, applied to dgvE3Folders, with the files handed to
+    ''' Same steps as AddFolderE1, applied to dgvE3Folders, with the files handed to
     ''' AddFilesAndStartChecker.
     ''' </summary>
-    Private Sub AddCatalogFolder(ByVal folderPath As String, ByVal incSub As Boolean)
+    Private Sub AddFolderE3(ByVal folderPath As String, ByVal incSub As Boolean)
         Dim FileIsDup As Boolean
         Dim dgv As DataGridView = dgvE3Folders
         Dim file As DataGridViewRow
@@ -216,7 +216,7 @@ Partial Public Class frmMain
         'Loop through sub-folders and import files
         Dim FoundFiles As New ArrayList
         ' The filter for this grid is read from cboE3ExcelFileType, not from a combobox of its own.
-        CollectFilteredAlternateFiles(folderPath, incSub, FoundFiles)
+        CollectFilesE3(folderPath, incSub, FoundFiles)
         If FoundFiles.Count > 0 Then
             AddFilesAndStartChecker(FoundFiles.ToArray(GetType(String)))
         End If
@@ -228,10 +228,10 @@ Partial Public Class frmMain
         AppUtils._workFolder = folderPath
     End Sub
     ''' <summary>
-    ''' Same steps as AddSourceFolder, applied to dgvF1Folders, with the files handed to
+    ''' Same steps as AddFolderE1, applied to dgvF1Folders, with the files handed to
     ''' AddFilesAndRefresh.
     ''' </summary>
-    Private Sub AddAlternateFolder(ByVal folderPath As String, ByVal incSub As Boolean)
+    Private Sub AddFolderF1(ByVal folderPath As String, ByVal incSub As Boolean)
         Dim FileIsDup As Boolean
         Dim dgv As DataGridView = dgvF1Folders
         Dim file As DataGridViewRow
@@ -257,7 +257,7 @@ Partial Public Class frmMain
         'Loop through sub-folders and import files
         Dim FoundFiles As New ArrayList
         ' This grid takes every file in the folder, unfiltered.
-        CollectAllTargetFiles(folderPath, incSub, FoundFiles)
+        CollectAllFilesF1(folderPath, incSub, FoundFiles)
         If FoundFiles.Count > 0 Then
             AddFilesAndRefresh(FoundFiles.ToArray(GetType(String)))
         End If
@@ -268,7 +268,7 @@ Partial Public Class frmMain
         'Save current path
         AppUtils._workFolder = folderPath
     End Sub
-    Private Sub CollectFilteredCatalogFiles(ByVal folderPath As String, ByVal incSub As Boolean, ByRef FoundFiles As ArrayList)
+    Private Sub CollectFilesE2(ByVal folderPath As String, ByVal incSub As Boolean, ByRef FoundFiles As ArrayList)
         Dim ext As String
         For Each strFile As String In Directory.GetFiles(folderPath)
             ext = Path.GetExtension(strFile).ToLower
@@ -293,13 +293,13 @@ Partial Public Class frmMain
         If incSub = True Then
             For Each strFolder As String In Directory.GetDirectories(folderPath)
                 Try
-                    CollectFilteredCatalogFiles(strFolder, True, FoundFiles)
+                    CollectFilesE2(strFolder, True, FoundFiles)
                 Catch ex As UnauthorizedAccessException
                 End Try
             Next
         End If
     End Sub
-    Private Sub CollectFilteredAlternateFiles(ByVal folderPath As String, ByVal incSub As Boolean, ByRef FoundFiles As ArrayList)
+    Private Sub CollectFilesE3(ByVal folderPath As String, ByVal incSub As Boolean, ByRef FoundFiles As ArrayList)
         Dim ext As String
         For Each strFile As String In Directory.GetFiles(folderPath)
             ext = Path.GetExtension(strFile).ToLower
@@ -324,21 +324,21 @@ Partial Public Class frmMain
         If incSub = True Then
             For Each strFolder As String In Directory.GetDirectories(folderPath)
                 Try
-                    CollectFilteredAlternateFiles(strFolder, True, FoundFiles)
+                    CollectFilesE3(strFolder, True, FoundFiles)
                 Catch ex As UnauthorizedAccessException
                 End Try
             Next
         End If
     End Sub
 
-    Private Sub OnBrowseFilterFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC1SelectFolder.Click
+    Private Sub SelectFolderC1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC1SelectFolder.Click
         'Browse for folder to import files from
         If IO.Directory.Exists(AppUtils._workFolder) Then
             fbdMain.SelectedPath = AppUtils._workFolder
         Else
             fbdMain.SelectedPath = Application.StartupPath
         End If
-        ' cboC1TargetFileType also chooses the extension in CollectExtensionFiles, so the dialog text
+        ' cboC1TargetFileType also chooses the extension in CollectFilesC1, so the dialog text
         ' and the file filter follow the same selection.
         If cboC1TargetFileType.SelectedIndex = 0 Then : fbdMain.Description = StringLookup.GetString2(-871723800)
         Else : fbdMain.Description = StringLookup.GetString2(-871723874)
@@ -350,14 +350,14 @@ Partial Public Class frmMain
         If ReturnBrowseDlg = Windows.Forms.DialogResult.OK AndAlso IO.Directory.Exists(fbdMain.SelectedPath) Then
 
             'IMPORT files
-            AddFilteredFolder(fbdMain.SelectedPath, chkC1SubFolders.Checked)
+            AddFolderC1(fbdMain.SelectedPath, chkC1SubFolders.Checked)
         End If
     End Sub
     ''' <summary>
     ''' Lists the folder in dgvC1Folders and collects files whose extension matches the
     ''' cboC1TargetFileType choice.
     ''' </summary>
-    Private Sub AddFilteredFolder(ByVal folderPath As String, ByVal incSub As Boolean)
+    Private Sub AddFolderC1(ByVal folderPath As String, ByVal incSub As Boolean)
         Dim FileIsDup As Boolean
         Dim dgv As DataGridView = dgvC1Folders
         Dim file As DataGridViewRow
@@ -382,7 +382,7 @@ Partial Public Class frmMain
 
         'Loop through sub-folders and import files
         Dim FoundFiles As New ArrayList
-        CollectExtensionFiles(folderPath, incSub, FoundFiles)
+        CollectFilesC1(folderPath, incSub, FoundFiles)
         If FoundFiles.Count > 0 Then
             AddFilesAndRefreshView(FoundFiles.ToArray(GetType(String)))
         End If
@@ -393,7 +393,7 @@ Partial Public Class frmMain
         'Save current path
         AppUtils._workFolder = folderPath
     End Sub
-    Private Sub CollectExtensionFiles(ByVal folderPath As String, ByVal incSub As Boolean, ByRef FoundFiles As ArrayList)
+    Private Sub CollectFilesC1(ByVal folderPath As String, ByVal incSub As Boolean, ByRef FoundFiles As ArrayList)
         Dim ext As String
         For Each strFile As String In Directory.GetFiles(folderPath)
             ext = Path.GetExtension(strFile).ToLower
@@ -414,21 +414,21 @@ Partial Public Class frmMain
         If incSub = True Then
             For Each strFolder As String In Directory.GetDirectories(folderPath)
                 Try
-                    CollectExtensionFiles(strFolder, True, FoundFiles)
+                    CollectFilesC1(strFolder, True, FoundFiles)
                 Catch ex As UnauthorizedAccessException
                 End Try
             Next
         End If
     End Sub
 
-    Private Sub OnBrowseTypedFolderClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC2SelectFolder.Click
+    Private Sub SelectFolderC2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC2SelectFolder.Click
         'Browse for folder to import files from
         If IO.Directory.Exists(AppUtils._workFolder) Then
             fbdMain.SelectedPath = AppUtils._workFolder
         Else
             fbdMain.SelectedPath = Application.StartupPath
         End If
-        ' cboC2TargetFileType both sets this text and picks the extension in CollectTypedFiles.
+        ' cboC2TargetFileType both sets this text and picks the extension in CollectFilesC2.
         If cboC2TargetFileType.SelectedIndex = 0 Then : fbdMain.Description = StringLookup.GetString2(-871723800)
         Else : fbdMain.Description = StringLookup.GetString2(-871723874)
         End If
@@ -439,14 +439,14 @@ Partial Public Class frmMain
         If ReturnBrowseDlg = Windows.Forms.DialogResult.OK AndAlso IO.Directory.Exists(fbdMain.SelectedPath) Then
 
             'IMPORT files
-            AddTypedFolder(fbdMain.SelectedPath, chkC2SubFolders.Checked)
+            AddFolderC2(fbdMain.SelectedPath, chkC2SubFolders.Checked)
         End If
     End Sub
     ''' <summary>
     ''' Lists the folder in dgvC2Folders and collects files whose extension matches the
     ''' cboC2TargetFileType choice.
     ''' </summary>
-    Private Sub AddTypedFolder(ByVal folderPath As String, ByVal incSub As Boolean)
+    Private Sub AddFolderC2(ByVal folderPath As String, ByVal incSub As Boolean)
         Dim FileIsDup As Boolean
         Dim dgv As DataGridView = dgvC2Folders
         Dim file As DataGridViewRow
@@ -471,7 +471,7 @@ Partial Public Class frmMain
 
         'Loop through sub-folders and import files
         Dim FoundFiles As New ArrayList
-        CollectTypedFiles(folderPath, incSub, FoundFiles)
+        CollectFilesC2(folderPath, incSub, FoundFiles)
         If FoundFiles.Count > 0 Then
             AddFilesAndRefreshSummary(FoundFiles.ToArray(GetType(String)))
         End If
@@ -482,7 +482,7 @@ Partial Public Class frmMain
         'Save current path
         AppUtils._workFolder = folderPath
     End Sub
-    Private Sub CollectTypedFiles(ByVal folderPath As String, ByVal incSub As Boolean, ByRef FoundFiles As ArrayList)
+    Private Sub CollectFilesC2(ByVal folderPath As String, ByVal incSub As Boolean, ByRef FoundFiles As ArrayList)
         Dim ext As String
         For Each strFile As String In Directory.GetFiles(folderPath)
             ext = Path.GetExtension(strFile).ToLower
@@ -502,7 +502,7 @@ Partial Public Class frmMain
         If incSub = True Then
             For Each strFolder As String In Directory.GetDirectories(folderPath)
                 Try
-                    CollectTypedFiles(strFolder, True, FoundFiles)
+                    CollectFilesC2(strFolder, True, FoundFiles)
                 Catch ex As UnauthorizedAccessException
                 End Try
             Next

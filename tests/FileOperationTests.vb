@@ -15,7 +15,7 @@ Public Class FileOperationTests
         Next
         FormHost.SelectTask("File operations")
         FormHost.Reset(DialogResult.Yes)
-        FormHost.OnUi(Sub() FormHost.CallPrivate("AddAlternateFolder", folder, False))
+        FormHost.OnUi(Sub() FormHost.CallPrivate("AddFolderF1", folder, False))
         Return folder
     End Function
 
