@@ -4,7 +4,7 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Empties both C3 grids and both field lists and sets matching back to all fields, as
-    ''' ClearFileGrid does for E1.
+    ''' ClearListsE1 does for E1.
     ''' </summary>
     Private Sub SelectAllItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC3ClearAll.Click
         ClearGrids(dgvC3Files, dgvC3Folders)
@@ -113,7 +113,7 @@ Partial Public Class frmMain
     Private Sub SelectC3Files(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC3SelectFiles.Click
         Dim files() As String = PickFiles(cboC3TargetFileType.SelectedIndex, True)
         If files.Length > 0 Then
-            AddFilePaths(files)
+            AddFilesC3(files)
             RefreshExtensionOptions(sender, e)
         End If
     End Sub
@@ -135,7 +135,7 @@ Partial Public Class frmMain
         If cboC3TargetFileType.SelectedIndex <> 0 Then extension = StringLookup.GetString2(-871726769)
         Dim files() As String = Directory.GetFiles(folder, "*", If(chkC3SubFolders.Checked, SearchOption.AllDirectories, SearchOption.TopDirectoryOnly)) _
             .Where(Function(filePath) Path.GetExtension(filePath).ToLower() = extension).ToArray()
-        If files.Length > 0 Then AddFilePaths(files)
+        If files.Length > 0 Then AddFilesC3(files)
 
         UpdateFolderHeaderC3()
         AppUtils._workFolder = folder

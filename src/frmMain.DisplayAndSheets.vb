@@ -246,7 +246,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Config"
-    Private Sub AddSelectedSheet(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1AddCommonSheet.Click
+    Private Sub AddSelectedSheetE1(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1AddCommonSheet.Click
         If lstE1AllSheets.SelectedIndex >= 0 Then
             Dim szTextSelected As String = String.Empty
             ' The entry is added only if the checked list does not already contain it, so picking
@@ -260,13 +260,13 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub RemoveSelectedSheet(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1RemoveCommonSheet.Click
+    Private Sub RemoveSelectedSheetE1(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1RemoveCommonSheet.Click
         ' Only the highlighted entry is removed. Check marks do not decide what gets removed.
         If lstE1TargetCommonSheets.SelectedIndex >= 0 Then
             lstE1TargetCommonSheets.Items.RemoveAt(lstE1TargetCommonSheets.SelectedIndex)
         End If
     End Sub
-    Private Sub ClearFileGrid(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1ClearAll.Click
+    Private Sub ClearListsE1(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1ClearAll.Click
         ' Auto-sizing is turned off before the rows are cleared, and the headers are rebuilt
         ' afterwards so they show a count of zero.
         dgvE1Files.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
@@ -282,8 +282,8 @@ Partial Public Class frmMain
         lstE1TargetCommonSheets.Items.Clear()
     End Sub
 
-    Private Sub ClearSecondFileGrid(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE2ClearAll.Click
-        ' Same clearing order as ClearFileGrid, for the second file list.
+    Private Sub ClearListsE2(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE2ClearAll.Click
+        ' Same clearing order as ClearListsE1, for the second file list.
         dgvE2Files.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
         dgvE2Files.Rows.Clear()
         dgvE2Folders.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
@@ -295,7 +295,7 @@ Partial Public Class frmMain
         lstE2TargetCommonSheets.Items.Clear()
     End Sub
 
-    Private Sub RemoveSelectedFiles(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1DeleteFileItem.Click
+    Private Sub RemoveSelectedFilesE1(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1DeleteFileItem.Click
         Dim row As DataGridViewRow
         Dim t As Thread
         If dgvE1Files.SelectedRows.Count > 0 Then
@@ -408,7 +408,7 @@ Partial Public Class frmMain
     ''' then taken from the first path in the array. An empty array makes that index throw, and the
     ''' catch ends the call without changing the folder or the header.
     ''' </summary>
-    Private Sub AddFilePaths(ByVal szFiles As String())
+    Private Sub AddFilesC3(ByVal szFiles As String())
         Dim bFound As Boolean
         Dim szFile As String
         Dim row As DataGridViewRow

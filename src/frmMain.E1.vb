@@ -1,12 +1,12 @@
 Partial Public Class frmMain
 
-    Private Sub AddFilesAndStartLoader(ByVal files As String())
+    Private Sub AddWorkbooksE1(ByVal files As String())
         AddWorkbooks(files, dgvE1Files, AddressOf UpdateFileHeaderE1, AddressOf LoadSheetsE1)
     End Sub
 
     Private Sub SelectExcelFilesE1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE1SelectFiles.Click
         Dim files() As String = PickWorkbooks()
-        If files.Length > 0 Then AddFilesAndStartLoader(files)
+        If files.Length > 0 Then AddWorkbooksE1(files)
     End Sub
 
     Private Sub BrowseOutputFolderE1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE1OutputFilePath.Click
@@ -56,7 +56,7 @@ Partial Public Class frmMain
 
     Private Sub ResetConvert()
         If MsgBox(StringLookup.GetString2(-871726242), MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
-            ClearFileGrid(Nothing, Nothing)
+            ClearListsE1(Nothing, Nothing)
             chkE1SubFolders.Checked = False
             cboE1ExcelFileType.SelectedIndex = 0
             cboE1DelimitChar.SelectedIndex = 0

@@ -1,12 +1,12 @@
 Partial Public Class frmMain
 
-    Private Sub AddFilesAndStartScanner(ByVal files As String())
+    Private Sub AddWorkbooksE2(ByVal files As String())
         AddWorkbooks(files, dgvE2Files, AddressOf UpdateFileHeaderE2, AddressOf LoadSheetsE2)
     End Sub
 
     Private Sub SelectExcelFilesE2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE2SelectFiles.Click
         Dim files() As String = PickWorkbooks()
-        If files.Length > 0 Then AddFilesAndStartScanner(files)
+        If files.Length > 0 Then AddWorkbooksE2(files)
     End Sub
 
     Private Sub RemoveSelectedFoldersE2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE2DeleteFolderItem.Click
@@ -26,7 +26,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub ToggleOptionPanelE2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboE2DelimitChar.SelectedIndexChanged
+    Private Sub ToggleCustomDelimiterE2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboE2DelimitChar.SelectedIndexChanged
         If cboE2DelimitChar.SelectedIndex = 5 Then
             txtE2CustomDelimitChar.Visible = True
             txtE2CustomDelimitChar.Focus()
@@ -82,7 +82,7 @@ Partial Public Class frmMain
 
     Private Sub ResetExtract()
         If MsgBox(StringLookup.GetString2(-871726242), MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
-            ClearSecondFileGrid(Nothing, Nothing)
+            ClearListsE2(Nothing, Nothing)
             chkE2SubFolders.Checked = False
             cboE2ExcelFileType.SelectedIndex = 0
             cboE2DelimitChar.SelectedIndex = 0

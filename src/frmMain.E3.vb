@@ -1,10 +1,10 @@
 Partial Public Class frmMain
 
-    Private Sub AddFilesAndStartChecker(ByVal files As String())
+    Private Sub AddWorkbooksE3(ByVal files As String())
         AddWorkbooks(files, dgvE3Files, AddressOf UpdateFileHeaderE3, AddressOf LoadSheetsE3)
     End Sub
 
-    Private Sub ClearLists(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE3ClearAll.Click
+    Private Sub ClearListsE3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE3ClearAll.Click
         ClearGrids(dgvE3Files, dgvE3Folders)
         UpdateFileHeaderE3()
         UpdateFolderHeaderE3()
@@ -20,11 +20,11 @@ Partial Public Class frmMain
 
     Private Sub SelectExcelFilesE3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE3SelectFiles.Click
         Dim files() As String = PickWorkbooks()
-        If files.Length > 0 Then AddFilesAndStartChecker(files)
+        If files.Length > 0 Then AddWorkbooksE3(files)
     End Sub
 
     ''' <summary>
-    ''' Same steps as RemoveSelectedFiles, for dgvE3Files and LoadSheetsE3.
+    ''' Same steps as RemoveSelectedFilesE1, for dgvE3Files and LoadSheetsE3.
     ''' </summary>
     Private Sub RemoveSelectedFilesE3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE3DeleteFileItem.Click
         RemoveFileRows(dgvE3Files)

@@ -162,7 +162,7 @@ Partial Public Class frmMain
             Me.lstE3TargetCommonSheets.Items.Clear()
 
             Me.cboE3AnalyseSheets.SelectedIndex = 0
-            ClearLists(Nothing, Nothing)
+            ClearListsE3(Nothing, Nothing)
 
             Me.txtConsoleDisplay.Clear()
             ' This leaves preview mode selected, so an export after a reset needs no report path.

@@ -60,7 +60,7 @@ Partial Public Class frmMain
         If FoundFiles.Count > 0 Then
             ' Passes a typed String array. The receiver is only called when at least one file
             ' matched, so an empty or fully filtered folder adds only its folder row.
-            AddFilesAndStartLoader(FoundFiles.ToArray(GetType(String)))
+            AddWorkbooksE1(FoundFiles.ToArray(GetType(String)))
         End If
 
         'Update header
@@ -177,7 +177,7 @@ Partial Public Class frmMain
         CollectFilesE2(folderPath, incSub, FoundFiles)
         If FoundFiles.Count > 0 Then
             ' Called only when the filter matched at least one file.
-            AddFilesAndStartScanner(FoundFiles.ToArray(GetType(String)))
+            AddWorkbooksE2(FoundFiles.ToArray(GetType(String)))
         End If
 
         'Update header
@@ -188,7 +188,7 @@ Partial Public Class frmMain
     End Sub
     ''' <summary>
     ''' Same steps as AddFolderE1, applied to dgvE3Folders, with the files handed to
-    ''' AddFilesAndStartChecker.
+    ''' AddWorkbooksE3.
     ''' </summary>
     Private Sub AddFolderE3(ByVal folderPath As String, ByVal incSub As Boolean)
         Dim FileIsDup As Boolean
@@ -218,7 +218,7 @@ Partial Public Class frmMain
         ' The filter for this grid is read from cboE3ExcelFileType, not from a combobox of its own.
         CollectFilesE3(folderPath, incSub, FoundFiles)
         If FoundFiles.Count > 0 Then
-            AddFilesAndStartChecker(FoundFiles.ToArray(GetType(String)))
+            AddWorkbooksE3(FoundFiles.ToArray(GetType(String)))
         End If
 
         'Update header
@@ -513,7 +513,7 @@ Partial Public Class frmMain
     ''' Removes the selected folder rows and the dgvE1Files file rows that came from them. All paths
     ''' are compared in lower case, so a difference in letter case alone still matches.
     ''' </summary>
-    Private Sub RemoveSelectedFolders(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE1DeleteFolderItem.Click
+    Private Sub RemoveSelectedFoldersE1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE1DeleteFolderItem.Click
         If dgvE1Folders.SelectedRows.Count > 0 Then
             Dim ChkFile, SubFile As String
             Dim ChkFiles As New ArrayList
@@ -572,7 +572,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub ToggleOptionPanel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboE1DelimitChar.SelectedIndexChanged
+    Private Sub ToggleCustomDelimiterE1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboE1DelimitChar.SelectedIndexChanged
         ' Only index 5 shows the panel. Focus moves to it so the user can use its controls right
         ' away.
         If cboE1DelimitChar.SelectedIndex = 5 Then
@@ -587,7 +587,7 @@ Partial Public Class frmMain
     ''' Removes the selected rows, then restarts sheet loading for whichever file is now first in
     ''' the list.
     ''' </summary>
-    Private Sub RemoveSelectedAndStartScan(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE2DeleteFileItem.Click
+    Private Sub RemoveSelectedFilesE2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE2DeleteFileItem.Click
         If dgvE2Files.SelectedRows.Count > 0 Then
             For Each row As DataGridViewRow In dgvE2Files.SelectedRows
                 dgvE2Files.Rows.Remove(row)
@@ -620,7 +620,7 @@ Partial Public Class frmMain
     ''' Removes the selected rows from dgvC1Files and refreshes its count. An empty selection
     ''' only refreshes the count.
     ''' </summary>
-    Private Sub RemoveSelectedEntries(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC1DeleteFileItem.Click
+    Private Sub RemoveSelectedFilesC1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC1DeleteFileItem.Click
         If dgvC1Files.SelectedRows.Count > 0 Then
             For Each row As DataGridViewRow In dgvC1Files.SelectedRows
                 dgvC1Files.Rows.Remove(row)

@@ -19,7 +19,7 @@ Public Class CsvSubtractTests
                           Dim form As frmMain = FormHost.Form
                           FormHost.CallPrivate("SelectAllItems", Nothing, Nothing)
                           form.chkC3Header.Checked = header
-                          FormHost.CallPrivate("AddFilePaths", CObj(New String() {Path.Combine(source, "data.csv")}))
+                          FormHost.CallPrivate("AddFilesC3", CObj(New String() {Path.Combine(source, "data.csv")}))
                           FormHost.CallPrivate("RefreshExtensionOptions", Nothing, Nothing)
                           form.txtC3SubtractCsvFilePath.Text = Path.Combine(source, "remove.csv")
                           ' The run cuts the last character off the folder before its checks (the text

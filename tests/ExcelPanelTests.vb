@@ -46,7 +46,7 @@ Public Class ExcelPanelTests
         Dim folder As String = FormHost.NewFolder()
         Dim book As String = NewWorkbook(folder)
         FormHost.SelectTask("Excel to CSV/TXT")
-        ListFile("AddFilesAndStartLoader", book)
+        ListFile("AddWorkbooksE1", book)
         FormHost.OnUi(Sub()
                           F.cboE1DelimitChar.SelectedIndex = 5
                           F.txtE1CustomDelimitChar.Text = "#"
@@ -86,7 +86,7 @@ Public Class ExcelPanelTests
         Dim folder As String = FormHost.NewFolder()
         Dim book As String = NewWorkbook(folder)
         FormHost.SelectTask("Merge Excel to CSV/TXT")
-        ListFile("AddFilesAndStartScanner", book)
+        ListFile("AddWorkbooksE2", book)
         FormHost.OnUi(Sub()
                           F.cboE2DelimitChar.SelectedIndex = 2
                           F.chkE2Header.Checked = True
@@ -112,7 +112,7 @@ Public Class ExcelPanelTests
         IO.File.WriteAllText(IO.Path.Combine(folder, "Merged.txt"), "old")
         IO.File.WriteAllText(IO.Path.Combine(folder, "Merged(1).txt"), "old")
         FormHost.SelectTask("Merge Excel to CSV/TXT")
-        ListFile("AddFilesAndStartScanner", book)
+        ListFile("AddWorkbooksE2", book)
         FormHost.OnUi(Sub()
                           F.optE2MergeToTXT.Checked = True
                           F.txtE2OutputFolder.Text = folder
@@ -134,7 +134,7 @@ Public Class ExcelPanelTests
         Assert.False(FormHost.OnUi(Function() F.lstE3AllSheets.Visible))
         FormHost.OnUi(Sub() F.cboE3AnalyseSheets.SelectedIndex = 1)
         Assert.True(FormHost.OnUi(Function() F.lstE3AllSheets.Visible AndAlso F.cmdE3AddCommonSheet.Visible))
-        ListFile("AddFilesAndStartChecker", book)
+        ListFile("AddWorkbooksE3", book)
         FormHost.OnUi(Sub()
                           F.cboE3AnalyseSheets.SelectedIndex = 0
                           F.cboE3ExcelFileType.SelectedIndex = 2
