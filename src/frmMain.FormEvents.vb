@@ -1,26 +1,13 @@
 #Region " Imports "
 
-Imports System.Environment
-Imports System.Data.SqlClient
-Imports System.Text
-Imports System.Management
-Imports System.Diagnostics
-Imports System.Reflection
 Imports System.IO
 Imports System.Threading
-Imports EnvDTE
-Imports Microsoft.VisualBasic.Logging
 Imports System.Runtime.InteropServices
-Imports Ionic.Zip
 
 #End Region
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
-
-#Region " Variables "
-
-#End Region
 
 #Region " Windows API Overrides "
 
@@ -33,17 +20,14 @@ Partial Public Class frmMain
             ' be fully handled here.
             Case 74 'WM_COPYDATA
                 'The message contains data. Read the structure from the message parameter.
-                Dim structType As Type = AppUtils._copyDataBuffer.GetType()
                 Dim iMsg As Integer
-                Dim myPtr As IntPtr
-                AppUtils._copyDataBuffer = CType(m.GetLParam(structType), AppUtils.CopyDataStruct)
+                AppUtils._copyDataBuffer = CType(m.GetLParam(AppUtils._copyDataBuffer.GetType()), AppUtils.CopyDataStruct)
                 iMsg = CInt(AppUtils._copyDataBuffer._dwData)
                 ' The upper bound is _cbData - 1, so the array holds exactly _cbData bytes. A
                 ' count of zero gives an empty array and an empty string.
                 Dim strB(AppUtils._copyDataBuffer._cbData - 1) As Byte
-                myPtr = AppUtils._copyDataBuffer._lpData
                 ' Marshal the data from the unmanaged memory block to the managed memory block. 
-                If AppUtils._copyDataBuffer._cbData > 0 Then Marshal.Copy(myPtr, strB, 0, AppUtils._copyDataBuffer._cbData)
+                If AppUtils._copyDataBuffer._cbData > 0 Then Marshal.Copy(AppUtils._copyDataBuffer._lpData, strB, 0, AppUtils._copyDataBuffer._cbData)
                 ' The helper must send UTF-8 bytes; any other encoding decodes wrongly here.
                 Dim strData As String = System.Text.Encoding.UTF8.GetString(strB)
                 ' The event is signalled before acting on the code, so a waiting sender is
@@ -52,7 +36,7 @@ Partial Public Class frmMain
 
                 ' Codes not listed here are read and acknowledged, then ignored.
                 Select Case iMsg
-                    Case -6
+                    Case AppUtils.MessageKind.Finished
                         SetControlsEnabled(True)
                         Exit Sub
 
@@ -66,13 +50,13 @@ Partial Public Class frmMain
                         MsgBox(StringLookup.GetString2(-871699377), MsgBoxStyle.OkOnly, AppUtils._appTitle)
                         Exit Sub
 
-                    Case -3
+                    Case AppUtils.MessageKind.Log
                         DoMainDisplay(0, strData, Color.Black, True, True)
 
-                    Case -4
+                    Case AppUtils.MessageKind.Progress
                         DoStatusText(strData)
 
-                    Case -5
+                    Case AppUtils.MessageKind.Failure
                         MsgBox(strData, MsgBoxStyle.OkOnly, AppUtils._appTitle)
 
                     Case -7
@@ -118,7 +102,7 @@ Partial Public Class frmMain
 
 #End Region
 
-#Region " Form Shown "
+#Region " Form events "
 
     Private Sub ConfirmExit(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If MsgBox(StringLookup.GetString2(-871711046), MsgBoxStyle.Information + MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.No Then
@@ -154,7 +138,7 @@ Partial Public Class frmMain
         'Setup menus
         InitializeListBar()
         InitializeLayout()
-        ResizeToolbarWidth()
+        FitStatusTextWidth()
 
         'Set text information for the hint label and display it
         lblTopTitle.Text = StringLookup.GetString2(-871710873)
@@ -164,7 +148,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub OnStartClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub OnFormShown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         DoStatusText(StringLookup.GetString2(-871710938))
         ' Lets the status text paint before CheckLicenseStatus runs on the UI thread.
         Application.DoEvents()
@@ -183,12 +167,12 @@ Partial Public Class frmMain
 
         DoStatusText(StringLookup.GetString2(-871710913))
 
-        DisplayErrorToggle()
+        RefreshSettingsView()
 
     End Sub
 
 
-    Private Sub ResizeToolbarWidth()
+    Private Sub FitStatusTextWidth()
         'Change width of main nav bar to ensure contents fit on screen    
         slbMain2.Width = Me.Width - slbEncoding.Width
     End Sub

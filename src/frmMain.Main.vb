@@ -52,7 +52,7 @@ Partial Public Class frmMain
         If target Is pnlLicense Then
             RefreshLicenseView()
         ElseIf target Is pnlSettings Then
-            DisplayErrorToggle()
+            RefreshSettingsView()
         End If
     End Sub
 
@@ -379,7 +379,7 @@ Partial Public Class frmMain
     ''' Shows the saved output encoding on the settings panel, locked until Edit, and in the
     ''' status bar. Unsaved edits are dropped.
     ''' </summary>
-    Private Sub DisplayErrorToggle()
+    Private Sub RefreshSettingsView()
         Dim choice As Integer = AppUtils._encodingChoice
         If choice < 0 OrElse choice > 7 Then choice = AppUtils.EncodingChoice.Utf8
         EncodingRadios()(choice).Checked = True
@@ -414,11 +414,11 @@ Partial Public Class frmMain
         ' As in LoadConfig: Custom with no encoding name falls back to Utf8.
         If AppUtils._encodingChoice = AppUtils.EncodingChoice.Custom And AppUtils._encodingName.Trim() = String.Empty Then AppUtils._encodingChoice = AppUtils.EncodingChoice.Utf8
         AppUtils.SaveConfig()
-        DisplayErrorToggle()
+        RefreshSettingsView()
     End Sub
 
     Private Sub cmdSCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSCancel.Click
-        DisplayErrorToggle()
+        RefreshSettingsView()
     End Sub
 
     Private Sub optSEncodeOther_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles optSEncodeOther.CheckedChanged

@@ -29,7 +29,7 @@ Public Module FormHost
         ui.SetApartmentState(ApartmentState.STA)
         ui.Start()
         If Not shown.WaitOne(60000) Then Throw New TimeoutException("frmMain was not shown")
-        ' OnStartClick runs after the Shown handler above; let it finish.
+        ' OnFormShown runs after the Shown handler above; let it finish.
         OnUi(Sub() Application.DoEvents())
     End Sub
 
