@@ -1,6 +1,5 @@
 Imports System.Drawing
 Imports System.Windows.Forms
-Imports System.Management
 
 
 Partial Public Class frmMain

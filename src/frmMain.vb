@@ -1,7 +1,4 @@
 Imports System.Threading
-Imports System.Management
-Imports JigWork.LicenseManagement
-Imports JigWork.UserOptions
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmMain
