@@ -89,17 +89,17 @@ Partial Public Class frmMain
         Me.cmdConsoleRun.Enabled = False
         Me.cmdConsoleResetAll.Enabled = False
 
-        If _csvConverter IsNot Nothing Then
-            _csvConverter = Nothing
+        If _reportExporter IsNot Nothing Then
+            _reportExporter = Nothing
         End If
-        _csvConverter = New ReportExporter
+        _reportExporter = New ReportExporter
 
 
         For Each dr As DataGridViewRow In Me.dgvE3Files.Rows
             ' The same file can sit in more than one grid row; it is only passed to the exporter
             ' once.
-            If Not _csvConverter._sourceFiles.Contains(dr.Cells(0).Value.ToString) Then
-                _csvConverter._sourceFiles.Add(dr.Cells(0).Value.ToString)
+            If Not _reportExporter._sourceFiles.Contains(dr.Cells(0).Value.ToString) Then
+                _reportExporter._sourceFiles.Add(dr.Cells(0).Value.ToString)
             End If
         Next
 
@@ -108,32 +108,32 @@ Partial Public Class frmMain
             mys = CType(Item, String)
             ' Every entry in the source list must be a key in _e3SheetNames. A missing key makes the
             ' dictionary throw KeyNotFoundException.
-            _csvConverter._selectedColumns.Add(_e3SheetNames.Item(mys))
+            _reportExporter._selectedColumns.Add(_e3SheetNames.Item(mys))
         Next
 
         ' Preset 0 scans the columns from the files themselves, which is why the column check
         ' above skips that preset.
-        _csvConverter._scanFileColumns = IIf(Me.cboE3AnalyseSheets.SelectedIndex = 0, True, False)
+        _reportExporter._scanFileColumns = IIf(Me.cboE3AnalyseSheets.SelectedIndex = 0, True, False)
 
         If Me.chkE3Header.Checked Then
-            _csvConverter._outputMode = AppUtils.DataSpec.Whole
+            _reportExporter._outputMode = AppUtils.DataSpec.Whole
         Else
-            _csvConverter._outputMode = AppUtils.DataSpec.Condensed
+            _reportExporter._outputMode = AppUtils.DataSpec.Condensed
         End If
 
         If Me.optE3ShowReportDirectly.Checked Then
-            _csvConverter._postAction = ReportExporter.ReportAction.ByFolder
+            _reportExporter._postAction = ReportExporter.ReportAction.ByFolder
             ' Preview writes to a fixed file under the startup folder. ViewReport reads the same
             ' path, so the two string ids must stay the same.
-            _csvConverter._outputPath = Application.StartupPath & StringLookup.GetString2(-871697716)
+            _reportExporter._outputPath = Application.StartupPath & StringLookup.GetString2(-871697716)
         Else
-            _csvConverter._postAction = ReportExporter.ReportAction.ByFileName
+            _reportExporter._postAction = ReportExporter.ReportAction.ByFileName
             ' Unlike the checks above, tabs are trimmed here as well.
-            _csvConverter._outputPath = Me.txtE3ReportFilePath.Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf), CChar(vbTab))
+            _reportExporter._outputPath = Me.txtE3ReportFilePath.Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf), CChar(vbTab))
         End If
 
-        _csvConverter._outputFormat = AppUtils.OutputFormat.CSV 'default to CSV
-        _csvConverter.MainForm = Me
+        _reportExporter._outputFormat = AppUtils.OutputFormat.CSV 'default to CSV
+        _reportExporter.MainForm = Me
 
         If AppUtils._registrationSlotA.Edition = AppUtils.LicenseStatus.Unknown Then
             AppUtils._registrationSlotA.Edition = AppUtils._registrationSlotC.Edition
@@ -145,9 +145,9 @@ Partial Public Class frmMain
         End If
 
         If AppUtils._registration.Edition = AppUtils.LicenseStatus.Unknown Then
-            MsgBox(_csvConverter.GetLineEnding(), MsgBoxStyle.OkOnly, AppUtils._appTitle)
+            MsgBox(_reportExporter.GetLineEnding(), MsgBoxStyle.OkOnly, AppUtils._appTitle)
         End If
-        _csvConverter.StartExport()
+        _reportExporter.StartExport()
     End Sub
 
     Private Sub ResetSettings()

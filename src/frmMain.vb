@@ -482,7 +482,7 @@ Partial Public Class frmMain
     ''' events they raise reach this form only through AddHandler, never through a Handles clause.
     ''' </summary>
     Private _excelConverter As SpreadsheetToCsvExporter
-    Private _csvConverter As ReportExporter
+    Private _reportExporter As ReportExporter
     Private _csvMerger As CsvMerger
     Private _excelMerger As ExcelMerger
     Private _csvSubtractor As CsvSubtractor

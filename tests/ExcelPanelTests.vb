@@ -144,7 +144,7 @@ Public Class ExcelPanelTests
                       End Sub)
         FormHost.Run()
 
-        Dim x As ReportExporter = CType(Engine("_csvConverter"), ReportExporter)
+        Dim x As ReportExporter = CType(Engine("_reportExporter"), ReportExporter)
         Assert.Equal(New Object() {book}, x._sourceFiles.ToArray())
         Assert.True(x._scanFileColumns)
         Assert.Equal(AppUtils.DataSpec.Whole, x._outputMode)
