@@ -113,9 +113,7 @@ Partial Public Class frmMain
     ''' Adds every file whatever its extension, so no combobox affects this list.
     ''' </summary>
     Private Sub CollectAllFilesF1(ByVal folderPath As String, ByVal incSub As Boolean, ByRef FoundFiles As ArrayList)
-        Dim ext As String
         For Each strFile As String In Directory.GetFiles(folderPath)
-            ext = Path.GetExtension(strFile).ToLower
             FoundFiles.Add(strFile)
         Next
 

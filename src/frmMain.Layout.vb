@@ -664,8 +664,8 @@ Partial Public Class frmMain
         ' Item i is built from GetEncodings()(i), so its index matches the position in that array.
         ' Each entry is DisplayName, one lookup string, Name, then another. Code that recovers
         ' Name from the item text must use the same two strings.
-        For j11 As Int32 = 0 To System.Text.Encoding.GetEncodings().Length - 1
-            cboSEncodingOther.Items.Add(System.Text.Encoding.GetEncodings()(j11).DisplayName & StringLookup.GetString2(-871701065) & System.Text.Encoding.GetEncodings()(j11).Name & StringLookup.GetString2(-871701264))
+        For i As Int32 = 0 To System.Text.Encoding.GetEncodings().Length - 1
+            cboSEncodingOther.Items.Add(System.Text.Encoding.GetEncodings()(i).DisplayName & StringLookup.GetString2(-871701065) & System.Text.Encoding.GetEncodings()(i).Name & StringLookup.GetString2(-871701264))
         Next
 
         ' Disabled until a task is chosen.

@@ -87,7 +87,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub DisableForRun(ByVal panel As Panel)
         panel.Enabled = False
-        CType(lbrMain, Control).Enabled = False
+        lbrMain.Enabled = False
         cmdConsoleRun.Enabled = False
         cmdConsoleResetAll.Enabled = False
     End Sub

@@ -22,8 +22,8 @@ Partial Class frmTable
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim flvCase2Style As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
-        Dim ColumnHeaderStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
+        Dim ColumnHeaderStyle As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
+        Dim CellStyle As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmTable))
         Me.dgvTable = New System.Windows.Forms.DataGridView
         CType(Me.dgvTable, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -37,23 +37,23 @@ Partial Class frmTable
         Me.dgvTable.AllowUserToResizeRows = False
         Me.dgvTable.BackgroundColor = System.Drawing.Color.WhiteSmoke
         Me.dgvTable.ClipboardCopyMode = System.Windows.Forms.DataGridViewClipboardCopyMode.EnableWithoutHeaderText
-        flvCase2Style.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
-        flvCase2Style.BackColor = System.Drawing.SystemColors.Control
-        flvCase2Style.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        flvCase2Style.ForeColor = System.Drawing.SystemColors.WindowText
-        flvCase2Style.SelectionBackColor = System.Drawing.SystemColors.Highlight
-        flvCase2Style.SelectionForeColor = System.Drawing.SystemColors.HighlightText
-        flvCase2Style.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.dgvTable.ColumnHeadersDefaultCellStyle = flvCase2Style
+        ColumnHeaderStyle.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        ColumnHeaderStyle.BackColor = System.Drawing.SystemColors.Control
+        ColumnHeaderStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        ColumnHeaderStyle.ForeColor = System.Drawing.SystemColors.WindowText
+        ColumnHeaderStyle.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        ColumnHeaderStyle.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        ColumnHeaderStyle.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.dgvTable.ColumnHeadersDefaultCellStyle = ColumnHeaderStyle
         Me.dgvTable.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        ColumnHeaderStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
-        ColumnHeaderStyle2.BackColor = System.Drawing.SystemColors.Window
-        ColumnHeaderStyle2.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        ColumnHeaderStyle2.ForeColor = System.Drawing.Color.Black
-        ColumnHeaderStyle2.SelectionBackColor = System.Drawing.SystemColors.Highlight
-        ColumnHeaderStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
-        ColumnHeaderStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
-        Me.dgvTable.DefaultCellStyle = ColumnHeaderStyle2
+        CellStyle.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        CellStyle.BackColor = System.Drawing.SystemColors.Window
+        CellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        CellStyle.ForeColor = System.Drawing.Color.Black
+        CellStyle.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        CellStyle.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        CellStyle.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.dgvTable.DefaultCellStyle = CellStyle
         Me.dgvTable.Dock = System.Windows.Forms.DockStyle.Fill
         Me.dgvTable.Location = New System.Drawing.Point(0, 0)
         Me.dgvTable.Name = "dgvTable"
