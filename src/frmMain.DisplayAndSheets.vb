@@ -32,7 +32,7 @@ Partial Public Class frmMain
     Friend WithEvents GetPreviewLabel As Label
     Friend WithEvents GetToolStripStatusLabel01 As ToolStripStatusLabel
 
-#Region " Control Progress bar"
+#Region " Status text"
     Delegate Sub ReportStatusHandler(ByVal szText As String)
 
 
@@ -245,7 +245,7 @@ Partial Public Class frmMain
 
 #End Region
 
-#Region "Config"
+#Region "Sheet and file lists"
     Private Sub AddSelectedSheetE1(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1AddCommonSheet.Click
         If lstE1AllSheets.SelectedIndex >= 0 Then
             Dim szTextSelected As String = String.Empty

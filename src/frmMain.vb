@@ -472,7 +472,7 @@ Partial Public Class frmMain
     Friend WithEvents lblF1ConditionNote As System.Windows.Forms.Label
     Friend WithEvents chkF1RenCaseSensitive As System.Windows.Forms.CheckBox
 
-#Region "Constructor / Variable declaration"
+#Region "Variable declaration"
     ''' <summary>
     ''' Created with the form, before any lock on it is taken: a SyncLock on Nothing throws.
     ''' </summary>
