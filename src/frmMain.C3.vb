@@ -4,12 +4,12 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Empties both C3 grids and both field lists and sets matching back to all fields, as
-    ''' ClearFileGrid does for E1.
+    ''' ClearListsE1 does for E1.
     ''' </summary>
     Private Sub SelectAllItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC3ClearAll.Click
         ClearGrids(dgvC3Files, dgvC3Folders)
-        UpdateSheetCountHeaderWithModeThird()
-        UpdateSeventhGridHeader()
+        UpdateFileHeaderC3()
+        UpdateFolderHeaderC3()
         cboC3RemoveRecords.SelectedIndex = 0
         lstC3AllFields.Items.Clear()
         lstC3SelectedFields.Items.Clear()
@@ -113,7 +113,7 @@ Partial Public Class frmMain
     Private Sub SelectC3Files(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC3SelectFiles.Click
         Dim files() As String = PickFiles(cboC3TargetFileType.SelectedIndex, True)
         If files.Length > 0 Then
-            AddFilePaths(files)
+            AddFilesC3(files)
             RefreshExtensionOptions(sender, e)
         End If
     End Sub
@@ -135,16 +135,16 @@ Partial Public Class frmMain
         If cboC3TargetFileType.SelectedIndex <> 0 Then extension = StringLookup.GetString2(-871726769)
         Dim files() As String = Directory.GetFiles(folder, "*", If(chkC3SubFolders.Checked, SearchOption.AllDirectories, SearchOption.TopDirectoryOnly)) _
             .Where(Function(filePath) Path.GetExtension(filePath).ToLower() = extension).ToArray()
-        If files.Length > 0 Then AddFilePaths(files)
+        If files.Length > 0 Then AddFilesC3(files)
 
-        UpdateSeventhGridHeader()
+        UpdateFolderHeaderC3()
         AppUtils._workFolder = folder
         RefreshExtensionOptions(sender, e)
     End Sub
 
     Private Sub RemoveC3Files(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC3DeleteFileItem.Click
         RemoveFileRows(dgvC3Files)
-        UpdateSheetCountHeaderWithModeThird()
+        UpdateFileHeaderC3()
         RefreshExtensionOptions(sender, e)
     End Sub
 
@@ -163,8 +163,8 @@ Partial Public Class frmMain
             Next
             dgvC3Folders.Rows.Remove(folderRow)
         Next
-        UpdateSheetCountHeaderWithModeThird()
-        UpdateSeventhGridHeader()
+        UpdateFileHeaderC3()
+        UpdateFolderHeaderC3()
         RefreshExtensionOptions(sender, e)
     End Sub
 

@@ -32,7 +32,7 @@ Partial Public Class frmMain
     Friend WithEvents GetPreviewLabel As Label
     Friend WithEvents GetToolStripStatusLabel01 As ToolStripStatusLabel
 
-#Region " Control Progress bar"
+#Region " Status text"
     Delegate Sub ReportStatusHandler(ByVal szText As String)
 
 
@@ -59,7 +59,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region " DoE1LoadAllWorksheets"
-    Delegate Sub PopulateListHandler(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
+    Delegate Sub LoadE1WorksheetsHandler(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
 
     ''' <summary>
     ''' Fills the sheet combo for the first file list. Background loaders call it, so it re-enters
@@ -67,7 +67,7 @@ Partial Public Class frmMain
     ''' </summary>
     Sub DoE1LoadAllWorksheets(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
         If lstE1AllSheets.InvokeRequired Then
-            Dim d As New PopulateListHandler(AddressOf DoE1LoadAllWorksheets)
+            Dim d As New LoadE1WorksheetsHandler(AddressOf DoE1LoadAllWorksheets)
             Me.Invoke(d, New Object() {szExcelFilePath, alSheetname})
         Else
             Dim szSheetName As String = String.Empty
@@ -82,7 +82,7 @@ Partial Public Class frmMain
             End If
             lstE1AllSheets.Items.Clear()
             lstE1TargetCommonSheets.Items.Clear()
-            _delimiterNames.Clear()
+            _e1SheetNames.Clear()
 
             For Each data As String In alSheetname
                 szSheetName = data
@@ -93,7 +93,7 @@ Partial Public Class frmMain
                     ' reader returned it. The Contains check above keeps duplicates out of the
                     ' list, and the dictionary was cleared with the lists, so Add does not meet a
                     ' key twice.
-                    _delimiterNames.Add(szSheetName, data)
+                    _e1SheetNames.Add(szSheetName, data)
                 End If
             Next
         End If
@@ -101,13 +101,13 @@ Partial Public Class frmMain
 #End Region
 
 #Region "DoE2LoadAllWorksheets"
-    Delegate Sub RefreshListHandler(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
+    Delegate Sub LoadE2WorksheetsHandler(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
     ''' <summary>
     ''' Same steps as the first list, for the second file list and its own lookup.
     ''' </summary>
     Sub DoE2LoadAllWorksheets(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
         If lstE2AllSheets.InvokeRequired Then
-            Dim d As New RefreshListHandler(AddressOf DoE2LoadAllWorksheets)
+            Dim d As New LoadE2WorksheetsHandler(AddressOf DoE2LoadAllWorksheets)
             Me.Invoke(d, New Object() {szExcelFilePath, alSheetname})
         Else
             Dim szSheetName As String = String.Empty
@@ -119,13 +119,13 @@ Partial Public Class frmMain
             End If
             lstE2AllSheets.Items.Clear()
             lstE2TargetCommonSheets.Items.Clear()
-            _encodingNames.Clear()
+            _e2SheetNames.Clear()
             For Each data As String In alSheetname
                 szSheetName = data
                 AppUtils.TrimSlashes(szSheetName)
                 If Not lstE2AllSheets.Items.Contains(szSheetName) Then
                     lstE2AllSheets.Items.Add(szSheetName)
-                    _encodingNames.Add(szSheetName, data)
+                    _e2SheetNames.Add(szSheetName, data)
                 End If
             Next
         End If
@@ -136,13 +136,13 @@ Partial Public Class frmMain
 
 
 #Region "DoE3LoadAllWorksheets"
-    Delegate Sub ReloadItemsHandler(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
+    Delegate Sub LoadE3WorksheetsHandler(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
     ''' <summary>
-    ''' Same steps as the first list, for the third file list and its PathLookup.
+    ''' Same steps as the first list, for the third file list and its _e3SheetNames.
     ''' </summary>
     Sub DoE3LoadAllWorksheets(ByVal szExcelFilePath As String, ByVal alSheetname As ArrayList)
         If lstE3AllSheets.InvokeRequired Then
-            Dim d As New ReloadItemsHandler(AddressOf DoE3LoadAllWorksheets)
+            Dim d As New LoadE3WorksheetsHandler(AddressOf DoE3LoadAllWorksheets)
             Me.Invoke(d, New Object() {szExcelFilePath, alSheetname})
         Else
             Dim szSheetName As String = String.Empty
@@ -154,14 +154,14 @@ Partial Public Class frmMain
             End If
             lstE3AllSheets.Items.Clear()
             lstE3TargetCommonSheets.Items.Clear()
-            PathLookup.Clear()
+            _e3SheetNames.Clear()
 
             For Each data As String In alSheetname
                 szSheetName = data
                 AppUtils.TrimSlashes(szSheetName)
                 If Not lstE3AllSheets.Items.Contains(szSheetName) Then
                     lstE3AllSheets.Items.Add(szSheetName)
-                    PathLookup.Add(szSheetName, data)
+                    _e3SheetNames.Add(szSheetName, data)
                 End If
             Next
         End If
@@ -171,7 +171,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Main Display"
-    Delegate Sub ShowMessageHandler(ByVal szEncoding As String)
+    Delegate Sub StatusEncodingTextHandler(ByVal szEncoding As String)
 
     ''' <summary>
     ''' Shows text in the second status label, switching to the UI thread first when needed, under
@@ -179,7 +179,7 @@ Partial Public Class frmMain
     ''' </summary>
     Sub DoStatusEncodingText(ByVal szEncoding As String)
         If stsMain.InvokeRequired Then
-            Dim d As New ShowMessageHandler(AddressOf DoStatusEncodingText)
+            Dim d As New StatusEncodingTextHandler(AddressOf DoStatusEncodingText)
             Me.Invoke(d, New Object() {szEncoding})
         Else
             SyncLock _syncRoot
@@ -245,8 +245,8 @@ Partial Public Class frmMain
 
 #End Region
 
-#Region "Config"
-    Private Sub AddSelectedSheet(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1AddCommonSheet.Click
+#Region "Sheet and file lists"
+    Private Sub AddSelectedSheetE1(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1AddCommonSheet.Click
         If lstE1AllSheets.SelectedIndex >= 0 Then
             Dim szTextSelected As String = String.Empty
             ' The entry is added only if the checked list does not already contain it, so picking
@@ -260,21 +260,21 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub RemoveSelectedSheet(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1RemoveCommonSheet.Click
+    Private Sub RemoveSelectedSheetE1(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1RemoveCommonSheet.Click
         ' Only the highlighted entry is removed. Check marks do not decide what gets removed.
         If lstE1TargetCommonSheets.SelectedIndex >= 0 Then
             lstE1TargetCommonSheets.Items.RemoveAt(lstE1TargetCommonSheets.SelectedIndex)
         End If
     End Sub
-    Private Sub ClearFileGrid(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1ClearAll.Click
+    Private Sub ClearListsE1(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1ClearAll.Click
         ' Auto-sizing is turned off before the rows are cleared, and the headers are rebuilt
         ' afterwards so they show a count of zero.
         dgvE1Files.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
         dgvE1Files.Rows.Clear()
         dgvE1Folders.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
         dgvE1Folders.Rows.Clear()
-        UpdateFileCountHeader()
-        UpdateFileGridHeader()
+        UpdateFileHeaderE1()
+        UpdateFolderHeaderE1()
         ' Resetting to index 0 needs the combo to hold at least one item. Otherwise the assignment
         ' throws.
         cboE1ConvertSheets.SelectedIndex = 0
@@ -282,20 +282,20 @@ Partial Public Class frmMain
         lstE1TargetCommonSheets.Items.Clear()
     End Sub
 
-    Private Sub ClearSecondFileGrid(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE2ClearAll.Click
-        ' Same clearing order as ClearFileGrid, for the second file list.
+    Private Sub ClearListsE2(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE2ClearAll.Click
+        ' Same clearing order as ClearListsE1, for the second file list.
         dgvE2Files.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
         dgvE2Files.Rows.Clear()
         dgvE2Folders.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
         dgvE2Folders.Rows.Clear()
-        UpdateFileCountHeaderSecond()
-        UpdateSecondGridHeader()
+        UpdateFileHeaderE2()
+        UpdateFolderHeaderE2()
         cboE2MergeSheets.SelectedIndex = 0
         lstE2AllSheets.Items.Clear()
         lstE2TargetCommonSheets.Items.Clear()
     End Sub
 
-    Private Sub RemoveSelectedFiles(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1DeleteFileItem.Click
+    Private Sub RemoveSelectedFilesE1(ByVal sender As System.Object, ByVal e As EventArgs) Handles cmdE1DeleteFileItem.Click
         Dim row As DataGridViewRow
         Dim t As Thread
         If dgvE1Files.SelectedRows.Count > 0 Then
@@ -310,12 +310,12 @@ Partial Public Class frmMain
                 dgvE1Files.Columns(0).AutoSizeMode = Windows.Forms.DataGridViewAutoSizeColumnMode.None
             End If
         End If
-        UpdateFileCountHeader()
+        UpdateFileHeaderE1()
         If dgvE1Files.Rows.Count > 0 Then
             ' Sheet names for the first remaining file are re-read on a background thread so the
             ' form stays responsive. IsBackground keeps this thread from holding the process open
             ' on exit.
-            t = New Thread(AddressOf LoadSheetsForFile1)
+            t = New Thread(AddressOf LoadSheetsE1)
             t.IsBackground = True
             t.Start(dgvE1Files.Rows(0).Cells(0).Value)
         Else
@@ -335,7 +335,7 @@ Partial Public Class frmMain
     ''' Runs on a worker thread started with the file path as its argument. The display and
     ''' list-filling calls it makes move themselves onto the UI thread.
     ''' </summary>
-    Private Sub LoadSheetsForFile1(ByVal oExcelFilePath As Object)
+    Private Sub LoadSheetsE1(ByVal oExcelFilePath As Object)
         Dim alSheetname As New ArrayList
         DoMainDisplay(0, StringLookup.GetString2(-871726729) & Path.GetFileName(CStr(oExcelFilePath)) & StringLookup.GetString2(-871726795), Color.Black, True, True)
         Dim result As AppUtils.ResultCode = AppUtils._database.GetTableNames(CStr(oExcelFilePath), alSheetname)
@@ -343,10 +343,10 @@ Partial Public Class frmMain
         ' previously loaded file never remain. The reset happens even when the read fails or is
         ' cancelled, and on the UI thread, as the fill clears it again, so that two loaders never
         ' change it at once.
-        If _delimiterNames Is Nothing Then
-            _delimiterNames = New Dictionary(Of String, String)
+        If _e1SheetNames Is Nothing Then
+            _e1SheetNames = New Dictionary(Of String, String)
         Else
-            Me.Invoke(New MethodInvoker(AddressOf _delimiterNames.Clear))
+            Me.Invoke(New MethodInvoker(AddressOf _e1SheetNames.Clear))
         End If
         Select Case result
             Case AppUtils.ResultCode.Success
@@ -361,15 +361,15 @@ Partial Public Class frmMain
         End Select
     End Sub
 
-    Private Sub LoadSheetsForFile2(ByVal oExcelFilePath As Object)
+    Private Sub LoadSheetsE2(ByVal oExcelFilePath As Object)
         Dim alSheetname As New ArrayList
         DoMainDisplay(0, StringLookup.GetString2(-871726729) & Path.GetFileName(CStr(oExcelFilePath)) & StringLookup.GetString2(-871726795), Color.Black, True, True)
         Dim result As AppUtils.ResultCode = AppUtils._database.GetTableNames(CStr(oExcelFilePath), alSheetname)
         ' Same reset rule as the first loader, applied to the second list's lookup.
-        If _encodingNames Is Nothing Then
-            _encodingNames = New Dictionary(Of String, String)
+        If _e2SheetNames Is Nothing Then
+            _e2SheetNames = New Dictionary(Of String, String)
         Else
-            Me.Invoke(New MethodInvoker(AddressOf _encodingNames.Clear))
+            Me.Invoke(New MethodInvoker(AddressOf _e2SheetNames.Clear))
         End If
         Select Case result
             Case AppUtils.ResultCode.Success
@@ -382,15 +382,15 @@ Partial Public Class frmMain
         End Select
     End Sub
 
-    Private Sub LoadSheetsForFile3(ByVal oExcelFilePath As Object)
+    Private Sub LoadSheetsE3(ByVal oExcelFilePath As Object)
         Dim alSheetname As New ArrayList
         DoMainDisplay(0, StringLookup.GetString2(-871726729) & Path.GetFileName(CStr(oExcelFilePath)) & StringLookup.GetString2(-871726795), Color.Black, True, True)
         Dim result As AppUtils.ResultCode = AppUtils._database.GetTableNames(CStr(oExcelFilePath), alSheetname)
-        ' Same reset rule as the first loader, applied to PathLookup.
-        If PathLookup Is Nothing Then
-            PathLookup = New Dictionary(Of String, String)
+        ' Same reset rule as the first loader, applied to _e3SheetNames.
+        If _e3SheetNames Is Nothing Then
+            _e3SheetNames = New Dictionary(Of String, String)
         Else
-            Me.Invoke(New MethodInvoker(AddressOf PathLookup.Clear))
+            Me.Invoke(New MethodInvoker(AddressOf _e3SheetNames.Clear))
         End If
         Select Case result
             Case AppUtils.ResultCode.Success
@@ -408,7 +408,7 @@ Partial Public Class frmMain
     ''' then taken from the first path in the array. An empty array makes that index throw, and the
     ''' catch ends the call without changing the folder or the header.
     ''' </summary>
-    Private Sub AddFilePaths(ByVal szFiles As String())
+    Private Sub AddFilesC3(ByVal szFiles As String())
         Dim bFound As Boolean
         Dim szFile As String
         Dim row As DataGridViewRow
@@ -432,7 +432,7 @@ Partial Public Class frmMain
             ' not added.
             AppUtils._workFolder = Path.GetDirectoryName(szFiles(0))
             dgvC3Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-            UpdateSheetCountHeaderWithModeThird()
+            UpdateFileHeaderC3()
         Catch ex As Exception
         End Try
     End Sub
@@ -445,7 +445,7 @@ Partial Public Class frmMain
     ''' A count of 0 or 1 takes one suffix and 2 or more takes the other, so the header reads as the
     ''' count followed by the matching text.
     ''' </summary>
-    Private Sub UpdateFileGridHeader()
+    Private Sub UpdateFolderHeaderE1()
         If dgvE1Folders.Rows.Count <= 1 Then
             dgvE1Folders.Columns(0).HeaderText = dgvE1Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -453,7 +453,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateSecondGridHeader()
+    Private Sub UpdateFolderHeaderE2()
         If dgvE2Folders.Rows.Count <= 1 Then
             dgvE2Folders.Columns(0).HeaderText = dgvE2Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -461,7 +461,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateThirdGridHeader()
+    Private Sub UpdateFolderHeaderE3()
         If dgvE3Folders.Rows.Count <= 1 Then
             dgvE3Folders.Columns(0).HeaderText = dgvE3Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -469,7 +469,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateFourthGridHeader()
+    Private Sub UpdateFolderHeaderC1()
         If dgvC1Folders.Rows.Count <= 1 Then
             dgvC1Folders.Columns(0).HeaderText = dgvC1Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -477,7 +477,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateFifthGridHeader()
+    Private Sub UpdateFolderHeaderF1()
         If dgvF1Folders.Rows.Count <= 1 Then
             dgvF1Folders.Columns(0).HeaderText = dgvF1Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -485,7 +485,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateSixthGridHeader()
+    Private Sub UpdateFolderHeaderC2()
         If dgvC2Folders.Rows.Count <= 1 Then
             dgvC2Folders.Columns(0).HeaderText = dgvC2Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -493,7 +493,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateSeventhGridHeader()
+    Private Sub UpdateFolderHeaderC3()
         If dgvC3Folders.Rows.Count <= 1 Then
             dgvC3Folders.Columns(0).HeaderText = dgvC3Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -501,7 +501,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateEighthGridHeader()
+    Private Sub UpdateFolderHeaderC4()
         If dgvC4Folders.Rows.Count <= 1 Then
             dgvC4Folders.Columns(0).HeaderText = dgvC4Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -509,7 +509,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateNinthGridHeader()
+    Private Sub UpdateFolderHeaderC5()
         If dgvC5Folders.Rows.Count <= 1 Then
             dgvC5Folders.Columns(0).HeaderText = dgvC5Folders.Rows.Count & StringLookup.GetString2(-871726766)
         Else
@@ -520,7 +520,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Same singular and plural rule, using the file-count suffixes.
     ''' </summary>
-    Private Sub UpdateFileCountHeader()
+    Private Sub UpdateFileHeaderE1()
         If dgvE1Files.Rows.Count <= 1 Then
             dgvE1Files.Columns(0).HeaderText = dgvE1Files.Rows.Count & StringLookup.GetString2(-871726704)
         Else
@@ -528,7 +528,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateFileCountHeaderSecond()
+    Private Sub UpdateFileHeaderE2()
         If dgvE2Files.Rows.Count <= 1 Then
             dgvE2Files.Columns(0).HeaderText = dgvE2Files.Rows.Count & StringLookup.GetString2(-871726704)
         Else
@@ -536,7 +536,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateFileCountHeaderThird()
+    Private Sub UpdateFileHeaderE3()
         If dgvE3Files.Rows.Count <= 1 Then
             dgvE3Files.Columns(0).HeaderText = dgvE3Files.Rows.Count & StringLookup.GetString2(-871726704)
         Else
@@ -547,7 +547,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Same rule, using the sheet-count suffixes.
     ''' </summary>
-    Private Sub UpdateSheetCountHeader()
+    Private Sub UpdateFileHeaderF1()
         If dgvF1Files.Rows.Count <= 1 Then
             dgvF1Files.Columns(0).HeaderText = dgvF1Files.Rows.Count & StringLookup.GetString2(-871726659)
         Else
@@ -560,7 +560,7 @@ Partial Public Class frmMain
     ''' index, including -1 for no selection, gets the alternative. The initial value equals the
     ''' index-0 wording.
     ''' </summary>
-    Private Sub UpdateSheetCountHeaderWithMode()
+    Private Sub UpdateFileHeaderC1()
         Dim szMode As String = StringLookup.GetString2(-871726506)
         If cboC1TargetFileType.SelectedIndex = 0 Then
             szMode = StringLookup.GetString2(-871726506)
@@ -577,9 +577,9 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Same as UpdateSheetCountHeaderWithMode, driven by cboC2TargetFileType for dgvC2Files.
+    ''' Same as UpdateFileHeaderC1, driven by cboC2TargetFileType for dgvC2Files.
     ''' </summary>
-    Private Sub UpdateSheetCountHeaderWithModeSecond()
+    Private Sub UpdateFileHeaderC2()
         Dim szMode As String = StringLookup.GetString2(-871726506)
         If cboC2TargetFileType.SelectedIndex = 0 Then
             szMode = StringLookup.GetString2(-871726506)
@@ -594,10 +594,10 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Same as UpdateSheetCountHeaderWithMode, driven by cboC3TargetFileType for dgvC3Files, and
+    ''' Same as UpdateFileHeaderC1, driven by cboC3TargetFileType for dgvC3Files, and
     ''' refreshed after paths are added.
     ''' </summary>
-    Private Sub UpdateSheetCountHeaderWithModeThird()
+    Private Sub UpdateFileHeaderC3()
         Dim szMode As String = StringLookup.GetString2(-871726506)
         If cboC3TargetFileType.SelectedIndex = 0 Then
             szMode = StringLookup.GetString2(-871726506)
@@ -612,9 +612,9 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Same as UpdateSheetCountHeaderWithMode, driven by cboC4TargetFileType for dgvC4Files.
+    ''' Same as UpdateFileHeaderC1, driven by cboC4TargetFileType for dgvC4Files.
     ''' </summary>
-    Private Sub UpdateSheetCountHeaderWithModeFourth()
+    Private Sub UpdateFileHeaderC4()
         Dim szMode As String = StringLookup.GetString2(-871726506)
         If cboC4TargetFileType.SelectedIndex = 0 Then
             szMode = StringLookup.GetString2(-871726506)

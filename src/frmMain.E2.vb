@@ -1,16 +1,16 @@
 Partial Public Class frmMain
 
-    Private Sub AddFilesAndStartScanner(ByVal files As String())
-        AddWorkbooks(files, dgvE2Files, AddressOf UpdateFileCountHeaderSecond, AddressOf LoadSheetsForFile2)
+    Private Sub AddWorkbooksE2(ByVal files As String())
+        AddWorkbooks(files, dgvE2Files, AddressOf UpdateFileHeaderE2, AddressOf LoadSheetsE2)
     End Sub
 
     Private Sub SelectExcelFilesE2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE2SelectFiles.Click
         Dim files() As String = PickWorkbooks()
-        If files.Length > 0 Then AddFilesAndStartScanner(files)
+        If files.Length > 0 Then AddWorkbooksE2(files)
     End Sub
 
     Private Sub RemoveSelectedFoldersE2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE2DeleteFolderItem.Click
-        RemoveFolderRows(dgvE2Folders, dgvE2Files, chkE2SubFolders.Checked, AddressOf UpdateFileCountHeaderSecond, AddressOf UpdateSecondGridHeader)
+        RemoveFolderRows(dgvE2Folders, dgvE2Files, chkE2SubFolders.Checked, AddressOf UpdateFileHeaderE2, AddressOf UpdateFolderHeaderE2)
     End Sub
 
     Private Sub AddSelectedSheetE2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdE2AddCommonSheet.Click
@@ -26,7 +26,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub ToggleOptionPanelE2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboE2DelimitChar.SelectedIndexChanged
+    Private Sub ToggleCustomDelimiterE2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboE2DelimitChar.SelectedIndexChanged
         If cboE2DelimitChar.SelectedIndex = 5 Then
             txtE2CustomDelimitChar.Visible = True
             txtE2CustomDelimitChar.Focus()
@@ -58,7 +58,7 @@ Partial Public Class frmMain
         AddListedFiles(dgvE2Files, _excelMerger.Files)
         _excelMerger.ScanSources = (cboE2MergeSheets.SelectedIndex = 0)
         For Each item As String In lstE2TargetCommonSheets.Items
-            _excelMerger.SelectedSheets.Add(_encodingNames(item))
+            _excelMerger.SelectedSheets.Add(_e2SheetNames(item))
         Next
         _excelMerger.OutputFolder = outFolder
         _excelMerger.FormatMode = HeaderModeOf(chkE2Header, cboE2Header)
@@ -82,7 +82,7 @@ Partial Public Class frmMain
 
     Private Sub ResetExtract()
         If MsgBox(StringLookup.GetString2(-871726242), MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
-            ClearSecondFileGrid(Nothing, Nothing)
+            ClearListsE2(Nothing, Nothing)
             chkE2SubFolders.Checked = False
             cboE2ExcelFileType.SelectedIndex = 0
             cboE2DelimitChar.SelectedIndex = 0

@@ -1,5 +1,5 @@
 ' Designer code of frmMain: creates, names and places every control of the form.
-' InitializeLayout (frmMain_Designer.vb) runs at Load and then moves the eleven panels out of
+' InitializeLayout (frmMain.Layout.vb) runs at Load and then moves the eleven panels out of
 ' their four containers into spcMain.Panel2 and sizes them.
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form

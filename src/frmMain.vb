@@ -1,7 +1,4 @@
 Imports System.Threading
-Imports System.Management
-Imports JigWork.LicenseManagement
-Imports JigWork.UserOptions
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmMain
@@ -475,7 +472,7 @@ Partial Public Class frmMain
     Friend WithEvents lblF1ConditionNote As System.Windows.Forms.Label
     Friend WithEvents chkF1RenCaseSensitive As System.Windows.Forms.CheckBox
 
-#Region "Constructor / Variable declaration"
+#Region "Variable declaration"
     ''' <summary>
     ''' Created with the form, before any lock on it is taken: a SyncLock on Nothing throws.
     ''' </summary>
@@ -485,7 +482,7 @@ Partial Public Class frmMain
     ''' events they raise reach this form only through AddHandler, never through a Handles clause.
     ''' </summary>
     Private _excelConverter As SpreadsheetToCsvExporter
-    Private _csvConverter As ReportExporter
+    Private _reportExporter As ReportExporter
     Private _csvMerger As CsvMerger
     Private _excelMerger As ExcelMerger
     Private _csvSubtractor As CsvSubtractor
@@ -499,15 +496,15 @@ Partial Public Class frmMain
     ''' a key already present. Lookups of names taken from user choices therefore need ContainsKey
     ''' or TryGetValue.
     ''' </summary>
-    Dim _delimiterNames As Dictionary(Of String, String)
-    Dim _encodingNames As Dictionary(Of String, String)
+    Dim _e1SheetNames As Dictionary(Of String, String)
+    Dim _e2SheetNames As Dictionary(Of String, String)
     ''' <summary>
     ''' This is also private through Dim. Keys compare with whatever comparer the dictionary is
     ''' built with, and the default one is ordinal and case-sensitive. Two spellings of the same
     ''' Windows path that differ only in letter case count as separate keys unless a
     ''' case-insensitive comparer is passed in.
     ''' </summary>
-    Dim PathLookup As Dictionary(Of String, String)
+    Dim _e3SheetNames As Dictionary(Of String, String)
     ''' <summary>
     ''' A Thread object can run only once, and calling Start again after it finishes throws
     ''' ThreadStateException, so each run needs a new Thread. A new Thread is a foreground thread
