@@ -6,7 +6,7 @@ Partial Public Class frmMain
     ''' Empties both C3 grids and both field lists and sets matching back to all fields, as
     ''' ClearFileGrid does for E1.
     ''' </summary>
-    Private Sub SelectAllItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC3ClearAll.Click
+    Private Sub ClearC3Lists(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC3ClearAll.Click
         ClearGrids(dgvC3Files, dgvC3Folders)
         UpdateSheetCountHeaderWithModeThird()
         UpdateSeventhGridHeader()
@@ -19,12 +19,12 @@ Partial Public Class frmMain
     ''' Fills lstC3AllFields with the field names of the first listed file, read with the panel's
     ''' options as the run reads them, and empties lstC3SelectedFields.
     ''' </summary>
-    Private Sub RefreshExtensionOptions(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LoadC3Fields(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim names As ArrayList = Nothing
         If dgvC3Files.Rows.Count > 0 Then
             Dim filePath As String = dgvC3Files.Rows(0).Cells(0).Value.ToString
             Dim qualifier As String = CsvSubtractor.QualifierOf(CType(cboC3FieldEnclosureChar.SelectedIndex, AppUtils.ScopeKind))
-            ' The escape as SaveLicenseEntry hands it to the run.
+            ' The escape as RunSubtract hands it to the run.
             Dim escape As String = StringLookup.GetString2(-871701495)
             Dim marker As String = String.Empty
             Dim header As String = String.Empty
@@ -114,7 +114,7 @@ Partial Public Class frmMain
         Dim files() As String = PickFiles(cboC3TargetFileType.SelectedIndex, True)
         If files.Length > 0 Then
             AddFilePaths(files)
-            RefreshExtensionOptions(sender, e)
+            LoadC3Fields(sender, e)
         End If
     End Sub
 
@@ -139,13 +139,13 @@ Partial Public Class frmMain
 
         UpdateSeventhGridHeader()
         AppUtils._workFolder = folder
-        RefreshExtensionOptions(sender, e)
+        LoadC3Fields(sender, e)
     End Sub
 
     Private Sub RemoveC3Files(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC3DeleteFileItem.Click
         RemoveFileRows(dgvC3Files)
         UpdateSheetCountHeaderWithModeThird()
-        RefreshExtensionOptions(sender, e)
+        LoadC3Fields(sender, e)
     End Sub
 
     ''' <summary>
@@ -165,7 +165,7 @@ Partial Public Class frmMain
         Next
         UpdateSheetCountHeaderWithModeThird()
         UpdateSeventhGridHeader()
-        RefreshExtensionOptions(sender, e)
+        LoadC3Fields(sender, e)
     End Sub
 
     Private Sub BrowseSubtractFile(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC3SubtractCsvFilePath.Click
@@ -208,7 +208,7 @@ Partial Public Class frmMain
     Private Sub ToggleC3Header(ByVal sender As Object, ByVal e As EventArgs) Handles chkC3Header.CheckedChanged
         cboC3Header.Enabled = chkC3Header.Checked
         lblC3Header.Enabled = chkC3Header.Checked
-        RefreshExtensionOptions(sender, e)
+        LoadC3Fields(sender, e)
     End Sub
 
     ''' <summary>

@@ -13,7 +13,7 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' The C4 run, on the pattern of SaveLicenseEntry: checks, the UI disabled, a new engine, the
+    ''' The C4 run, on the pattern of RunSubtract: checks, the UI disabled, a new engine, the
     ''' trial box, Run.
     ''' </summary>
     Private Sub RunArchive()

@@ -345,7 +345,7 @@ Partial Public Class frmMain
                 RunExtract()
 
             Case AppUtils.ModeFlag.License
-                SaveLicenseEntry()
+                RunSubtract()
 
             Case AppUtils.ModeFlag.Scan
                 StartScan()
@@ -381,7 +381,7 @@ Partial Public Class frmMain
                 ResetExtract()
 
             Case AppUtils.ModeFlag.License
-                ResetForm()
+                ResetSubtract()
 
             Case AppUtils.ModeFlag.Scan
                 ResetForm2()

@@ -5,7 +5,7 @@ Partial Public Class frmMain
 
 #Region "Events"
 
-    Private Sub SaveLicenseEntry()
+    Private Sub RunSubtract()
 
         ' Run basic input checks here
 
@@ -40,8 +40,8 @@ Partial Public Class frmMain
             End If
         End If
 
-        ' Index 5 is the entry that shows TextBox1 in ToggleCustomFilterBox, so that entry needs
-        ' text.
+        ' Index 5 is the entry that shows txtC3CustomDelimitChar in ToggleC3DelimiterBox, so that
+        ' entry needs text.
         If cboC3DelimitChar.SelectedIndex = 5 Then
             If txtC3CustomDelimitChar.Text = String.Empty Then
                 MsgBox(StringLookup.GetString2(-871726386), MsgBoxStyle.Information, AppUtils._appTitle)
@@ -50,8 +50,8 @@ Partial Public Class frmMain
             End If
         End If
 
-        ' Index 0 of ComboBox082 turns matching off. Otherwise index 4 of ComboBox092 needs text
-        ' in TextBox04.
+        ' Index 0 of cboC3RemoveCommentLines turns matching off. Otherwise index 4 of
+        ' cboC3CommentChars needs text in txtC3CommentChars.
         If cboC3RemoveCommentLines.SelectedIndex > 0 Then
             If cboC3CommentChars.SelectedIndex = 4 Then
                 If txtC3CommentChars.Text = String.Empty Then
@@ -272,7 +272,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ResetForm()
+    Private Sub ResetSubtract()
 
         ' Nothing changes unless the user answers Yes.
         If MsgBox(StringLookup.GetString2(-871726242), MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
@@ -290,7 +290,7 @@ Partial Public Class frmMain
             cboC3RemoveCommentLines.SelectedIndex = 0
             cboC3CommentChars.SelectedIndex = 0
             txtC3CommentChars.Clear()
-            Call SelectAllItems(Nothing, Nothing)
+            Call ClearC3Lists(Nothing, Nothing)
             txtConsoleDisplay.Clear()
 
             ' Results exist only if a run has already created the subtractor.
@@ -303,7 +303,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ToggleCustomFilterBox(ByVal e As Object, ByVal m As System.EventArgs) Handles cboC3DelimitChar.SelectedIndexChanged
+    Private Sub ToggleC3DelimiterBox(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboC3DelimitChar.SelectedIndexChanged
 
         If cboC3DelimitChar.SelectedIndex = 5 Then
             txtC3CustomDelimitChar.Visible = True
@@ -312,7 +312,7 @@ Partial Public Class frmMain
             txtC3CustomDelimitChar.Visible = False
         End If
 
-        Call RefreshExtensionOptions(Nothing, Nothing)
+        Call LoadC3Fields(Nothing, Nothing)
 
     End Sub
 
@@ -576,7 +576,7 @@ Partial Public Class frmMain
     ''' Same rebuild, driven by scope. This keeps the grouping texts in step with the scope choice
     ''' used for the separator.
     ''' </summary>
-    Private Sub RebuildSecondaryItems(ByVal e As Object, ByVal m As System.EventArgs) Handles cboC3FieldEnclosureChar.SelectedIndexChanged
+    Private Sub RebuildC3EscapeItems(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboC3FieldEnclosureChar.SelectedIndexChanged
 
         Dim CurSel As Integer = cboC3EscapeEnclosureChar.SelectedIndex
         cboC3EscapeEnclosureChar.Items.Clear()

@@ -17,10 +17,10 @@ Public Class CsvSubtractTests
         FormHost.SelectTask("Subtract CSV records")
         FormHost.OnUi(Sub()
                           Dim form As frmMain = FormHost.Form
-                          FormHost.CallPrivate("SelectAllItems", Nothing, Nothing)
+                          FormHost.CallPrivate("ClearC3Lists", Nothing, Nothing)
                           form.chkC3Header.Checked = header
                           FormHost.CallPrivate("AddFilePaths", CObj(New String() {Path.Combine(source, "data.csv")}))
-                          FormHost.CallPrivate("RefreshExtensionOptions", Nothing, Nothing)
+                          FormHost.CallPrivate("LoadC3Fields", Nothing, Nothing)
                           form.txtC3SubtractCsvFilePath.Text = Path.Combine(source, "remove.csv")
                           ' The run cuts the last character off the folder before its checks (the text
                           ' it cuts is hidden), so the folder is typed with a trailing separator.
