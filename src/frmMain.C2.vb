@@ -150,7 +150,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ResetForm2()
+    Private Sub ResetScan()
 
         If MsgBox(StringLookup.GetString2(-871726242), MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
             ClearScanLists(Nothing, Nothing)

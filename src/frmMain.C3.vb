@@ -212,7 +212,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' As ToggleOptionControls does for C1: index 0 turns comment handling off, index 4 asks for
+    ''' As ToggleC1CommentOptions does for C1: index 0 turns comment handling off, index 4 asks for
     ''' the custom marker.
     ''' </summary>
     Private Sub ToggleC3CommentOptions(ByVal sender As Object, ByVal e As EventArgs) Handles cboC3CommentChars.SelectedIndexChanged

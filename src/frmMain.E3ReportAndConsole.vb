@@ -384,7 +384,7 @@ Partial Public Class frmMain
                 ResetSubtract()
 
             Case AppUtils.ModeFlag.Scan
-                ResetForm2()
+                ResetScan()
 
             Case AppUtils.ModeFlag.Analysis
                 ResetForm3()

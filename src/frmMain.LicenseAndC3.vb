@@ -237,7 +237,7 @@ Partial Public Class frmMain
     ''' because the list always holds exactly two items again, so an index of -1, 0 or 1 stays
     ''' valid.
     ''' </summary>
-    Private Sub RebuildPeriodItems(ByVal e As System.Object, ByVal m As System.EventArgs) Handles cboE1FieldEnclosureChar.SelectedIndexChanged
+    Private Sub RebuildE1EscapeItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboE1FieldEnclosureChar.SelectedIndexChanged
 
         Dim CurSel As Integer = cboE1EscapeEnclosureChar.SelectedIndex
         cboE1EscapeEnclosureChar.Items.Clear()
@@ -254,9 +254,9 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Same rebuild as RebuildPeriodItems, driven by ComboBox04.
+    ''' Same rebuild as RebuildE1EscapeItems, driven by cboE2FieldEnclosureChar.
     ''' </summary>
-    Private Sub RebuildUnitItems(ByVal e As System.Object, ByVal m As System.EventArgs) Handles cboE2FieldEnclosureChar.SelectedIndexChanged
+    Private Sub RebuildE2EscapeItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboE2FieldEnclosureChar.SelectedIndexChanged
 
         Dim CurSel As Integer = cboE2EscapeEnclosureChar.SelectedIndex
         cboE2EscapeEnclosureChar.Items.Clear()
@@ -592,7 +592,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ToggleCustomFieldBox(ByVal e As Object, ByVal m As System.EventArgs) Handles cboC1DelimitChar.SelectedIndexChanged
+    Private Sub ToggleC1DelimiterBox(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboC1DelimitChar.SelectedIndexChanged
 
         ' The custom field box is cleared every time index 5 is chosen, so earlier text is not
         ' kept.
@@ -606,11 +606,11 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub NoOpHandler(ByVal e As Object, ByVal m As System.EventArgs)
+    Private Sub NoOpHandler(ByVal sender As Object, ByVal e As System.EventArgs)
 
     End Sub
 
-    Private Sub ToggleOptionControls(ByVal e As Object, ByVal m As System.EventArgs) Handles cboC1CommentChars.SelectedIndexChanged
+    Private Sub ToggleC1CommentOptions(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboC1CommentChars.SelectedIndexChanged
 
         ' Index 0 disables both captions and hides the box. Index 4 shows a cleared box and moves
         ' focus to it.
@@ -632,9 +632,9 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ToggleSecondaryOptions(ByVal e As Object, ByVal m As System.EventArgs) Handles cboC2CommentChars.SelectedIndexChanged
+    Private Sub ToggleC2CommentOptions(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboC2CommentChars.SelectedIndexChanged
 
-        ' Same pattern as ToggleOptionControls, driven by ComboBox05.
+        ' Same pattern as ToggleC1CommentOptions, driven by cboC2CommentChars.
         If cboC2CommentChars.SelectedIndex = 0 Then
             cboC2RemoveCommentLines.Enabled = False
             lblC2RemoveCommentLines.Enabled = False

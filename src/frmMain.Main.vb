@@ -291,7 +291,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' As RebuildPeriodItems does for E1: item 0 of escape names the enclosure chosen in enclosure,
+    ''' As RebuildE1EscapeItems does for E1: item 0 of escape names the enclosure chosen in enclosure,
     ''' and the selection is kept.
     ''' </summary>
     Private Sub FillEscapeItems(ByVal enclosure As ComboBox, ByVal escape As ComboBox)
