@@ -150,7 +150,7 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Removes the selected folders and their listed files, those of their sub-folders too when
-    ''' chkC3SubFolders is checked, as RemoveSelectedFolders2 does for C4.
+    ''' chkC3SubFolders is checked, as RemoveC4Folders does for C4.
     ''' </summary>
     Private Sub RemoveC3Folders(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC3DeleteFolderItem.Click
         For Each folderRow As DataGridViewRow In dgvC3Folders.SelectedRows

@@ -128,7 +128,7 @@ Partial Public Class frmMain
             For Each box As TextBox In tpgRemoveRows.Controls.OfType(Of TextBox)()
                 box.Clear()
             Next
-            ClearAll(Nothing, Nothing)
+            ClearC4Lists(Nothing, Nothing)
             lstC4AllFields.Items.Clear()
             lstC4SelectedFields.Items.Clear()
             txtConsoleDisplay.Clear()
@@ -151,7 +151,7 @@ Partial Public Class frmMain
     Private Sub SelectC4Files(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4SelectFiles.Click
         Dim files() As String = PickFiles(cboC4TargetFileType.SelectedIndex, True)
         If files.Length > 0 Then
-            AddFilesToGrid2(files)
+            AddC4FilePaths(files)
             LoadC4Fields(sender, e)
         End If
     End Sub
@@ -186,7 +186,7 @@ Partial Public Class frmMain
         For Each row As DataGridViewRow In dgvC4Folders.Rows
             If Directory.Exists(row.Cells(0).Value.ToString) Then
                 Dim files() As String = Directory.GetFiles(row.Cells(0).Value.ToString).Where(Function(filePath) Path.GetExtension(filePath).ToLower() = extension).ToArray()
-                If files.Length > 0 Then AddFilesToGrid2(files)
+                If files.Length > 0 Then AddC4FilePaths(files)
             End If
         Next
 

@@ -4,7 +4,7 @@ Option Explicit On
 Partial Public Class frmMain
     Inherits Form
 
-#Region "Functions b"
+#Region "C4 folder list"
 
     Private Sub AddFolder(ByVal folderPath As String, ByVal includeSubfolders As Boolean)
 
@@ -34,7 +34,7 @@ Partial Public Class frmMain
         Call CollectFiles(folderPath, includeSubfolders, files)
 
         If files.Count > 0 Then
-            Call AddFilesToGrid2(CType(files.ToArray(GetType(String)), String()))
+            Call AddC4FilePaths(CType(files.ToArray(GetType(String)), String()))
         End If
 
         Call UpdateEighthGridHeader()
@@ -45,7 +45,7 @@ Partial Public Class frmMain
 
 #End Region
 
-#Region "Events b"
+#Region "C4 file list"
 
     Private Sub CollectFiles(ByVal folderPath As String, ByVal includeSubfolders As Boolean, ByRef files As ArrayList)
 
@@ -88,7 +88,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub AddFilesToGrid2(ByVal filePaths() As String)
+    Private Sub AddC4FilePaths(ByVal filePaths() As String)
 
         Try
 
@@ -124,9 +124,9 @@ Partial Public Class frmMain
 
 #End Region
 
-#Region "Events c"
+#Region "C4 list and output folder buttons"
 
-    Private Sub RemoveSelectedRows(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4DeleteFileItem.Click
+    Private Sub RemoveC4Files(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4DeleteFileItem.Click
 
         If dgvC4Files.SelectedRows.Count > 0 Then
             For Each row As DataGridViewRow In dgvC4Files.SelectedRows
@@ -143,7 +143,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub RemoveSelectedFolders2(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4DeleteFolderItem.Click
+    Private Sub RemoveC4Folders(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4DeleteFolderItem.Click
 
         If dgvC4Folders.SelectedRows.Count > 0 Then
 
@@ -212,7 +212,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ClearAll(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4ClearAll.Click
+    Private Sub ClearC4Lists(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4ClearAll.Click
 
         dgvC4Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
         dgvC4Files.Rows.Clear()
@@ -225,7 +225,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub BrowseFolder(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4OutputFolderPath.Click
+    Private Sub BrowseC4OutputFolder(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4OutputFolderPath.Click
 
         ' The dialog starts at the typed folder if it exists, otherwise at the last used folder.
         If IO.Directory.Exists(txtC4OutputFolderPath.Text) Then
@@ -244,7 +244,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub OpenFolder(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4ViewOutputFolder.Click
+    Private Sub OpenC4OutputFolder(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4ViewOutputFolder.Click
 
         Try
 

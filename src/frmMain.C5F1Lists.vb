@@ -394,7 +394,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub UpdateSecondBoxVisibility(ByVal sender As Object, ByVal e As EventArgs) Handles cboC4DelimitChar.SelectedIndexChanged
+	Private Sub ToggleC4DelimiterBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC4DelimitChar.SelectedIndexChanged
 		If cboC4DelimitChar.SelectedIndex = 5 Then
 			txtC4CustomDelimitChar.Clear()
 			txtC4CustomDelimitChar.Visible = True

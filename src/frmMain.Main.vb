@@ -307,7 +307,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' As BrowseFolder does for C4: the folder dialog starts at the folder typed in box, else at
+    ''' As BrowseC4OutputFolder does for C4: the folder dialog starts at the folder typed in box, else at
     ''' the work folder, and the folder picked goes to box.
     ''' </summary>
     Private Sub PickOutputFolder(ByVal box As TextBox)
@@ -342,7 +342,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' As OpenFolder does for C4 (with ofFile, as OpenOutputFolder2 does for C5's report file):
+    ''' As OpenC4OutputFolder does for C4 (with ofFile, as OpenOutputFolder2 does for C5's report file):
     ''' opens the folder typed, or the folder of the file typed, in the shell's folder window. A
     ''' text of spaces and line breaks alone does nothing; a folder that does not exist gives a
     ''' message; a failure is ignored.

@@ -18,8 +18,8 @@ Public Class CsvRemoveTests
         File.WriteAllText(input, Lines("1,a,x", "2,b,x", "3,c,x", "4,d,x", "5,e,x", "6,f,x"))
         FormHost.SelectTask("Remove rows/columns")
         FormHost.OnUi(Sub()
-                          FormHost.CallPrivate("ClearAll", Nothing, Nothing)
-                          FormHost.CallPrivate("AddFilesToGrid2", CObj(New String() {input}))
+                          FormHost.CallPrivate("ClearC4Lists", Nothing, Nothing)
+                          FormHost.CallPrivate("AddC4FilePaths", CObj(New String() {input}))
                           FormHost.CallPrivate("LoadC4Fields", Nothing, Nothing)
                           FormHost.Form.txtC4OutputFolderPath.Text = output
                           setup(FormHost.Form)
