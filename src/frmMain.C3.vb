@@ -56,7 +56,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Shows ofdMain for the file type at typeIndex, as BrowseFiles does, and returns the files
+    ''' Shows ofdMain for the file type at typeIndex, as SelectC5Files does, and returns the files
     ''' picked: none when the dialog was cancelled.
     ''' </summary>
     Private Function PickFiles(ByVal typeIndex As Integer, ByVal multiselect As Boolean) As String()
@@ -89,7 +89,7 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' Shows fbdMain for a folder of files of the type at typeIndex, as ChooseFolder does, and
+    ''' Shows fbdMain for a folder of files of the type at typeIndex, as SelectC5Folder does, and
     ''' returns the folder picked: empty when the dialog was cancelled.
     ''' </summary>
     Private Function PickFolder(ByVal typeIndex As Integer) As String

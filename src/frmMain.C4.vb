@@ -165,7 +165,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' As ApplyModeFilter does for C5: the default delimiter of the type, the listed files of the
+    ''' As ApplyC5FileType does for C5: the default delimiter of the type, the listed files of the
     ''' other type dropped and the files of the type in the listed folders added.
     ''' </summary>
     Private Sub ApplyC4FileType(ByVal sender As Object, ByVal e As EventArgs) Handles cboC4TargetFileType.SelectedIndexChanged

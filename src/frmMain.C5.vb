@@ -1,6 +1,6 @@
 Partial Public Class frmMain
 
-    Private Sub RebuildEscapeItems(ByVal e As System.Object, ByVal m As System.EventArgs) Handles cboC5FieldEnclosureChar.SelectedIndexChanged
+    Private Sub RebuildC5EscapeItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboC5FieldEnclosureChar.SelectedIndexChanged
         FillEscapeItems(cboC5FieldEnclosureChar, cboC5EscapeEnclosureChar)
     End Sub
 

@@ -5,14 +5,14 @@ Partial Public Class frmMain
 
 #Region "Main Form Controls"
 
-#Region "Code Parse Tab Controls"
+#Region "C5 panel, C4 delimiter box and F1 lists"
 
 	''' <summary>
 	''' Switching the file type sets the category to a matching default and then re-filters both
 	''' lists. dgvC5Files rows of the other type are dropped, and files from the dgvC5Folders folders
 	''' are added again.
 	''' </summary>
-	Private Sub ApplyModeFilter(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5TargetFileType.SelectedIndexChanged
+	Private Sub ApplyC5FileType(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5TargetFileType.SelectedIndexChanged
 		If cboC5TargetFileType.SelectedIndex = 0 Then
 			cboC5DelimitChar.SelectedIndex = 0
 			gpC5CsvFileFormat.Text = StringLookup.GetString2(-871710125)
@@ -66,7 +66,7 @@ Partial Public Class frmMain
 							If Path.GetExtension(folderFiles(index)).ToLower = StringLookup.GetString2(-871726780) Then
 							Else
 								' Non-matching entries are blanked rather than removed, so
-								' AddFilePaths2 gets the full array with empty strings where files
+								' AddC5FilePaths gets the full array with empty strings where files
 								' were skipped.
 								folderFiles(index) = String.Empty
 							End If
@@ -77,13 +77,13 @@ Partial Public Class frmMain
 							End If
 					End Select
 				Next
-				Me.AddFilePaths2(folderFiles)
+				Me.AddC5FilePaths(folderFiles)
 			End If
 		Next
 		UpdateHeaderCount()
 	End Sub
 
-	Private Sub BrowseFiles(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5SelectFiles.Click
+	Private Sub SelectC5Files(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5SelectFiles.Click
 		Select Case cboC5TargetFileType.SelectedIndex
 			Case 0
 				ofdMain.Filter = StringLookup.GetString2(-871726894)
@@ -145,7 +145,7 @@ Partial Public Class frmMain
 		UpdateHeaderCount()
 	End Sub
 
-	Private Sub RemoveSelectedRows4(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5DeleteFileItem.Click
+	Private Sub RemoveC5Files(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5DeleteFileItem.Click
 		If dgvC5Files.SelectedRows.Count > 0 Then
 			Dim row As DataGridViewRow
 			For Each row In dgvC5Files.SelectedRows
@@ -160,7 +160,7 @@ Partial Public Class frmMain
 		UpdateHeaderCount()
 	End Sub
 
-	Private Sub ClearAllRows(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5ClearAll.Click
+	Private Sub ClearC5Lists(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5ClearAll.Click
 		dgvC5Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
 		dgvC5Files.Rows.Clear()
 		dgvC5Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
@@ -169,7 +169,7 @@ Partial Public Class frmMain
 		Me.UpdateNinthGridHeader()
 	End Sub
 
-	Private Sub UpdateExtraBoxVisibility(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5DelimitChar.SelectedIndexChanged
+	Private Sub ToggleC5DelimiterBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5DelimitChar.SelectedIndexChanged
 		If cboC5DelimitChar.SelectedIndex = 5 Then
 			txtC5CustomDelimitChar.Clear()
 			txtC5CustomDelimitChar.Visible = True
@@ -179,7 +179,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub UpdateSecondExtraBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5Linefeed.SelectedIndexChanged
+	Private Sub ToggleC5LinefeedBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5Linefeed.SelectedIndexChanged
 		If cboC5Linefeed.SelectedIndex = 4 Then
 			txtC5CustomLinefeed.Clear()
 			txtC5CustomLinefeed.Visible = True
@@ -189,7 +189,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub UpdateThirdExtraBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5CommentChars.SelectedIndexChanged
+	Private Sub ToggleC5CommentBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5CommentChars.SelectedIndexChanged
 		If cboC5CommentChars.SelectedIndex = 0 Then
 			txtC5CommentChars.Visible = False
 		ElseIf cboC5CommentChars.SelectedIndex = 4 Then
@@ -201,7 +201,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub UpdateEnabledStates(ByVal sender As Object, ByVal e As EventArgs) Handles optC5ShowReportDirectly.CheckedChanged
+	Private Sub ToggleC5ReportPath(ByVal sender As Object, ByVal e As EventArgs) Handles optC5ShowReportDirectly.CheckedChanged
 		lblC5ReportFilePath.Enabled = Not optC5ShowReportDirectly.Checked
 		txtC5ReportFilePath.Enabled = Not optC5ShowReportDirectly.Checked
 		cmdC5ReportFilePath.Enabled = Not optC5ShowReportDirectly.Checked
@@ -209,7 +209,7 @@ Partial Public Class frmMain
 		cmdC5ShowAnalysisReport.Enabled = Not optC5ShowReportDirectly.Checked
 	End Sub
 
-	Private Sub BrowseOutputFile(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5ReportFilePath.Click
+	Private Sub BrowseC5ReportFile(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5ReportFilePath.Click
 		sfdMain.Filter = StringLookup.GetString2(-871719879)
 		sfdMain.Title = StringLookup.GetString2(-871719713)
 		sfdMain.FileName = String.Empty
@@ -224,7 +224,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub OpenOutputFolder2(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5BrowseReportFilePath.Click
+	Private Sub OpenC5ReportFolder(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5BrowseReportFilePath.Click
 		Try
 			' A blank or whitespace-only path returns without a message. Any exception from path
 			' handling or Process.Start is caught here, so the button then does nothing.
@@ -245,7 +245,7 @@ Partial Public Class frmMain
 		End Try
 	End Sub
 
-	Private Sub ShowReport(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5ShowAnalysisReport.Click
+	Private Sub ShowC5Report(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC5ShowAnalysisReport.Click
 		If optC5ShowReportDirectly.Checked Then
 			If dgvC5Files.Rows.Count > 0 Then
 				' This default report path must stay equal to the one RunAnalysis writes to when
@@ -367,11 +367,11 @@ Partial Public Class frmMain
 		_analysis.Start()
 	End Sub
 
-	Private Sub ResetForm3()
+	Private Sub ResetAnalysis()
 		If MsgBox(StringLookup.GetString2(-871726242), MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
-			' ClearAllRows does not use its sender or event arguments, so Nothing is passed for
+			' ClearC5Lists does not use its sender or event arguments, so Nothing is passed for
 			' both.
-			ClearAllRows(Nothing, Nothing)
+			ClearC5Lists(Nothing, Nothing)
 			chkC5SubFolders.Checked = False
 			cboC5TargetFileType.SelectedIndex = 0
 			chkC5Header.Checked = False

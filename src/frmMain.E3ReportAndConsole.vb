@@ -387,7 +387,7 @@ Partial Public Class frmMain
                 ResetScan()
 
             Case AppUtils.ModeFlag.Analysis
-                ResetForm3()
+                ResetAnalysis()
 
             Case AppUtils.ModeFlag.Import
                 ResetImport()
@@ -404,7 +404,7 @@ Partial Public Class frmMain
         End Select
     End Sub
 
-    Private Sub ChooseFolder(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdC5SelectFolder.Click
+    Private Sub SelectC5Folder(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdC5SelectFolder.Click
         ' If the remembered folder no longer exists, the dialog falls back to the startup folder.
         If Directory.Exists(AppUtils._workFolder) Then
             Me.fbdMain.SelectedPath = AppUtils._workFolder
@@ -437,7 +437,7 @@ Partial Public Class frmMain
         '1. checkt the folder path is duplicated?
         For Each dr As DataGridViewRow In Me.dgvC5Folders.Rows
             ' Folders are compared case-insensitively. A folder that is already listed is still
-            ' rescanned, and the new files are deduplicated in AddFilePaths2.
+            ' rescanned, and the new files are deduplicated in AddC5FilePaths.
             If dr.Cells(0).Value.ToString.ToLower = FileDirectory.ToLower Then
                 bFolderNameCheck = True
                 Exit For
@@ -458,8 +458,8 @@ Partial Public Class frmMain
 
         '3. update the job file to the table
         If alFilePaths.Count > 0 Then
-            ' Only called with at least one path, because AddFilePaths2 reads sFilePaths(0).
-            AddFilePaths2(CType(alFilePaths.ToArray(GetType(String)), String()))
+            ' Only called with at least one path, because AddC5FilePaths reads sFilePaths(0).
+            AddC5FilePaths(CType(alFilePaths.ToArray(GetType(String)), String()))
         End If
 
         UpdateNinthGridHeader()
@@ -513,7 +513,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub AddFilePaths2(ByVal sFilePaths() As String)
+    Private Sub AddC5FilePaths(ByVal sFilePaths() As String)
         Dim bFolderNameCheck As Boolean
 
         Try
@@ -552,24 +552,24 @@ Partial Public Class frmMain
 
     End Sub
     Private Sub UpdateHeaderCount()
-        Dim mstime As String = "CIF"
+        Dim sFileType As String = "CIF"
 
         If Me.cboC5TargetFileType.SelectedIndex = 0 Then
-            mstime = "CIF"
+            sFileType = "CIF"
         Else
-            mstime = "RT"
+            sFileType = "RT"
         End If
 
         ' The count goes into the header text, e.g. 0 rows gives "0 CIF to be processed" and 3
         ' rows gives "3 CIFs to be processed". Any index other than 0 shows RT.
         If Me.dgvC5Files.Rows.Count <= 1 Then
-            Me.dgvC5Files.Columns(0).HeaderText = CStr(Me.dgvC5Files.Rows.Count) & " " & mstime & " to be processed" 'Ex 1 CIF to be processed
+            Me.dgvC5Files.Columns(0).HeaderText = CStr(Me.dgvC5Files.Rows.Count) & " " & sFileType & " to be processed" 'Ex 1 CIF to be processed
         Else
-            Me.dgvC5Files.Columns(0).HeaderText = CStr(Me.dgvC5Files.Rows.Count) & " " & mstime & "s to be processed" 'Ex CIFs to be processed
+            Me.dgvC5Files.Columns(0).HeaderText = CStr(Me.dgvC5Files.Rows.Count) & " " & sFileType & "s to be processed" 'Ex CIFs to be processed
         End If
     End Sub
 
-    Private Sub RemoveSelectedRows3(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdC5DeleteFolderItem.Click
+    Private Sub RemoveC5Folders(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdC5DeleteFolderItem.Click
         If Me.dgvC5Folders.SelectedRows.Count > 0 Then
             Dim alCompareRemoveFiles As New ArrayList
 

@@ -323,7 +323,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' As BrowseOutputFile does for C5: the save dialog with filter and title, starting at the work
+    ''' As BrowseC5ReportFile does for C5: the save dialog with filter and title, starting at the work
     ''' folder; the file picked goes to box and its folder becomes the work folder.
     ''' </summary>
     Private Sub PickOutputFile(ByVal filter As String, ByVal title As String, ByVal box As TextBox)
@@ -342,7 +342,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' As OpenC4OutputFolder does for C4 (with ofFile, as OpenOutputFolder2 does for C5's report file):
+    ''' As OpenC4OutputFolder does for C4 (with ofFile, as OpenC5ReportFolder does for C5's report file):
     ''' opens the folder typed, or the folder of the file typed, in the shell's folder window. A
     ''' text of spaces and line breaks alone does nothing; a folder that does not exist gives a
     ''' message; a failure is ignored.
