@@ -3,17 +3,17 @@ Imports System.IO
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub AddSelectedItem(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3AddCommonSheet.Click
+    Private Sub AddSelectedSheetE3(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3AddCommonSheet.Click
         If Me.lstE3AllSheets.SelectedIndex >= 0 Then
-            Dim mys As String = lstE3AllSheets.Items(lstE3AllSheets.SelectedIndex).ToString
+            Dim sItem As String = lstE3AllSheets.Items(lstE3AllSheets.SelectedIndex).ToString
             ' No duplicates are allowed, so each chosen column reaches the exporter only once.
-            If Not Me.lstE3TargetCommonSheets.Items.Contains(mys) Then
-                Me.lstE3TargetCommonSheets.Items.Add(mys)
+            If Not Me.lstE3TargetCommonSheets.Items.Contains(sItem) Then
+                Me.lstE3TargetCommonSheets.Items.Add(sItem)
             End If
         End If
     End Sub
 
-    Private Sub RemoveSelectedItem(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3RemoveCommonSheet.Click
+    Private Sub RemoveSelectedSheetE3(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3RemoveCommonSheet.Click
         If Me.lstE3TargetCommonSheets.SelectedIndex >= 0 Then
             Me.lstE3TargetCommonSheets.Items.RemoveAt(Me.lstE3TargetCommonSheets.SelectedIndex)
         End If
@@ -22,7 +22,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' A save dialog is used, so the report file does not have to exist yet.
     ''' </summary>
-    Private Sub ChooseInputFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3ReportFilePath.Click
+    Private Sub BrowseReportFileE3(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3ReportFilePath.Click
 
         Me.sfdMain.Filter = StringLookup.GetString2(-871719879)
         Me.sfdMain.Title = StringLookup.GetString2(-871719713)
@@ -44,18 +44,18 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub OpenOutputFolder(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3BrowseReportFilePath.Click
+    Private Sub OpenReportFolderE3(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3BrowseReportFilePath.Click
         Try
             ' CChar(vbCrLf) keeps only the carriage return; the separate vbLf entry covers the
             ' line feed. A blank or whitespace-only path does nothing.
             If Me.txtE3ReportFilePath.Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf)) <> String.Empty Then
                 If IO.Directory.Exists(IO.Path.GetDirectoryName(Me.txtE3ReportFilePath.Text)) Then
-                    Dim sipsi As New ProcessStartInfo
-                    sipsi.FileName = IO.Path.GetDirectoryName(Me.txtE3ReportFilePath.Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf)))
-                    sipsi.WindowStyle = ProcessWindowStyle.Normal
+                    Dim startInfo As New ProcessStartInfo
+                    startInfo.FileName = IO.Path.GetDirectoryName(Me.txtE3ReportFilePath.Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf)))
+                    startInfo.WindowStyle = ProcessWindowStyle.Normal
 
                     'show the processing folder with windows explorer
-                    Process.Start(sipsi)
+                    Process.Start(startInfo)
                 Else
                     MsgBox("The directory path is not existing and cannot open." & _
                            vbNewLine & "You may type a new path to save report." & _
@@ -103,12 +103,12 @@ Partial Public Class frmMain
             End If
         Next
 
-        Dim mys As String
+        Dim sItem As String
         For Each Item In Me.lstE3TargetCommonSheets.Items
-            mys = CType(Item, String)
+            sItem = CType(Item, String)
             ' Every entry in the source list must be a key in PathLookup. A missing key makes the
             ' dictionary throw KeyNotFoundException.
-            _csvConverter._selectedColumns.Add(PathLookup.Item(mys))
+            _csvConverter._selectedColumns.Add(PathLookup.Item(sItem))
         Next
 
         ' Preset 0 scans the columns from the files themselves, which is why the column check
@@ -123,7 +123,7 @@ Partial Public Class frmMain
 
         If Me.optE3ShowReportDirectly.Checked Then
             _csvConverter._postAction = ReportExporter.ReportAction.ByFolder
-            ' Preview writes to a fixed file under the startup folder. ViewReport reads the same
+            ' Preview writes to a fixed file under the startup folder. ShowReportE3 reads the same
             ' path, so the two string ids must stay the same.
             _csvConverter._outputPath = Application.StartupPath & StringLookup.GetString2(-871697716)
         Else
@@ -150,7 +150,7 @@ Partial Public Class frmMain
         _csvConverter.StartExport()
     End Sub
 
-    Private Sub ResetSettings()
+    Private Sub ResetExport()
         ' Nothing is reset unless the user answers Yes.
         If MsgBox(StringLookup.GetString2(-871726242), MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
             Me.chkE3Subfolders.Checked = False
@@ -239,23 +239,23 @@ Partial Public Class frmMain
             Dim fieldsep As String = StringLookup.GetString2(-871701432)
             Dim rcrdsep As String = StringLookup.GetString2(-871701487)
             Dim HeadTitle() As String
-            Dim enDataFileType As AppUtils.EditionKind = AppUtils.EditionKind.Undefined
-            Dim SecondRowData As String = String.Empty
-            Dim SaveDlgCommaTabChar As String = String.Empty
+            Dim enLineBreakKind As AppUtils.EditionKind = AppUtils.EditionKind.Undefined
+            Dim sHeaderLine As String = String.Empty
+            Dim sFileDelimiter As String = String.Empty
             Dim sFirstRowData As String = String.Empty
             Dim fTableForm As New frmTable()
 
-            Dim DateTimeString As String = String.Empty
+            Dim sColumnTitle As String = String.Empty
             If File.Exists(szReportPath) Then
-                If AppUtils.ExportWriter.HandleFile(szReportPath, String.Empty, tempFileID, SaveDlgCommaTabChar, SecondRowData, sFirstRowData, enDataFileType, True) = AppUtils.ResultCode.Success Then
+                If AppUtils.ExportWriter.HandleFile(szReportPath, String.Empty, tempFileID, sFileDelimiter, sHeaderLine, sFirstRowData, enLineBreakKind, True) = AppUtils.ResultCode.Success Then
                     '1. set the column header information
-                    HeadTitle = Split(SecondRowData, CommaTabChar)
+                    HeadTitle = Split(sHeaderLine, CommaTabChar)
                     fTableForm.dgvTable.ReadOnly = True
 
                     For i As Integer = 0 To HeadTitle.Length - 1
-                        DateTimeString = HeadTitle(i).Trim(CChar(" "), CChar(vbTab))
+                        sColumnTitle = HeadTitle(i).Trim(CChar(" "), CChar(vbTab))
 
-                        fTableForm.dgvTable.Columns.Add("Column" & CStr(i), DateTimeString)
+                        fTableForm.dgvTable.Columns.Add("Column" & CStr(i), sColumnTitle)
                         ' Column names follow the pattern Column0, Column1, and so on by position;
                         ' sorting is turned off so rows stay in the order they were read from the
                         ' file.
@@ -263,7 +263,7 @@ Partial Public Class frmMain
                     Next
 
                     If AppUtils.ExportWriter.HandleFile(szReportPath, True) = AppUtils.ResultCode.Success Then 'no error for loading the data file
-                        Status = AppUtils.ExportWriter.HandleFile(0, sFirstRowData, readpos, SaveDlgCommaTabChar, rcrdsep)
+                        Status = AppUtils.ExportWriter.HandleFile(0, sFirstRowData, readpos, sFileDelimiter, rcrdsep)
 
                         Do
                             sReportData = String.Empty
@@ -311,7 +311,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub ViewReport(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3ShowAnalysisReport.Click
+    Private Sub ShowReportE3(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3ShowAnalysisReport.Click
         ' In preview mode the table opens only when files are listed. A path that does not exist
         ' shows nothing, because DoShowAnalysisReport checks the file first.
         If Me.optE3ShowReportDirectly.Checked Then
@@ -323,7 +323,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub ToggleInputControls(ByVal sender As Object, ByVal e As System.EventArgs) Handles optE3ShowReportDirectly.CheckedChanged
+    Private Sub ToggleReportPathE3(ByVal sender As Object, ByVal e As System.EventArgs) Handles optE3ShowReportDirectly.CheckedChanged
         ' The report path controls only matter when saving to a file, so they are disabled while
         ' preview is chosen.
         Me.lblE3ReportFilePath.Enabled = Not Me.optE3ShowReportDirectly.Checked
@@ -334,8 +334,8 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub RunCurrentAction(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdConsoleRun.Click
-        ' The status line is cleared before any action; the reset path in RunCurrentUndo leaves it
-        ' as it is.
+        ' The status line is cleared before any action; the reset path in ResetCurrentAction
+        ' leaves it as it is.
         DoStatusText(String.Empty)
         Select Case AppUtils._modeFlag
             Case AppUtils.ModeFlag.Convert
@@ -369,7 +369,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub RunCurrentUndo(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdConsoleResetAll.Click
+    Private Sub ResetCurrentAction(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdConsoleResetAll.Click
         ' Each mode's reset is paired with its action in RunCurrentAction. A mode not listed here
         ' does nothing.
         Select Case AppUtils._modeFlag
@@ -396,7 +396,7 @@ Partial Public Class frmMain
                 ResetArchive()
 
             Case AppUtils.ModeFlag.Export
-                ResetSettings()
+                ResetExport()
 
             Case AppUtils.ModeFlag.FileOperation
                 ResetReportSettings()
