@@ -404,7 +404,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub BrowseFolder3(ByVal sender As Object, ByVal e As EventArgs) Handles cmdF1SelectFolder.Click
+	Private Sub SelectF1Folder(ByVal sender As Object, ByVal e As EventArgs) Handles cmdF1SelectFolder.Click
 		If System.IO.Directory.Exists(AppUtils._workFolder) Then
 			fbdMain.SelectedPath = AppUtils._workFolder
 		Else
@@ -419,7 +419,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub RemoveSelectedWithSubfolders(ByVal sender As Object, ByVal e As EventArgs) Handles cmdF1DeleteFolderItem.Click
+	Private Sub RemoveF1Folders(ByVal sender As Object, ByVal e As EventArgs) Handles cmdF1DeleteFolderItem.Click
 		If dgvF1Folders.SelectedRows.Count > 0 Then
 			Dim removedFiles As New ArrayList
 			Dim row As DataGridViewRow
@@ -472,7 +472,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub BrowseAddFiles(ByVal sender As Object, ByVal e As EventArgs) Handles cmdF1SelectFiles.Click
+	Private Sub SelectF1Files(ByVal sender As Object, ByVal e As EventArgs) Handles cmdF1SelectFiles.Click
 
 		Me.ofdMain.Filter = StringLookup.GetString2(-871720821)
 		Me.ofdMain.FileName = String.Empty
@@ -492,7 +492,7 @@ Partial Public Class frmMain
 		End If
 	End Sub
 
-	Private Sub RemoveSelectedSecondList(ByVal sender As Object, ByVal e As EventArgs) Handles cmdF1DeleteFileItem.Click
+	Private Sub RemoveF1Files(ByVal sender As Object, ByVal e As EventArgs) Handles cmdF1DeleteFileItem.Click
 		If dgvF1Files.SelectedRows.Count > 0 Then
 			Dim row As DataGridViewRow
 			For Each row In dgvF1Files.SelectedRows
@@ -507,7 +507,7 @@ Partial Public Class frmMain
 		UpdateSheetCountHeader()
 	End Sub
 
-	Private Sub ClearBothLists(ByVal sender As Object, ByVal e As EventArgs) Handles cmdF1ClearAll.Click
+	Private Sub ClearF1Lists(ByVal sender As Object, ByVal e As EventArgs) Handles cmdF1ClearAll.Click
 		dgvF1Files.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
 		dgvF1Files.Rows.Clear()
 		dgvF1Folders.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.None

@@ -171,7 +171,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub ResetReportSettings()
+    Private Sub ResetFileOperation()
         If MsgBox(StringLookup.GetString2(-871726242), MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
             Me.chkF1Subfolders.Checked = False
             Me.cboF1Operation.Items.Clear()
@@ -213,7 +213,7 @@ Partial Public Class frmMain
             Me.cmdF1OutputFolderPath.Visible = False
             Me.cmdF1ViewOutputFolder.Visible = False
 
-            ClearBothLists(Nothing, Nothing)
+            ClearF1Lists(Nothing, Nothing)
             Me.txtConsoleDisplay.Clear()
 
             DoStatusText(StringLookup.GetString2(-871710913))
@@ -399,7 +399,7 @@ Partial Public Class frmMain
                 ResetExport()
 
             Case AppUtils.ModeFlag.FileOperation
-                ResetReportSettings()
+                ResetFileOperation()
 
         End Select
     End Sub

@@ -30,7 +30,7 @@ Partial Public Class frmMain
         lblF1RenameApproach.Visible = (operation = 3)
         cboF1RenameApproach.Visible = (operation = 3)
         If operation = 3 AndAlso cboF1RenameApproach.SelectedIndex >= 0 Then
-            OnCategoryChanged(Nothing, Nothing)
+            OnRenameApproachChanged(Nothing, Nothing)
         Else
             lblF1Rename1.Visible = False
             txtF1Rename1.Visible = False

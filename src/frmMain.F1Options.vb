@@ -1,16 +1,16 @@
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region "Service"
-    Private Delegate Sub ReportInvoker(ByVal _name As String, ByVal _stt As Boolean)
+#Region "ReportInvoker"
+    Private Delegate Sub ReportInvoker(ByVal szReportPath As String, ByVal bSaveToFile As Boolean)
 #End Region
 
-#Region "ApplyOptionLayout"
+#Region "OnConditionChanged"
     ''' <summary>
     ''' Sets which value inputs show for the condition at each index of the condition list. Indices
     ''' outside 0 to 5 leave the layout as it was.
     ''' </summary>
-    Private Sub ApplyOptionLayout() Handles cboF1Condition.SelectedIndexChanged
+    Private Sub OnConditionChanged() Handles cboF1Condition.SelectedIndexChanged
         ' Every branch that shows the order list clears it first, so picking the same condition
         ' again does not duplicate its entries. The case-sensitive box is also unticked whenever
         ' it is hidden, so an earlier tick is not left behind.
@@ -115,12 +115,12 @@ Partial Public Class frmMain
     End Sub
 #End Region
 
-#Region "OnCategoryChanged"
+#Region "OnRenameApproachChanged"
     ''' <summary>
     ''' Shows the inputs for the renaming approach at each index. The first label and box stay
     ''' visible for every approach. Any other index changes only those two.
     ''' </summary>
-    Private Sub OnCategoryChanged(ByVal e As System.Object, ByVal m As System.EventArgs) Handles cboF1RenameApproach.SelectedIndexChanged
+    Private Sub OnRenameApproachChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboF1RenameApproach.SelectedIndexChanged
         lblF1Rename1.Visible = True
         txtF1Rename1.Visible = True
         Select Case cboF1RenameApproach.SelectedIndex
@@ -148,12 +148,12 @@ Partial Public Class frmMain
     End Sub
 #End Region
 
-#Region "BrowseForFolder"
+#Region "BrowseF1OutputFolder"
     ''' <summary>
     ''' The dialog starts in the typed folder if it exists. Otherwise it starts in the work folder,
     ''' and failing both it keeps its own default.
     ''' </summary>
-    Private Sub BrowseForFolder(ByVal e As System.Object, ByVal m As System.EventArgs) Handles cmdF1OutputFolderPath.Click
+    Private Sub BrowseF1OutputFolder(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdF1OutputFolderPath.Click
         If System.IO.Directory.Exists(txtF1OutputFolder.Text) Then
             fbdMain.SelectedPath = txtF1OutputFolder.Text
         ElseIf System.IO.Directory.Exists(AppUtils._workFolder) Then
@@ -167,11 +167,11 @@ Partial Public Class frmMain
     End Sub
 #End Region
 
-#Region "OpenSelectedFolder"
+#Region "OpenF1OutputFolder"
     ''' <summary>
     ''' Opens the typed folder through the shell, which shows it in Explorer.
     ''' </summary>
-    Private Sub OpenSelectedFolder(ByVal e As System.Object, ByVal m As System.EventArgs) Handles cmdF1ViewOutputFolder.Click
+    Private Sub OpenF1OutputFolder(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdF1ViewOutputFolder.Click
         Dim psi As System.Diagnostics.ProcessStartInfo
         Try
             ' Strips spaces and line breaks, e.g. pasted text ending in a newline. If nothing
@@ -199,12 +199,12 @@ Partial Public Class frmMain
     End Sub
 #End Region
 
-#Region "FilterResultsBySearch"
+#Region "OnComparisonChanged"
     ''' <summary>
     ''' Only the condition text is lowered before the search. The looked-up strings must therefore
     ''' be lowercase to ever match. Conditions that don't match leave the layout alone.
     ''' </summary>
-    Private Sub FilterResultsBySearch(ByVal e As System.Object, ByVal m As System.EventArgs) Handles cboF1Condition2.SelectedIndexChanged
+    Private Sub OnComparisonChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboF1Condition2.SelectedIndexChanged
         If cboF1Condition.Text.ToLower.IndexOf(StringLookup.GetString2(-871733483)) >= 0 Then
             ' A matching order choice needs a text value with the case option. Any other choice
             ' hides all value inputs. The date picker is hidden either way.
