@@ -284,7 +284,7 @@ Partial Public Class frmMain
 		' These controls are disabled before the job starts, and nothing in this method enables
 		' them again.
 		pnlC5CsvAnalysis.Enabled = False
-		CType(lbrMain, Control).Enabled = False
+		lbrMain.Enabled = False
 		cmdConsoleRun.Enabled = False
 		cmdConsoleResetAll.Enabled = False
 		If Not _analysis Is Nothing Then

@@ -85,7 +85,7 @@ Partial Public Class frmMain
         End If
 
         Me.pnlE3ExcelAnalysis.Enabled = False
-        CType(Me.lbrMain, Control).Enabled = False
+        Me.lbrMain.Enabled = False
         Me.cmdConsoleRun.Enabled = False
         Me.cmdConsoleResetAll.Enabled = False
 

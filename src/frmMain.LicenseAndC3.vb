@@ -104,7 +104,7 @@ Partial Public Class frmMain
         ' These controls are disabled before the run is set up and started. Nothing in this method
         ' enables them again.
         pnlC3CsvSubtractTocsv.Enabled = False
-        CType(lbrMain, Control).Enabled = False
+        lbrMain.Enabled = False
         cmdConsoleRun.Enabled = False
         cmdConsoleResetAll.Enabled = False
 
