@@ -359,7 +359,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub OpenUrl(ByVal e As Object, ByVal m As System.EventArgs) Handles cmdLicPurchase.Click
+    Private Sub OpenUrl(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdLicPurchase.Click
 
         ' No URL is configured when the section is empty. Start failures are ignored.
         If Not AppUtils._defaultSection = String.Empty Then
@@ -372,7 +372,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub CopyTextToClipboard(ByVal e As Object, ByVal m As System.EventArgs) Handles cmdLicCopyPcId.Click
+    Private Sub CopyTextToClipboard(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdLicCopyPcId.Click
 
         Dim sTextToCopy As String = txtLicPcIdEnc.Text.Trim(" "c, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf)
 
@@ -387,7 +387,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ActivateLicense(ByVal e As Object, ByVal m As System.EventArgs) Handles cmdLicInstallKey.Click
+    Private Sub ActivateLicense(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdLicInstallKey.Click
 
         ' A blank key, or one made only of whitespace, is ignored with no message.
         If Me.txtLicKey.Text.Trim(" "c, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf, Microsoft.VisualBasic.vbTab) = String.Empty Then
@@ -448,7 +448,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub RemoveLicense(ByVal e As Object, ByVal m As System.EventArgs) Handles cmdLicDelete.Click
+    Private Sub RemoveLicense(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdLicDelete.Click
 
         If MsgBox(StringLookup.GetString2(-871721125), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, AppUtils._appTitle) = MsgBoxResult.Yes Then
 
@@ -480,7 +480,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub OpenAppFolder(ByVal e As Object, ByVal m As System.EventArgs) Handles cmdLicHelp.Click
+    Private Sub OpenAppFolder(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdLicHelp.Click
 
         If Directory.Exists(Application.StartupPath + StringLookup.GetString2(-871721154)) Then
             Try
