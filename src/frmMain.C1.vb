@@ -41,7 +41,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ToggleMergeLinefeedBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC1Linefeed.SelectedIndexChanged
-        ShowCustomBox(cboC1Linefeed, 4, txtC1CustomLinefeed)
+        ShowCustomBox(cboC1Linefeed, AppUtils.EditionKind.Custom, txtC1CustomLinefeed)
     End Sub
 
     Private Sub ApplyMergeFileType(ByVal sender As Object, ByVal e As EventArgs) Handles cboC1TargetFileType.SelectedIndexChanged
@@ -85,7 +85,7 @@ Partial Public Class frmMain
             _csvMerger.LineBreakText = txtC1CustomLinefeed.Text
         End If
 
-        If cboC1CommentChars.SelectedIndex = 0 Then
+        If cboC1CommentChars.SelectedIndex = AppUtils.FilterKind.None Then
             _csvMerger.CommentChoice = AppUtils.FilterKind.None
         Else
             _csvMerger.CommentChoice = CType(cboC1CommentChars.SelectedIndex, AppUtils.FilterKind)

@@ -29,11 +29,11 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ToggleScanDelimiterBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC2DelimitChar.SelectedIndexChanged
-        ShowCustomBox(cboC2DelimitChar, 5, txtC2CustomDelimitChar)
+        ShowCustomBox(cboC2DelimitChar, AppUtils.FilterKind2.Custom, txtC2CustomDelimitChar)
     End Sub
 
     Private Sub ToggleScanLinefeedBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC2Linefeed.SelectedIndexChanged
-        ShowCustomBox(cboC2Linefeed, 4, txtC2CustomLinefeed)
+        ShowCustomBox(cboC2Linefeed, AppUtils.EditionKind.Custom, txtC2CustomLinefeed)
     End Sub
 
     Private Sub RebuildScanEscapeItems(ByVal sender As Object, ByVal e As EventArgs) Handles cboC2FieldEnclosureChar.SelectedIndexChanged
@@ -131,7 +131,7 @@ Partial Public Class frmMain
         End If
 
         ' cboC2RemoveCommentLines holds one entry only, so a chosen marker always drops its lines.
-        If cboC2CommentChars.SelectedIndex = 0 Then
+        If cboC2CommentChars.SelectedIndex = AppUtils.FilterKind.None Then
             _currentJob.CommentChoice = AppUtils.FilterKind.None
         Else
             _currentJob.CommentChoice = CType(cboC2CommentChars.SelectedIndex, AppUtils.FilterKind)

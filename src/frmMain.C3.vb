@@ -216,9 +216,9 @@ Partial Public Class frmMain
     ''' the custom marker.
     ''' </summary>
     Private Sub ToggleC3CommentOptions(ByVal sender As Object, ByVal e As EventArgs) Handles cboC3CommentChars.SelectedIndexChanged
-        cboC3RemoveCommentLines.Enabled = cboC3CommentChars.SelectedIndex <> 0
-        lblC3RemoveCommentLines.Enabled = cboC3CommentChars.SelectedIndex <> 0
-        ShowCustomBox(cboC3CommentChars, 4, txtC3CommentChars)
+        cboC3RemoveCommentLines.Enabled = cboC3CommentChars.SelectedIndex <> AppUtils.FilterKind.None
+        lblC3RemoveCommentLines.Enabled = cboC3CommentChars.SelectedIndex <> AppUtils.FilterKind.None
+        ShowCustomBox(cboC3CommentChars, AppUtils.FilterKind.Custom, txtC3CommentChars)
     End Sub
 
 End Class

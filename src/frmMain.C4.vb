@@ -59,7 +59,7 @@ Partial Public Class frmMain
                     fromBoxes(action).Focus()
                     Exit Sub
                 End If
-            ElseIf action = CsvRowColumnRemover.RowKind.RemoveComments AndAlso cboC4CommentChars.SelectedIndex = 0 Then
+            ElseIf action = CsvRowColumnRemover.RowKind.RemoveComments AndAlso cboC4CommentChars.SelectedIndex = AppUtils.FilterKind.None Then
                 MsgBox(StringLookup.GetString2(-871723126), MsgBoxStyle.Information, AppUtils._appTitle)
                 Exit Sub
             End If
@@ -195,11 +195,11 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ToggleC4Linefeed(ByVal sender As Object, ByVal e As EventArgs) Handles cboC4Linefeed.SelectedIndexChanged
-        ShowCustomBox(cboC4Linefeed, 4, txtC4CustomLinefeed)
+        ShowCustomBox(cboC4Linefeed, AppUtils.EditionKind.Custom, txtC4CustomLinefeed)
     End Sub
 
     Private Sub ToggleC4CommentChars(ByVal sender As Object, ByVal e As EventArgs) Handles cboC4CommentChars.SelectedIndexChanged
-        ShowCustomBox(cboC4CommentChars, 4, txtC4CommentChars)
+        ShowCustomBox(cboC4CommentChars, AppUtils.FilterKind.Custom, txtC4CommentChars)
     End Sub
 
     Private Sub RebuildC4EscapeItems(ByVal sender As Object, ByVal e As EventArgs) Handles cboC4FieldEnclosureChar.SelectedIndexChanged

@@ -170,7 +170,7 @@ Partial Public Class frmMain
 	End Sub
 
 	Private Sub ToggleC5DelimiterBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5DelimitChar.SelectedIndexChanged
-		If cboC5DelimitChar.SelectedIndex = 5 Then
+		If cboC5DelimitChar.SelectedIndex = AppUtils.FilterKind2.Custom Then
 			txtC5CustomDelimitChar.Clear()
 			txtC5CustomDelimitChar.Visible = True
 			txtC5CustomDelimitChar.Focus()
@@ -180,7 +180,7 @@ Partial Public Class frmMain
 	End Sub
 
 	Private Sub ToggleC5LinefeedBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5Linefeed.SelectedIndexChanged
-		If cboC5Linefeed.SelectedIndex = 4 Then
+		If cboC5Linefeed.SelectedIndex = AppUtils.EditionKind.Custom Then
 			txtC5CustomLinefeed.Clear()
 			txtC5CustomLinefeed.Visible = True
 			txtC5CustomLinefeed.Focus()
@@ -190,9 +190,9 @@ Partial Public Class frmMain
 	End Sub
 
 	Private Sub ToggleC5CommentBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5CommentChars.SelectedIndexChanged
-		If cboC5CommentChars.SelectedIndex = 0 Then
+		If cboC5CommentChars.SelectedIndex = AppUtils.FilterKind.None Then
 			txtC5CommentChars.Visible = False
-		ElseIf cboC5CommentChars.SelectedIndex = 4 Then
+		ElseIf cboC5CommentChars.SelectedIndex = AppUtils.FilterKind.Custom Then
 			txtC5CommentChars.Clear()
 			txtC5CommentChars.Visible = True
 			txtC5CommentChars.Focus()
@@ -309,7 +309,7 @@ Partial Public Class frmMain
 
 		' Index 0 means no filter. Other indexes are cast straight to FilterKind, so the combo
 		' item order must match the enum values.
-		If cboC5CommentChars.SelectedIndex = 0 Then
+		If cboC5CommentChars.SelectedIndex = AppUtils.FilterKind.None Then
 			_analysis.Filter = AppUtils.FilterKind.None
 		Else
 			_analysis.Filter = CType(cboC5CommentChars.SelectedIndex, AppUtils.FilterKind)
@@ -395,7 +395,7 @@ Partial Public Class frmMain
 	End Sub
 
 	Private Sub ToggleC4DelimiterBox(ByVal sender As Object, ByVal e As EventArgs) Handles cboC4DelimitChar.SelectedIndexChanged
-		If cboC4DelimitChar.SelectedIndex = 5 Then
+		If cboC4DelimitChar.SelectedIndex = AppUtils.FilterKind2.Custom Then
 			txtC4CustomDelimitChar.Clear()
 			txtC4CustomDelimitChar.Visible = True
 			txtC4CustomDelimitChar.Focus()

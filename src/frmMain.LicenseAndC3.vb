@@ -32,7 +32,7 @@ Partial Public Class frmMain
 
         ' CriteriaText is copied below only for the Specified criteria, so an empty box is
         ' rejected up front.
-        If cboC3Linefeed.SelectedIndex = 4 Then
+        If cboC3Linefeed.SelectedIndex = AppUtils.EditionKind.Specified Then
             If txtC3CustomLinefeed.Text = String.Empty Then
                 MsgBox(StringLookup.GetString2(-871723032), MsgBoxStyle.Information, AppUtils._appTitle)
                 txtC3CustomLinefeed.Focus()
@@ -42,7 +42,7 @@ Partial Public Class frmMain
 
         ' Index 5 is the entry that shows txtC3CustomDelimitChar in ToggleC3DelimiterBox, so that
         ' entry needs text.
-        If cboC3DelimitChar.SelectedIndex = 5 Then
+        If cboC3DelimitChar.SelectedIndex = AppUtils.FilterKind2.CustomText Then
             If txtC3CustomDelimitChar.Text = String.Empty Then
                 MsgBox(StringLookup.GetString2(-871726386), MsgBoxStyle.Information, AppUtils._appTitle)
                 txtC3CustomDelimitChar.Focus()
@@ -53,7 +53,7 @@ Partial Public Class frmMain
         ' Index 0 of cboC3RemoveCommentLines turns matching off. Otherwise index 4 of
         ' cboC3CommentChars needs text in txtC3CommentChars.
         If cboC3RemoveCommentLines.SelectedIndex > 0 Then
-            If cboC3CommentChars.SelectedIndex = 4 Then
+            If cboC3CommentChars.SelectedIndex = AppUtils.FilterKind.Custom Then
                 If txtC3CommentChars.Text = String.Empty Then
                     MsgBox(StringLookup.GetString2(-871723126), MsgBoxStyle.Information, AppUtils._appTitle)
                     txtC3CommentChars.Focus()
@@ -305,7 +305,7 @@ Partial Public Class frmMain
 
     Private Sub ToggleC3DelimiterBox(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboC3DelimitChar.SelectedIndexChanged
 
-        If cboC3DelimitChar.SelectedIndex = 5 Then
+        If cboC3DelimitChar.SelectedIndex = AppUtils.FilterKind2.CustomText Then
             txtC3CustomDelimitChar.Visible = True
             txtC3CustomDelimitChar.Focus()
         Else
@@ -596,7 +596,7 @@ Partial Public Class frmMain
 
         ' The custom field box is cleared every time index 5 is chosen, so earlier text is not
         ' kept.
-        If cboC1DelimitChar.SelectedIndex = 5 Then
+        If cboC1DelimitChar.SelectedIndex = AppUtils.FilterKind2.Custom Then
             txtC1CustomDelimitChar.Clear()
             txtC1CustomDelimitChar.Visible = True
             txtC1CustomDelimitChar.Focus()
@@ -614,14 +614,14 @@ Partial Public Class frmMain
 
         ' Index 0 disables both captions and hides the box. Index 4 shows a cleared box and moves
         ' focus to it.
-        If cboC1CommentChars.SelectedIndex = 0 Then
+        If cboC1CommentChars.SelectedIndex = AppUtils.FilterKind.None Then
             cboC1RemoveCommentLines.Enabled = False
             lblC1RemoveCommentLines.Enabled = False
             txtC1CommentChars.Visible = False
         Else
             cboC1RemoveCommentLines.Enabled = True
             lblC1RemoveCommentLines.Enabled = True
-            If cboC1CommentChars.SelectedIndex = 4 Then
+            If cboC1CommentChars.SelectedIndex = AppUtils.FilterKind.Custom Then
                 txtC1CommentChars.Clear()
                 txtC1CommentChars.Visible = True
                 txtC1CommentChars.Focus()
@@ -635,14 +635,14 @@ Partial Public Class frmMain
     Private Sub ToggleC2CommentOptions(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboC2CommentChars.SelectedIndexChanged
 
         ' Same pattern as ToggleC1CommentOptions, driven by cboC2CommentChars.
-        If cboC2CommentChars.SelectedIndex = 0 Then
+        If cboC2CommentChars.SelectedIndex = AppUtils.FilterKind.None Then
             cboC2RemoveCommentLines.Enabled = False
             lblC2RemoveCommentLines.Enabled = False
             txtC2CommentChars.Visible = False
         Else
             cboC2RemoveCommentLines.Enabled = True
             lblC2RemoveCommentLines.Enabled = True
-            If cboC2CommentChars.SelectedIndex = 4 Then
+            If cboC2CommentChars.SelectedIndex = AppUtils.FilterKind.Custom Then
                 txtC2CommentChars.Clear()
                 txtC2CommentChars.Visible = True
                 txtC2CommentChars.Focus()
