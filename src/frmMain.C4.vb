@@ -171,9 +171,9 @@ Partial Public Class frmMain
     Private Sub ApplyC4FileType(ByVal sender As Object, ByVal e As EventArgs) Handles cboC4TargetFileType.SelectedIndexChanged
         Dim extension As String = StringLookup.GetString2(-871726780)
         If cboC4TargetFileType.SelectedIndex = 0 Then
-            cboC4DelimitChar.SelectedIndex = 0
+            cboC4DelimitChar.SelectedIndex = AppUtils.FilterKind2.Comma
         Else
-            cboC4DelimitChar.SelectedIndex = 2
+            cboC4DelimitChar.SelectedIndex = AppUtils.FilterKind2.Tab
             extension = StringLookup.GetString2(-871726769)
         End If
 

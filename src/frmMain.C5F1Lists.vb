@@ -14,10 +14,10 @@ Partial Public Class frmMain
 	''' </summary>
 	Private Sub ApplyC5FileType(ByVal sender As Object, ByVal e As EventArgs) Handles cboC5TargetFileType.SelectedIndexChanged
 		If cboC5TargetFileType.SelectedIndex = 0 Then
-			cboC5DelimitChar.SelectedIndex = 0
+			cboC5DelimitChar.SelectedIndex = AppUtils.FilterKind2.Comma
 			gpC5CsvFileFormat.Text = StringLookup.GetString2(-871710125)
 		Else
-			cboC5DelimitChar.SelectedIndex = 2
+			cboC5DelimitChar.SelectedIndex = AppUtils.FilterKind2.Tab
 			gpC5CsvFileFormat.Text = StringLookup.GetString2(-871723582)
 		End If
 		Dim removedPaths As ArrayList = New ArrayList
