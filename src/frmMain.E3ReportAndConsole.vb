@@ -514,7 +514,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub AddC5FilePaths(ByVal sFilePaths() As String)
-        Dim bFolderNameCheck As Boolean
+        Dim bFileFound As Boolean
 
         Try
 
@@ -522,16 +522,16 @@ Partial Public Class frmMain
             For Each sFilePath In sFilePaths
                 ' Empty entries and paths already in the grid are skipped.
                 If sFilePath <> String.Empty Then
-                    bFolderNameCheck = False
+                    bFileFound = False
 
                     For Each dr As DataGridViewRow In Me.dgvC5Files.Rows
                         If dr.Cells(0).Value = sFilePath Then
-                            bFolderNameCheck = True
+                            bFileFound = True
                             Exit For
                         End If
                     Next
 
-                    If Not bFolderNameCheck Then
+                    If Not bFileFound Then
                         Me.dgvC5Files.Rows.Add(New Object() {sFilePath})
                     End If
                 End If
@@ -575,7 +575,7 @@ Partial Public Class frmMain
 
 
             For Each drSelect As DataGridViewRow In Me.dgvC5Folders.SelectedRows
-                Dim selectFile As String = drSelect.Cells(0).Value.ToString.ToLower
+                Dim selectFolder As String = drSelect.Cells(0).Value.ToString.ToLower
                 Dim FoundFile As String
 
                 'scan the folder first
@@ -588,7 +588,7 @@ Partial Public Class frmMain
                         ' Appending the separator means a folder only matches its own subfolders,
                         ' e.g. "c:\data" matches "c:\data\a" but not "c:\data2". Both sides are
                         ' lowercased first.
-                        If foundFolder = selectFile OrElse foundFolder.StartsWith(selectFile.TrimEnd(System.IO.Path.DirectorySeparatorChar) & System.IO.Path.DirectorySeparatorChar) Then
+                        If foundFolder = selectFolder OrElse foundFolder.StartsWith(selectFolder.TrimEnd(System.IO.Path.DirectorySeparatorChar) & System.IO.Path.DirectorySeparatorChar) Then
                             alCompareRemoveFiles.Add(FoundFile)
                         End If
                     Next
@@ -596,7 +596,7 @@ Partial Public Class frmMain
                     '2. scan the exact matching file
                     For Each itemRow As DataGridViewRow In Me.dgvC5Files.Rows
                         FoundFile = itemRow.Cells(0).Value.ToString.ToLower
-                        If System.IO.Path.GetDirectoryName(FoundFile) = selectFile Then
+                        If System.IO.Path.GetDirectoryName(FoundFile) = selectFolder Then
                             alCompareRemoveFiles.Add(FoundFile)
                         End If
                     Next
