@@ -6,7 +6,7 @@ Partial Public Class frmMain
     ''' Empties both C3 grids and both field lists and sets matching back to all fields, as
     ''' ClearListsE1 does for E1.
     ''' </summary>
-    Private Sub SelectAllItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC3ClearAll.Click
+    Private Sub ClearC3Lists(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdC3ClearAll.Click
         ClearGrids(dgvC3Files, dgvC3Folders)
         UpdateFileHeaderC3()
         UpdateFolderHeaderC3()
@@ -19,12 +19,12 @@ Partial Public Class frmMain
     ''' Fills lstC3AllFields with the field names of the first listed file, read with the panel's
     ''' options as the run reads them, and empties lstC3SelectedFields.
     ''' </summary>
-    Private Sub RefreshExtensionOptions(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LoadC3Fields(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim names As ArrayList = Nothing
         If dgvC3Files.Rows.Count > 0 Then
             Dim filePath As String = dgvC3Files.Rows(0).Cells(0).Value.ToString
             Dim qualifier As String = CsvSubtractor.QualifierOf(CType(cboC3FieldEnclosureChar.SelectedIndex, AppUtils.ScopeKind))
-            ' The escape as SaveLicenseEntry hands it to the run.
+            ' The escape as RunSubtract hands it to the run.
             Dim escape As String = StringLookup.GetString2(-871701495)
             Dim marker As String = String.Empty
             Dim header As String = String.Empty
@@ -56,7 +56,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Shows ofdMain for the file type at typeIndex, as BrowseFiles does, and returns the files
+    ''' Shows ofdMain for the file type at typeIndex, as SelectC5Files does, and returns the files
     ''' picked: none when the dialog was cancelled.
     ''' </summary>
     Private Function PickFiles(ByVal typeIndex As Integer, ByVal multiselect As Boolean) As String()
@@ -89,7 +89,7 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' Shows fbdMain for a folder of files of the type at typeIndex, as ChooseFolder does, and
+    ''' Shows fbdMain for a folder of files of the type at typeIndex, as SelectC5Folder does, and
     ''' returns the folder picked: empty when the dialog was cancelled.
     ''' </summary>
     Private Function PickFolder(ByVal typeIndex As Integer) As String
@@ -114,7 +114,7 @@ Partial Public Class frmMain
         Dim files() As String = PickFiles(cboC3TargetFileType.SelectedIndex, True)
         If files.Length > 0 Then
             AddFilesC3(files)
-            RefreshExtensionOptions(sender, e)
+            LoadC3Fields(sender, e)
         End If
     End Sub
 
@@ -139,18 +139,18 @@ Partial Public Class frmMain
 
         UpdateFolderHeaderC3()
         AppUtils._workFolder = folder
-        RefreshExtensionOptions(sender, e)
+        LoadC3Fields(sender, e)
     End Sub
 
     Private Sub RemoveC3Files(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC3DeleteFileItem.Click
         RemoveFileRows(dgvC3Files)
         UpdateFileHeaderC3()
-        RefreshExtensionOptions(sender, e)
+        LoadC3Fields(sender, e)
     End Sub
 
     ''' <summary>
     ''' Removes the selected folders and their listed files, those of their sub-folders too when
-    ''' chkC3SubFolders is checked, as RemoveSelectedFolders2 does for C4.
+    ''' chkC3SubFolders is checked, as RemoveC4Folders does for C4.
     ''' </summary>
     Private Sub RemoveC3Folders(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC3DeleteFolderItem.Click
         For Each folderRow As DataGridViewRow In dgvC3Folders.SelectedRows
@@ -165,7 +165,7 @@ Partial Public Class frmMain
         Next
         UpdateFileHeaderC3()
         UpdateFolderHeaderC3()
-        RefreshExtensionOptions(sender, e)
+        LoadC3Fields(sender, e)
     End Sub
 
     Private Sub BrowseSubtractFile(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC3SubtractCsvFilePath.Click
@@ -208,17 +208,17 @@ Partial Public Class frmMain
     Private Sub ToggleC3Header(ByVal sender As Object, ByVal e As EventArgs) Handles chkC3Header.CheckedChanged
         cboC3Header.Enabled = chkC3Header.Checked
         lblC3Header.Enabled = chkC3Header.Checked
-        RefreshExtensionOptions(sender, e)
+        LoadC3Fields(sender, e)
     End Sub
 
     ''' <summary>
-    ''' As ToggleOptionControls does for C1: index 0 turns comment handling off, index 4 asks for
+    ''' As ToggleC1CommentOptions does for C1: index 0 turns comment handling off, index 4 asks for
     ''' the custom marker.
     ''' </summary>
     Private Sub ToggleC3CommentOptions(ByVal sender As Object, ByVal e As EventArgs) Handles cboC3CommentChars.SelectedIndexChanged
-        cboC3RemoveCommentLines.Enabled = cboC3CommentChars.SelectedIndex <> 0
-        lblC3RemoveCommentLines.Enabled = cboC3CommentChars.SelectedIndex <> 0
-        ShowCustomBox(cboC3CommentChars, 4, txtC3CommentChars)
+        cboC3RemoveCommentLines.Enabled = cboC3CommentChars.SelectedIndex <> AppUtils.FilterKind.None
+        lblC3RemoveCommentLines.Enabled = cboC3CommentChars.SelectedIndex <> AppUtils.FilterKind.None
+        ShowCustomBox(cboC3CommentChars, AppUtils.FilterKind.Custom, txtC3CommentChars)
     End Sub
 
 End Class

@@ -13,7 +13,7 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' The C4 run, on the pattern of SaveLicenseEntry: checks, the UI disabled, a new engine, the
+    ''' The C4 run, on the pattern of RunSubtract: checks, the UI disabled, a new engine, the
     ''' trial box, Run.
     ''' </summary>
     Private Sub RunArchive()
@@ -59,7 +59,7 @@ Partial Public Class frmMain
                     fromBoxes(action).Focus()
                     Exit Sub
                 End If
-            ElseIf action = CsvRowColumnRemover.RowKind.RemoveComments AndAlso cboC4CommentChars.SelectedIndex = 0 Then
+            ElseIf action = CsvRowColumnRemover.RowKind.RemoveComments AndAlso cboC4CommentChars.SelectedIndex = AppUtils.FilterKind.None Then
                 MsgBox(StringLookup.GetString2(-871723126), MsgBoxStyle.Information, AppUtils._appTitle)
                 Exit Sub
             End If
@@ -128,7 +128,7 @@ Partial Public Class frmMain
             For Each box As TextBox In tpgRemoveRows.Controls.OfType(Of TextBox)()
                 box.Clear()
             Next
-            ClearAll(Nothing, Nothing)
+            ClearC4Lists(Nothing, Nothing)
             lstC4AllFields.Items.Clear()
             lstC4SelectedFields.Items.Clear()
             txtConsoleDisplay.Clear()
@@ -151,7 +151,7 @@ Partial Public Class frmMain
     Private Sub SelectC4Files(ByVal sender As Object, ByVal e As EventArgs) Handles cmdC4SelectFiles.Click
         Dim files() As String = PickFiles(cboC4TargetFileType.SelectedIndex, True)
         If files.Length > 0 Then
-            AddFilesToGrid2(files)
+            AddC4FilePaths(files)
             LoadC4Fields(sender, e)
         End If
     End Sub
@@ -165,15 +165,15 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' As ApplyModeFilter does for C5: the default delimiter of the type, the listed files of the
+    ''' As ApplyC5FileType does for C5: the default delimiter of the type, the listed files of the
     ''' other type dropped and the files of the type in the listed folders added.
     ''' </summary>
     Private Sub ApplyC4FileType(ByVal sender As Object, ByVal e As EventArgs) Handles cboC4TargetFileType.SelectedIndexChanged
         Dim extension As String = StringLookup.GetString2(-871726780)
         If cboC4TargetFileType.SelectedIndex = 0 Then
-            cboC4DelimitChar.SelectedIndex = 0
+            cboC4DelimitChar.SelectedIndex = AppUtils.FilterKind2.Comma
         Else
-            cboC4DelimitChar.SelectedIndex = 2
+            cboC4DelimitChar.SelectedIndex = AppUtils.FilterKind2.Tab
             extension = StringLookup.GetString2(-871726769)
         End If
 
@@ -186,7 +186,7 @@ Partial Public Class frmMain
         For Each row As DataGridViewRow In dgvC4Folders.Rows
             If Directory.Exists(row.Cells(0).Value.ToString) Then
                 Dim files() As String = Directory.GetFiles(row.Cells(0).Value.ToString).Where(Function(filePath) Path.GetExtension(filePath).ToLower() = extension).ToArray()
-                If files.Length > 0 Then AddFilesToGrid2(files)
+                If files.Length > 0 Then AddC4FilePaths(files)
             End If
         Next
 
@@ -195,11 +195,11 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ToggleC4Linefeed(ByVal sender As Object, ByVal e As EventArgs) Handles cboC4Linefeed.SelectedIndexChanged
-        ShowCustomBox(cboC4Linefeed, 4, txtC4CustomLinefeed)
+        ShowCustomBox(cboC4Linefeed, AppUtils.EditionKind.Custom, txtC4CustomLinefeed)
     End Sub
 
     Private Sub ToggleC4CommentChars(ByVal sender As Object, ByVal e As EventArgs) Handles cboC4CommentChars.SelectedIndexChanged
-        ShowCustomBox(cboC4CommentChars, 4, txtC4CommentChars)
+        ShowCustomBox(cboC4CommentChars, AppUtils.FilterKind.Custom, txtC4CommentChars)
     End Sub
 
     Private Sub RebuildC4EscapeItems(ByVal sender As Object, ByVal e As EventArgs) Handles cboC4FieldEnclosureChar.SelectedIndexChanged

@@ -3,17 +3,17 @@ Imports System.IO
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub AddSelectedItem(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3AddCommonSheet.Click
+    Private Sub AddSelectedSheetE3(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3AddCommonSheet.Click
         If Me.lstE3AllSheets.SelectedIndex >= 0 Then
-            Dim mys As String = lstE3AllSheets.Items(lstE3AllSheets.SelectedIndex).ToString
+            Dim sItem As String = lstE3AllSheets.Items(lstE3AllSheets.SelectedIndex).ToString
             ' No duplicates are allowed, so each chosen column reaches the exporter only once.
-            If Not Me.lstE3TargetCommonSheets.Items.Contains(mys) Then
-                Me.lstE3TargetCommonSheets.Items.Add(mys)
+            If Not Me.lstE3TargetCommonSheets.Items.Contains(sItem) Then
+                Me.lstE3TargetCommonSheets.Items.Add(sItem)
             End If
         End If
     End Sub
 
-    Private Sub RemoveSelectedItem(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3RemoveCommonSheet.Click
+    Private Sub RemoveSelectedSheetE3(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3RemoveCommonSheet.Click
         If Me.lstE3TargetCommonSheets.SelectedIndex >= 0 Then
             Me.lstE3TargetCommonSheets.Items.RemoveAt(Me.lstE3TargetCommonSheets.SelectedIndex)
         End If
@@ -22,7 +22,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' A save dialog is used, so the report file does not have to exist yet.
     ''' </summary>
-    Private Sub ChooseInputFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3ReportFilePath.Click
+    Private Sub BrowseReportFileE3(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3ReportFilePath.Click
 
         Me.sfdMain.Filter = StringLookup.GetString2(-871719879)
         Me.sfdMain.Title = StringLookup.GetString2(-871719713)
@@ -44,18 +44,18 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub OpenOutputFolder(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3BrowseReportFilePath.Click
+    Private Sub OpenReportFolderE3(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3BrowseReportFilePath.Click
         Try
             ' CChar(vbCrLf) keeps only the carriage return; the separate vbLf entry covers the
             ' line feed. A blank or whitespace-only path does nothing.
             If Me.txtE3ReportFilePath.Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf)) <> String.Empty Then
                 If IO.Directory.Exists(IO.Path.GetDirectoryName(Me.txtE3ReportFilePath.Text)) Then
-                    Dim sipsi As New ProcessStartInfo
-                    sipsi.FileName = IO.Path.GetDirectoryName(Me.txtE3ReportFilePath.Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf)))
-                    sipsi.WindowStyle = ProcessWindowStyle.Normal
+                    Dim startInfo As New ProcessStartInfo
+                    startInfo.FileName = IO.Path.GetDirectoryName(Me.txtE3ReportFilePath.Text.Trim(CChar(" "), CChar(vbCrLf), CChar(vbLf)))
+                    startInfo.WindowStyle = ProcessWindowStyle.Normal
 
                     'show the processing folder with windows explorer
-                    Process.Start(sipsi)
+                    Process.Start(startInfo)
                 Else
                     MsgBox("The directory path is not existing and cannot open." & _
                            vbNewLine & "You may type a new path to save report." & _
@@ -85,7 +85,7 @@ Partial Public Class frmMain
         End If
 
         Me.pnlE3ExcelAnalysis.Enabled = False
-        CType(Me.lbrMain, Control).Enabled = False
+        Me.lbrMain.Enabled = False
         Me.cmdConsoleRun.Enabled = False
         Me.cmdConsoleResetAll.Enabled = False
 
@@ -103,12 +103,12 @@ Partial Public Class frmMain
             End If
         Next
 
-        Dim mys As String
+        Dim sItem As String
         For Each Item In Me.lstE3TargetCommonSheets.Items
-            mys = CType(Item, String)
+            sItem = CType(Item, String)
             ' Every entry in the source list must be a key in _e3SheetNames. A missing key makes the
             ' dictionary throw KeyNotFoundException.
-            _reportExporter._selectedSheets.Add(_e3SheetNames.Item(mys))
+            _reportExporter._selectedSheets.Add(_e3SheetNames.Item(sItem))
         Next
 
         ' Preset 0 scans the columns from the files themselves, which is why the column check
@@ -123,7 +123,7 @@ Partial Public Class frmMain
 
         If Me.optE3ShowReportDirectly.Checked Then
             _reportExporter._postAction = ReportExporter.ReportAction.ByFolder
-            ' Preview writes to a fixed file under the startup folder. ViewReport reads the same
+            ' Preview writes to a fixed file under the startup folder. ShowReportE3 reads the same
             ' path, so the two string ids must stay the same.
             _reportExporter._outputPath = Application.StartupPath & StringLookup.GetString2(-871697716)
         Else
@@ -150,7 +150,7 @@ Partial Public Class frmMain
         _reportExporter.StartExport()
     End Sub
 
-    Private Sub ResetSettings()
+    Private Sub ResetExport()
         ' Nothing is reset unless the user answers Yes.
         If MsgBox(StringLookup.GetString2(-871726242), MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
             Me.chkE3Subfolders.Checked = False
@@ -171,7 +171,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub ResetReportSettings()
+    Private Sub ResetFileOperation()
         If MsgBox(StringLookup.GetString2(-871726242), MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
             Me.chkF1Subfolders.Checked = False
             Me.cboF1Operation.Items.Clear()
@@ -213,7 +213,7 @@ Partial Public Class frmMain
             Me.cmdF1OutputFolderPath.Visible = False
             Me.cmdF1ViewOutputFolder.Visible = False
 
-            ClearBothLists(Nothing, Nothing)
+            ClearF1Lists(Nothing, Nothing)
             Me.txtConsoleDisplay.Clear()
 
             DoStatusText(StringLookup.GetString2(-871710913))
@@ -239,23 +239,23 @@ Partial Public Class frmMain
             Dim fieldsep As String = StringLookup.GetString2(-871701432)
             Dim rcrdsep As String = StringLookup.GetString2(-871701487)
             Dim HeadTitle() As String
-            Dim enDataFileType As AppUtils.EditionKind = AppUtils.EditionKind.Undefined
-            Dim SecondRowData As String = String.Empty
-            Dim SaveDlgCommaTabChar As String = String.Empty
+            Dim enLineBreakKind As AppUtils.EditionKind = AppUtils.EditionKind.Undefined
+            Dim sHeaderLine As String = String.Empty
+            Dim sFileDelimiter As String = String.Empty
             Dim sFirstRowData As String = String.Empty
             Dim fTableForm As New frmTable()
 
-            Dim DateTimeString As String = String.Empty
+            Dim sColumnTitle As String = String.Empty
             If File.Exists(szReportPath) Then
-                If AppUtils.ExportWriter.ProbeFile(szReportPath, String.Empty, tempFileID, SaveDlgCommaTabChar, SecondRowData, sFirstRowData, enDataFileType, True) = AppUtils.ResultCode.Success Then
+                If AppUtils.ExportWriter.ProbeFile(szReportPath, String.Empty, tempFileID, sFileDelimiter, sHeaderLine, sFirstRowData, enLineBreakKind, True) = AppUtils.ResultCode.Success Then
                     '1. set the column header information
-                    HeadTitle = Split(SecondRowData, CommaTabChar)
+                    HeadTitle = Split(sHeaderLine, CommaTabChar)
                     fTableForm.dgvTable.ReadOnly = True
 
                     For i As Integer = 0 To HeadTitle.Length - 1
-                        DateTimeString = HeadTitle(i).Trim(CChar(" "), CChar(vbTab))
+                        sColumnTitle = HeadTitle(i).Trim(CChar(" "), CChar(vbTab))
 
-                        fTableForm.dgvTable.Columns.Add("Column" & CStr(i), DateTimeString)
+                        fTableForm.dgvTable.Columns.Add("Column" & CStr(i), sColumnTitle)
                         ' Column names follow the pattern Column0, Column1, and so on by position;
                         ' sorting is turned off so rows stay in the order they were read from the
                         ' file.
@@ -263,7 +263,7 @@ Partial Public Class frmMain
                     Next
 
                     If AppUtils.ExportWriter.OpenFile(szReportPath, True) = AppUtils.ResultCode.Success Then 'no error for loading the data file
-                        Status = AppUtils.ExportWriter.SkipToData(0, sFirstRowData, readpos, SaveDlgCommaTabChar, rcrdsep)
+                        Status = AppUtils.ExportWriter.SkipToData(0, sFirstRowData, readpos, sFileDelimiter, rcrdsep)
 
                         Do
                             sReportData = String.Empty
@@ -311,7 +311,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub ViewReport(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3ShowAnalysisReport.Click
+    Private Sub ShowReportE3(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdE3ShowAnalysisReport.Click
         ' In preview mode the table opens only when files are listed. A path that does not exist
         ' shows nothing, because DoShowAnalysisReport checks the file first.
         If Me.optE3ShowReportDirectly.Checked Then
@@ -323,7 +323,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub ToggleInputControls(ByVal sender As Object, ByVal e As System.EventArgs) Handles optE3ShowReportDirectly.CheckedChanged
+    Private Sub ToggleReportPathE3(ByVal sender As Object, ByVal e As System.EventArgs) Handles optE3ShowReportDirectly.CheckedChanged
         ' The report path controls only matter when saving to a file, so they are disabled while
         ' preview is chosen.
         Me.lblE3ReportFilePath.Enabled = Not Me.optE3ShowReportDirectly.Checked
@@ -334,8 +334,8 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub RunCurrentAction(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdConsoleRun.Click
-        ' The status line is cleared before any action; the reset path in RunCurrentUndo leaves it
-        ' as it is.
+        ' The status line is cleared before any action; the reset path in ResetCurrentAction
+        ' leaves it as it is.
         DoStatusText(String.Empty)
         Select Case AppUtils._modeFlag
             Case AppUtils.ModeFlag.Convert
@@ -345,7 +345,7 @@ Partial Public Class frmMain
                 RunExtract()
 
             Case AppUtils.ModeFlag.License
-                SaveLicenseEntry()
+                RunSubtract()
 
             Case AppUtils.ModeFlag.Scan
                 StartScan()
@@ -369,7 +369,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub RunCurrentUndo(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdConsoleResetAll.Click
+    Private Sub ResetCurrentAction(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdConsoleResetAll.Click
         ' Each mode's reset is paired with its action in RunCurrentAction. A mode not listed here
         ' does nothing.
         Select Case AppUtils._modeFlag
@@ -381,13 +381,13 @@ Partial Public Class frmMain
                 ResetExtract()
 
             Case AppUtils.ModeFlag.License
-                ResetForm()
+                ResetSubtract()
 
             Case AppUtils.ModeFlag.Scan
-                ResetForm2()
+                ResetScan()
 
             Case AppUtils.ModeFlag.Analysis
-                ResetForm3()
+                ResetAnalysis()
 
             Case AppUtils.ModeFlag.Import
                 ResetImport()
@@ -396,15 +396,15 @@ Partial Public Class frmMain
                 ResetArchive()
 
             Case AppUtils.ModeFlag.Export
-                ResetSettings()
+                ResetExport()
 
             Case AppUtils.ModeFlag.FileOperation
-                ResetReportSettings()
+                ResetFileOperation()
 
         End Select
     End Sub
 
-    Private Sub ChooseFolder(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdC5SelectFolder.Click
+    Private Sub SelectC5Folder(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdC5SelectFolder.Click
         ' If the remembered folder no longer exists, the dialog falls back to the startup folder.
         If Directory.Exists(AppUtils._workFolder) Then
             Me.fbdMain.SelectedPath = AppUtils._workFolder
@@ -437,7 +437,7 @@ Partial Public Class frmMain
         '1. checkt the folder path is duplicated?
         For Each dr As DataGridViewRow In Me.dgvC5Folders.Rows
             ' Folders are compared case-insensitively. A folder that is already listed is still
-            ' rescanned, and the new files are deduplicated in AddFilePaths2.
+            ' rescanned, and the new files are deduplicated in AddC5FilePaths.
             If dr.Cells(0).Value.ToString.ToLower = FileDirectory.ToLower Then
                 bFolderNameCheck = True
                 Exit For
@@ -458,8 +458,8 @@ Partial Public Class frmMain
 
         '3. update the job file to the table
         If alFilePaths.Count > 0 Then
-            ' Only called with at least one path, because AddFilePaths2 reads sFilePaths(0).
-            AddFilePaths2(CType(alFilePaths.ToArray(GetType(String)), String()))
+            ' Only called with at least one path, because AddC5FilePaths reads sFilePaths(0).
+            AddC5FilePaths(CType(alFilePaths.ToArray(GetType(String)), String()))
         End If
 
         UpdateFolderHeaderC5()
@@ -513,8 +513,8 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub AddFilePaths2(ByVal sFilePaths() As String)
-        Dim bFolderNameCheck As Boolean
+    Private Sub AddC5FilePaths(ByVal sFilePaths() As String)
+        Dim bFileFound As Boolean
 
         Try
 
@@ -522,16 +522,16 @@ Partial Public Class frmMain
             For Each sFilePath In sFilePaths
                 ' Empty entries and paths already in the grid are skipped.
                 If sFilePath <> String.Empty Then
-                    bFolderNameCheck = False
+                    bFileFound = False
 
                     For Each dr As DataGridViewRow In Me.dgvC5Files.Rows
                         If dr.Cells(0).Value = sFilePath Then
-                            bFolderNameCheck = True
+                            bFileFound = True
                             Exit For
                         End If
                     Next
 
-                    If Not bFolderNameCheck Then
+                    If Not bFileFound Then
                         Me.dgvC5Files.Rows.Add(New Object() {sFilePath})
                     End If
                 End If
@@ -552,30 +552,30 @@ Partial Public Class frmMain
 
     End Sub
     Private Sub UpdateHeaderCount()
-        Dim mstime As String = "CIF"
+        Dim sFileType As String = "CIF"
 
         If Me.cboC5TargetFileType.SelectedIndex = 0 Then
-            mstime = "CIF"
+            sFileType = "CIF"
         Else
-            mstime = "RT"
+            sFileType = "RT"
         End If
 
         ' The count goes into the header text, e.g. 0 rows gives "0 CIF to be processed" and 3
         ' rows gives "3 CIFs to be processed". Any index other than 0 shows RT.
         If Me.dgvC5Files.Rows.Count <= 1 Then
-            Me.dgvC5Files.Columns(0).HeaderText = CStr(Me.dgvC5Files.Rows.Count) & " " & mstime & " to be processed" 'Ex 1 CIF to be processed
+            Me.dgvC5Files.Columns(0).HeaderText = CStr(Me.dgvC5Files.Rows.Count) & " " & sFileType & " to be processed" 'Ex 1 CIF to be processed
         Else
-            Me.dgvC5Files.Columns(0).HeaderText = CStr(Me.dgvC5Files.Rows.Count) & " " & mstime & "s to be processed" 'Ex CIFs to be processed
+            Me.dgvC5Files.Columns(0).HeaderText = CStr(Me.dgvC5Files.Rows.Count) & " " & sFileType & "s to be processed" 'Ex CIFs to be processed
         End If
     End Sub
 
-    Private Sub RemoveSelectedRows3(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdC5DeleteFolderItem.Click
+    Private Sub RemoveC5Folders(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdC5DeleteFolderItem.Click
         If Me.dgvC5Folders.SelectedRows.Count > 0 Then
             Dim alCompareRemoveFiles As New ArrayList
 
 
             For Each drSelect As DataGridViewRow In Me.dgvC5Folders.SelectedRows
-                Dim selectFile As String = drSelect.Cells(0).Value.ToString.ToLower
+                Dim selectFolder As String = drSelect.Cells(0).Value.ToString.ToLower
                 Dim FoundFile As String
 
                 'scan the folder first
@@ -588,7 +588,7 @@ Partial Public Class frmMain
                         ' Appending the separator means a folder only matches its own subfolders,
                         ' e.g. "c:\data" matches "c:\data\a" but not "c:\data2". Both sides are
                         ' lowercased first.
-                        If foundFolder = selectFile OrElse foundFolder.StartsWith(selectFile.TrimEnd(System.IO.Path.DirectorySeparatorChar) & System.IO.Path.DirectorySeparatorChar) Then
+                        If foundFolder = selectFolder OrElse foundFolder.StartsWith(selectFolder.TrimEnd(System.IO.Path.DirectorySeparatorChar) & System.IO.Path.DirectorySeparatorChar) Then
                             alCompareRemoveFiles.Add(FoundFile)
                         End If
                     Next
@@ -596,7 +596,7 @@ Partial Public Class frmMain
                     '2. scan the exact matching file
                     For Each itemRow As DataGridViewRow In Me.dgvC5Files.Rows
                         FoundFile = itemRow.Cells(0).Value.ToString.ToLower
-                        If System.IO.Path.GetDirectoryName(FoundFile) = selectFile Then
+                        If System.IO.Path.GetDirectoryName(FoundFile) = selectFolder Then
                             alCompareRemoveFiles.Add(FoundFile)
                         End If
                     Next

@@ -5,7 +5,7 @@ Partial Public Class frmMain
 
 #Region "Events"
 
-    Private Sub SaveLicenseEntry()
+    Private Sub RunSubtract()
 
         ' Run basic input checks here
 
@@ -32,7 +32,7 @@ Partial Public Class frmMain
 
         ' LineBreakText is copied below only for the Specified line break, so an empty box is
         ' rejected up front.
-        If cboC3Linefeed.SelectedIndex = 4 Then
+        If cboC3Linefeed.SelectedIndex = AppUtils.EditionKind.Specified Then
             If txtC3CustomLinefeed.Text = String.Empty Then
                 MsgBox(StringLookup.GetString2(-871723032), MsgBoxStyle.Information, AppUtils._appTitle)
                 txtC3CustomLinefeed.Focus()
@@ -40,9 +40,9 @@ Partial Public Class frmMain
             End If
         End If
 
-        ' Index 5 is the entry that shows TextBox1 in ToggleCustomFilterBox, so that entry needs
-        ' text.
-        If cboC3DelimitChar.SelectedIndex = 5 Then
+        ' Index 5 is the entry that shows txtC3CustomDelimitChar in ToggleC3DelimiterBox, so that
+        ' entry needs text.
+        If cboC3DelimitChar.SelectedIndex = AppUtils.FilterKind2.CustomText Then
             If txtC3CustomDelimitChar.Text = String.Empty Then
                 MsgBox(StringLookup.GetString2(-871726386), MsgBoxStyle.Information, AppUtils._appTitle)
                 txtC3CustomDelimitChar.Focus()
@@ -50,10 +50,10 @@ Partial Public Class frmMain
             End If
         End If
 
-        ' Index 0 of ComboBox082 turns matching off. Otherwise index 4 of ComboBox092 needs text
-        ' in TextBox04.
+        ' Index 0 of cboC3RemoveCommentLines turns matching off. Otherwise index 4 of
+        ' cboC3CommentChars needs text in txtC3CommentChars.
         If cboC3RemoveCommentLines.SelectedIndex > 0 Then
-            If cboC3CommentChars.SelectedIndex = 4 Then
+            If cboC3CommentChars.SelectedIndex = AppUtils.FilterKind.Custom Then
                 If txtC3CommentChars.Text = String.Empty Then
                     MsgBox(StringLookup.GetString2(-871723126), MsgBoxStyle.Information, AppUtils._appTitle)
                     txtC3CommentChars.Focus()
@@ -104,7 +104,7 @@ Partial Public Class frmMain
         ' These controls are disabled before the run is set up and started. Nothing in this method
         ' enables them again.
         pnlC3CsvSubtractTocsv.Enabled = False
-        CType(lbrMain, Control).Enabled = False
+        lbrMain.Enabled = False
         cmdConsoleRun.Enabled = False
         cmdConsoleResetAll.Enabled = False
 
@@ -237,7 +237,7 @@ Partial Public Class frmMain
     ''' because the list always holds exactly two items again, so an index of -1, 0 or 1 stays
     ''' valid.
     ''' </summary>
-    Private Sub RebuildPeriodItems(ByVal e As System.Object, ByVal m As System.EventArgs) Handles cboE1FieldEnclosureChar.SelectedIndexChanged
+    Private Sub RebuildE1EscapeItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboE1FieldEnclosureChar.SelectedIndexChanged
 
         Dim CurSel As Integer = cboE1EscapeEnclosureChar.SelectedIndex
         cboE1EscapeEnclosureChar.Items.Clear()
@@ -254,9 +254,9 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Same rebuild as RebuildPeriodItems, driven by ComboBox04.
+    ''' Same rebuild as RebuildE1EscapeItems, driven by cboE2FieldEnclosureChar.
     ''' </summary>
-    Private Sub RebuildUnitItems(ByVal e As System.Object, ByVal m As System.EventArgs) Handles cboE2FieldEnclosureChar.SelectedIndexChanged
+    Private Sub RebuildE2EscapeItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboE2FieldEnclosureChar.SelectedIndexChanged
 
         Dim CurSel As Integer = cboE2EscapeEnclosureChar.SelectedIndex
         cboE2EscapeEnclosureChar.Items.Clear()
@@ -272,7 +272,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ResetForm()
+    Private Sub ResetSubtract()
 
         ' Nothing changes unless the user answers Yes.
         If MsgBox(StringLookup.GetString2(-871726242), MsgBoxStyle.YesNo, AppUtils._appTitle) = MsgBoxResult.Yes Then
@@ -290,7 +290,7 @@ Partial Public Class frmMain
             cboC3RemoveCommentLines.SelectedIndex = 0
             cboC3CommentChars.SelectedIndex = 0
             txtC3CommentChars.Clear()
-            Call SelectAllItems(Nothing, Nothing)
+            Call ClearC3Lists(Nothing, Nothing)
             txtConsoleDisplay.Clear()
 
             ' Results exist only if a run has already created the subtractor.
@@ -303,16 +303,16 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ToggleCustomFilterBox(ByVal e As Object, ByVal m As System.EventArgs) Handles cboC3DelimitChar.SelectedIndexChanged
+    Private Sub ToggleC3DelimiterBox(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboC3DelimitChar.SelectedIndexChanged
 
-        If cboC3DelimitChar.SelectedIndex = 5 Then
+        If cboC3DelimitChar.SelectedIndex = AppUtils.FilterKind2.CustomText Then
             txtC3CustomDelimitChar.Visible = True
             txtC3CustomDelimitChar.Focus()
         Else
             txtC3CustomDelimitChar.Visible = False
         End If
 
-        Call RefreshExtensionOptions(Nothing, Nothing)
+        Call LoadC3Fields(Nothing, Nothing)
 
     End Sub
 
@@ -359,7 +359,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub OpenUrl(ByVal e As Object, ByVal m As System.EventArgs) Handles cmdLicPurchase.Click
+    Private Sub OpenUrl(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdLicPurchase.Click
 
         ' No URL is configured when the section is empty. Start failures are ignored.
         If Not AppUtils._defaultSection = String.Empty Then
@@ -372,7 +372,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub CopyTextToClipboard(ByVal e As Object, ByVal m As System.EventArgs) Handles cmdLicCopyPcId.Click
+    Private Sub CopyTextToClipboard(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdLicCopyPcId.Click
 
         Dim sTextToCopy As String = txtLicPcIdEnc.Text.Trim(" "c, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf)
 
@@ -387,7 +387,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ActivateLicense(ByVal e As Object, ByVal m As System.EventArgs) Handles cmdLicInstallKey.Click
+    Private Sub ActivateLicense(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdLicInstallKey.Click
 
         ' A blank key, or one made only of whitespace, is ignored with no message.
         If Me.txtLicKey.Text.Trim(" "c, Microsoft.VisualBasic.vbCr, Microsoft.VisualBasic.vbLf, Microsoft.VisualBasic.vbTab) = String.Empty Then
@@ -448,7 +448,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub RemoveLicense(ByVal e As Object, ByVal m As System.EventArgs) Handles cmdLicDelete.Click
+    Private Sub RemoveLicense(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdLicDelete.Click
 
         If MsgBox(StringLookup.GetString2(-871721125), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, AppUtils._appTitle) = MsgBoxResult.Yes Then
 
@@ -480,7 +480,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub OpenAppFolder(ByVal e As Object, ByVal m As System.EventArgs) Handles cmdLicHelp.Click
+    Private Sub OpenAppFolder(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdLicHelp.Click
 
         If Directory.Exists(Application.StartupPath + StringLookup.GetString2(-871721154)) Then
             Try
@@ -576,7 +576,7 @@ Partial Public Class frmMain
     ''' Same rebuild, driven by scope. This keeps the grouping texts in step with the scope choice
     ''' used for the separator.
     ''' </summary>
-    Private Sub RebuildSecondaryItems(ByVal e As Object, ByVal m As System.EventArgs) Handles cboC3FieldEnclosureChar.SelectedIndexChanged
+    Private Sub RebuildC3EscapeItems(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboC3FieldEnclosureChar.SelectedIndexChanged
 
         Dim CurSel As Integer = cboC3EscapeEnclosureChar.SelectedIndex
         cboC3EscapeEnclosureChar.Items.Clear()
@@ -592,11 +592,11 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ToggleCustomFieldBox(ByVal e As Object, ByVal m As System.EventArgs) Handles cboC1DelimitChar.SelectedIndexChanged
+    Private Sub ToggleC1DelimiterBox(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboC1DelimitChar.SelectedIndexChanged
 
         ' The custom field box is cleared every time index 5 is chosen, so earlier text is not
         ' kept.
-        If cboC1DelimitChar.SelectedIndex = 5 Then
+        If cboC1DelimitChar.SelectedIndex = AppUtils.FilterKind2.Custom Then
             txtC1CustomDelimitChar.Clear()
             txtC1CustomDelimitChar.Visible = True
             txtC1CustomDelimitChar.Focus()
@@ -606,22 +606,22 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub NoOpHandler(ByVal e As Object, ByVal m As System.EventArgs)
+    Private Sub NoOpHandler(ByVal sender As Object, ByVal e As System.EventArgs)
 
     End Sub
 
-    Private Sub ToggleOptionControls(ByVal e As Object, ByVal m As System.EventArgs) Handles cboC1CommentChars.SelectedIndexChanged
+    Private Sub ToggleC1CommentOptions(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboC1CommentChars.SelectedIndexChanged
 
         ' Index 0 disables both captions and hides the box. Index 4 shows a cleared box and moves
         ' focus to it.
-        If cboC1CommentChars.SelectedIndex = 0 Then
+        If cboC1CommentChars.SelectedIndex = AppUtils.FilterKind.None Then
             cboC1RemoveCommentLines.Enabled = False
             lblC1RemoveCommentLines.Enabled = False
             txtC1CommentChars.Visible = False
         Else
             cboC1RemoveCommentLines.Enabled = True
             lblC1RemoveCommentLines.Enabled = True
-            If cboC1CommentChars.SelectedIndex = 4 Then
+            If cboC1CommentChars.SelectedIndex = AppUtils.FilterKind.Custom Then
                 txtC1CommentChars.Clear()
                 txtC1CommentChars.Visible = True
                 txtC1CommentChars.Focus()
@@ -632,17 +632,17 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ToggleSecondaryOptions(ByVal e As Object, ByVal m As System.EventArgs) Handles cboC2CommentChars.SelectedIndexChanged
+    Private Sub ToggleC2CommentOptions(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboC2CommentChars.SelectedIndexChanged
 
-        ' Same pattern as ToggleOptionControls, driven by ComboBox05.
-        If cboC2CommentChars.SelectedIndex = 0 Then
+        ' Same pattern as ToggleC1CommentOptions, driven by cboC2CommentChars.
+        If cboC2CommentChars.SelectedIndex = AppUtils.FilterKind.None Then
             cboC2RemoveCommentLines.Enabled = False
             lblC2RemoveCommentLines.Enabled = False
             txtC2CommentChars.Visible = False
         Else
             cboC2RemoveCommentLines.Enabled = True
             lblC2RemoveCommentLines.Enabled = True
-            If cboC2CommentChars.SelectedIndex = 4 Then
+            If cboC2CommentChars.SelectedIndex = AppUtils.FilterKind.Custom Then
                 txtC2CommentChars.Clear()
                 txtC2CommentChars.Visible = True
                 txtC2CommentChars.Focus()
