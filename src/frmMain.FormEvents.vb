@@ -173,7 +173,7 @@ Partial Public Class frmMain
 
 
     Private Sub FitStatusTextWidth()
-        'Change width of main nav bar to ensure contents fit on screen    
+        'Widen the status text so that it and the encoding label fill the status bar
         slbMain2.Width = Me.Width - slbEncoding.Width
     End Sub
 

@@ -32,7 +32,7 @@ Partial Public Class frmMain
 
         ' LineBreakText is copied below only for the Specified line break, so an empty box is
         ' rejected up front.
-        If cboC3Linefeed.SelectedIndex = AppUtils.EditionKind.Specified Then
+        If cboC3Linefeed.SelectedIndex = AppUtils.EditionKind.Custom Then
             If txtC3CustomLinefeed.Text = String.Empty Then
                 MsgBox(StringLookup.GetString2(-871723032), MsgBoxStyle.Information, AppUtils._appTitle)
                 txtC3CustomLinefeed.Focus()
@@ -42,7 +42,7 @@ Partial Public Class frmMain
 
         ' Index 5 is the entry that shows txtC3CustomDelimitChar in ToggleC3DelimiterBox, so that
         ' entry needs text.
-        If cboC3DelimitChar.SelectedIndex = AppUtils.FilterKind2.CustomText Then
+        If cboC3DelimitChar.SelectedIndex = AppUtils.FilterKind2.Custom Then
             If txtC3CustomDelimitChar.Text = String.Empty Then
                 MsgBox(StringLookup.GetString2(-871726386), MsgBoxStyle.Information, AppUtils._appTitle)
                 txtC3CustomDelimitChar.Focus()
@@ -305,7 +305,7 @@ Partial Public Class frmMain
 
     Private Sub ToggleC3DelimiterBox(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboC3DelimitChar.SelectedIndexChanged
 
-        If cboC3DelimitChar.SelectedIndex = AppUtils.FilterKind2.CustomText Then
+        If cboC3DelimitChar.SelectedIndex = AppUtils.FilterKind2.Custom Then
             txtC3CustomDelimitChar.Visible = True
             txtC3CustomDelimitChar.Focus()
         Else
